@@ -1,0 +1,189 @@
+Imports System.Data.OleDb
+
+Public Class CopiaAziendaForm
+    Private dbCon As OleDbConnection
+    Private opz As Opzioni
+    Public Sub New(ByRef opz As Opzioni, ByRef dbCon As OleDbConnection)
+        Me.opz = opz
+        Me.dbCon = dbCon
+        InitializeComponent()
+    End Sub
+    Private Sub txtCodice_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCodice.LostFocus
+        If txtCodice.Text.Length > 0 Then
+            If Azienda.EsisteAzienda(CInt(txtCodice.Text), dbCon) Then
+                txtAzRagSoc.Text = Azienda.DettaglioAzienda(CInt(txtCodice.Text), dbCon).RagioneSociale
+            Else
+                txtAzRagSoc.Text = ""
+            End If
+        Else
+            txtAzRagSoc.Text = ""
+        End If
+    End Sub
+    Private Sub ButtonCercaAzienda_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCercaAzienda.Click
+        Dim aziende As New AziendeRicercaForm(opz, dbCon)
+        aziende.Icon = Me.Icon
+        aziende.ShowDialog()
+        Dim CodAzienda As Integer = aziende.CodiceAziendaSelezionata
+        If CodAzienda > -1 Then
+            txtCodice.Text = CStr(CodAzienda)
+            txtAzRagSoc.Text = Azienda.DettaglioAzienda(CodAzienda, dbCon).RagioneSociale
+        End If
+    End Sub
+    Private Sub ButtonAnnulla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAnnulla.Click
+        Me.Close()
+    End Sub
+    Private Sub ButtonConferma_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonConferma.Click
+        If txtCodice.Text.Length = 0 Then
+            MsgBox("Seleziona l'azienda da copiare!", MsgBoxStyle.Exclamation)
+            txtCodice.Focus()
+        ElseIf Not Azienda.EsisteAzienda(CInt(txtCodice.Text), dbCon) Then
+            MsgBox("Il codice inserito non è associato a nessun'azienda!", MsgBoxStyle.Exclamation)
+            txtCodice.Focus()
+        Else
+            Me.Cursor = Cursors.WaitCursor
+            Dim CodiceAziendaDaCopiare As Integer = CInt(txtCodice.Text)
+            Dim AziendaDaCopiare As Azienda = Azienda.DettaglioAzienda(CodiceAziendaDaCopiare, dbCon)
+            With AziendaDaCopiare
+                .Codice = Azienda.GetCode(dbCon)
+                .AttivitàEconomica = .AttivitàEconomica.Replace("'", "''")
+                .CAP = .CAP.Replace("'", "''")
+                .CodiceATECO = .CodiceATECO.Replace("'", "''")
+                .CodiceComune = .CodiceComune.Replace("'", "''")
+                .CodiceFiscale = .CodiceFiscale.Replace("'", "''")
+                .CodiceSedeOperativa = .CodiceSedeOperativa.Replace("'", "''")
+                .Comune = .Comune.Replace("'", "''")
+                .Frazione = .Frazione.Replace("'", "''")
+                .Indirizzo = .Indirizzo.Replace("'", "''")
+                .NumeroFax = .NumeroFax.Replace("'", "''")
+                .NumeroTelefono = .NumeroTelefono.Replace("'", "''")
+                .PartitaIVA = .PartitaIVA.Replace("'", "''")
+                .Provincia = .Provincia.Replace("'", "''")
+                .RagioneSociale = "Copia di " & .RagioneSociale.Replace("'", "''")
+            End With
+            If Azienda.InserisciAzienda(AziendaDaCopiare, dbCon) Then
+                Dim CodiceNuovaAzienda As Integer = AziendaDaCopiare.Codice
+                'Copio le sedi
+                Dim sedeCorrente As Sede
+                Dim CodiceSedeOperativa As Integer = -1
+                For Each sedeCorrente In Sede.ListaSedi(CodiceAziendaDaCopiare, dbCon)
+                    With sedeCorrente
+                        .CAP = .CAP.Replace("'", "''")
+                        .Città = .Città.Replace("'", "''")
+                        .CodiceAzienda = CodiceNuovaAzienda
+                        .CodiceComune = .CodiceComune.Replace("'", "''")
+                        .Frazione = .Frazione.Replace("'", "''")
+                        .Indirizzo = .Indirizzo.Replace("'", "''")
+                        .Provincia = .Provincia.Replace("'", "''")
+                    End With
+                    Dim CodiceNuovaSede As Integer = Sede.InserisciSede(sedeCorrente, dbCon)
+                    If CodiceSedeOperativa = -1 Then
+                        'Mantengo la prima che ho inserito
+                        CodiceSedeOperativa = CodiceNuovaSede
+                    End If
+                Next
+                AziendaDaCopiare.CodiceSedeOperativa = CStr(CodiceSedeOperativa)
+                'Modifico la sede operativa dell'azienda
+                Azienda.ModificaAzienda(AziendaDaCopiare, dbCon)
+
+                'Copio il Rappresentante Legale
+                Dim rl As RappresentanteLegale = RappresentanteLegale.DettaglioRappresentanteLegaleAzienda(CodiceAziendaDaCopiare, dbCon)
+                With rl
+                    .CodiceAzienda = CodiceNuovaAzienda
+                    .EMail = .EMail.Replace("'", "''")
+                    .LuogoNascita = .LuogoNascita.Replace("'", "''")
+                    .Nominativo = .Nominativo.Replace("'", "''")
+                    .NumeroCellulare = .NumeroCellulare.Replace("'", "''")
+                    .NumeroTelefono = .NumeroTelefono.Replace("'", "''")
+                End With
+                RappresentanteLegale.InserisciRappresentanteLegale(rl, dbCon)
+
+                'Copio il Medico Competente
+                Dim m As Medico = Medico.DettaglioMedicoAzienda(CodiceAziendaDaCopiare, dbCon)
+                With m
+                    .CodiceAzienda = CodiceNuovaAzienda
+                    .EMail = .EMail.Replace("'", "''")
+                    .LuogoNascita = .LuogoNascita.Replace("'", "''")
+                    .Nominativo = .Nominativo.Replace("'", "''")
+                    .NumeroCellulare = .NumeroCellulare.Replace("'", "''")
+                    .NumeroTelefono = .NumeroTelefono.Replace("'", "''")
+                End With
+                Medico.InserisciMedico(m, dbCon)
+
+                'Copio i lavoratori
+                Dim lavoratoreCorrente As Lavoratore
+                For Each lavoratoreCorrente In Lavoratore.ListaLavoratori("", CodiceAziendaDaCopiare, dbCon)
+                    With lavoratoreCorrente
+                        .CodiceAzienda = CodiceNuovaAzienda
+                        .EMail = .EMail.Replace("'", "''")
+                        .LuogoNascita = .LuogoNascita.Replace("'", "''")
+                        .Nominativo = .Nominativo.Replace("'", "''")
+                        .NumeroCellulare = .NumeroCellulare.Replace("'", "''")
+                        .NumeroTelefono = .NumeroTelefono.Replace("'", "''")
+                        .Sesso = .Sesso.Replace("'", "''")
+                    End With
+                    Lavoratore.InserisciLavoratore(lavoratoreCorrente, dbCon)
+                Next
+
+                'Copio le Aree
+                Dim areaCorrente As Area
+                For Each areaCorrente In Area.ListaAree(CodiceAziendaDaCopiare, dbCon)
+                    With areaCorrente
+                        .CodiceAzienda = CodiceNuovaAzienda
+                        .Nome = .Nome.Replace("'", "''")
+                        .Descrizione = .Descrizione.Replace("'", "''")
+                    End With
+                    Area.InserisciArea(areaCorrente, dbCon)
+                Next
+
+                'Copio le Attrezzature
+                Dim attrezzaturaCorrente As Attrezzatura
+                For Each attrezzaturaCorrente In Attrezzatura.ListaAttrezzature(CodiceAziendaDaCopiare, dbCon)
+                    With attrezzaturaCorrente
+                        .CodiceAzienda = CodiceNuovaAzienda
+                        .Descrizione = .Descrizione.Replace("'", "''")
+                        .MarcaModello = .MarcaModello.Replace("'", "''")
+                        .Matricola = .Matricola.Replace("'", "''")
+                        .Nome = .Nome.Replace("'", "''")
+                        .ProceduraUtilizzo = .ProceduraUtilizzo.Replace("'", "''")
+                    End With
+                    Attrezzatura.InserisciAttrezzatura(attrezzaturaCorrente, dbCon)
+                Next
+
+                'Copio le Materie Prime
+                Dim materiaPrimaCorrente As MateriaPrima
+                For Each materiaPrimaCorrente In MateriaPrima.ListaMateriePrime(CodiceAziendaDaCopiare, dbCon)
+                    With materiaPrimaCorrente
+                        .CodiceAzienda = CodiceNuovaAzienda
+                        .Descrizione = .Descrizione.Replace("'", "''")
+                        .Nome = .Nome.Replace("'", "''")
+                        .ProceduraUtilizzo = .ProceduraUtilizzo.Replace("'", "''")
+                        .Produttore = .Produttore.Replace("'", "''")
+
+                    End With
+                    MateriaPrima.InserisciMateriaPrima(materiaPrimaCorrente, dbCon)
+                Next
+
+                'Copio le Mansioni
+                Dim mansioneCorrente As Mansione
+                For Each mansioneCorrente In Mansione.ListaMansioni(CodiceAziendaDaCopiare, dbCon)
+                    With mansioneCorrente
+                        .CodiceAzienda = CodiceNuovaAzienda
+                        .Descrizione = .Descrizione.Replace("'", "''")
+                        .Nome = .Nome.Replace("'", "''")
+                    End With
+                    Mansione.InserisciMansione(mansioneCorrente, dbCon)
+                Next
+
+                'Copio le Attività
+                Dim attivita As Attività
+                For Each attivita In Attività.ListaAttività(CodiceAziendaDaCopiare, dbCon)
+                    Attività.Duplica(attivita.Codice, CodiceNuovaAzienda, dbCon)
+                Next
+
+                MsgBox("Elaborazione terminata correttamente." & Environment.NewLine & _
+                    "La nuova azienda è stata creata con il codice [" & CodiceNuovaAzienda & "]", MsgBoxStyle.Information)
+            End If
+            Me.Cursor = Cursors.Default
+        End If
+    End Sub
+End Class

@@ -1,0 +1,30 @@
+Public Class DataGridViewColored
+    Inherits System.Windows.Forms.DataGridView
+    Public Sub New()
+        ' Chiamata richiesta dalla finestra di progettazione.
+        InitializeComponent()
+    End Sub
+    ''' <summary>
+    ''' These styles and limits are set again on every paint, after the base drawing, so any value
+    ''' given in the designer or by other code is overwritten.
+    ''' </summary>
+    Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
+        ' Chiamare prima il metodo di base consente al codice di gestione 
+        ' della classe base di eseguire la pittura.
+        MyBase.OnPaint(e)
+
+        Dim y As New DataGridViewCellStyle
+        y.BackColor = Color.LightBlue
+        Me.AlternatingRowsDefaultCellStyle = y
+        Me.BackgroundColor = SystemColors.Control
+
+        Me.AllowUserToAddRows = False
+        Me.AllowUserToDeleteRows = False
+        Me.AllowUserToResizeRows = False
+        Me.MultiSelect = False
+
+        Me.StandardTab = True
+        Me.TabStop = False
+    End Sub
+
+End Class

@@ -1,0 +1,57 @@
+Partial Class ValutazioneRischiForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtLavoratoreProntoSoccDataScadenza As Tormeza.TextDate
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents txtLavoratoreProntoSoccDataEmissione As Tormeza.TextDate
+    Friend WithEvents txtLavoratoreProntoSoccEmittente As Tormeza.TextBoxAlfaNum
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents txtLavoratoreProntoSoccDataFineIncarico As Tormeza.TextDate
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents txtLavoratoreProntoSoccDataDesignazione As Tormeza.TextDate
+    Friend WithEvents GroupBoxLavoratoreAntincendio As System.Windows.Forms.GroupBox
+    Friend WithEvents txtLavoratoreAntincDataFineIncarico As Tormeza.TextDate
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents txtLavoratoreAntincDataDesignazione As Tormeza.TextDate
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents txtLavoratoreAntincDataScadenza As Tormeza.TextDate
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents txtLavoratoreAntincDataEmissione As Tormeza.TextDate
+    Friend WithEvents txtLavoratoreAntincEmittente As Tormeza.TextBoxAlfaNum
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents chkLavoratoreAntincendio As System.Windows.Forms.CheckBox
+    Friend WithEvents TableLayoutPanelLavoratoreSPP As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents ButtonLavoratoreElimina As System.Windows.Forms.Button
+    Friend WithEvents ButtonLavoratoreAnnulla As System.Windows.Forms.Button
+    Friend WithEvents ButtonLavoratoreSalva As System.Windows.Forms.Button
+    Friend WithEvents ButtonLavoratoreModifica As System.Windows.Forms.Button
+    Friend WithEvents ButtonLavoratoreNuovo As System.Windows.Forms.Button
+    Friend WithEvents ButtonAggiungiMansioni As System.Windows.Forms.Button
+    Friend WithEvents TabPageCompilazione As Dotnetrix.Controls.TabPageEX
+    Friend WithEvents RadioButtonFasi As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonPericoli As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonAttività As System.Windows.Forms.RadioButton
+    Friend WithEvents PanelAttività As System.Windows.Forms.Panel
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents ButtonAttivitàElimina As System.Windows.Forms.Button
+    Friend WithEvents ButtonAttivitàAnnulla As System.Windows.Forms.Button
+    Friend WithEvents ButtonAttivitàSalva As System.Windows.Forms.Button
+    Friend WithEvents ButtonAttivitàModifica As System.Windows.Forms.Button
+    Friend WithEvents ButtonAttivitàNuovo As System.Windows.Forms.Button
+    Friend WithEvents GroupBoxAree As System.Windows.Forms.GroupBox
+    Friend WithEvents txtAttivitàDescrizione As Tormeza.TextBoxAlfaNum
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents dgvAttività As Tormeza.DataGridViewColored
+    Friend WithEvents PanelFasi As System.Windows.Forms.Panel
+    Friend WithEvents dgvFasi As Tormeza.DataGridViewColored
+    Friend WithEvents dgvAttivitàFasi As Tormeza.DataGridViewColored
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents ButtonFaseElimina As System.Windows.Forms.Button
+    Friend WithEvents ButtonFaseAnnulla As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,56 @@
+Partial Class ValutazioneRischiForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ButtonFaseSalva As System.Windows.Forms.Button
+    Friend WithEvents ButtonFaseModifica As System.Windows.Forms.Button
+    Friend WithEvents ButtonFaseNuovo As System.Windows.Forms.Button
+    Friend WithEvents txtFaseDescrizione As Tormeza.TextBoxAlfaNum
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents txtFase As Tormeza.TextBoxAlfaNum
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents txtFaseMansione As Tormeza.TextBoxAlfaNum
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+    Friend WithEvents txtFaseMateriaPrima As Tormeza.TextBoxAlfaNum
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents txtFaseAttrezzatura As Tormeza.TextBoxAlfaNum
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents txtFaseArea As Tormeza.TextBoxAlfaNum
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents ButtonFaseAddArea As System.Windows.Forms.Button
+    Friend WithEvents TabControl3 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
+    Friend WithEvents ButtonFaseAddMansione As System.Windows.Forms.Button
+    Friend WithEvents ButtonFaseAddMateriaPrima As System.Windows.Forms.Button
+    Friend WithEvents ButtonFaseAddAttrezzatura As System.Windows.Forms.Button
+    Friend WithEvents txtFaseNote As Tormeza.TextBoxAlfaNum
+    Friend WithEvents txtLavoratoreMansioni As Tormeza.TextBoxAlfaNum
+    Friend WithEvents ButtonAntincendio As System.Windows.Forms.Button
+    Friend WithEvents Label59 As System.Windows.Forms.Label
+    Friend WithEvents ButtonProntoSoccorso As System.Windows.Forms.Button
+    Friend WithEvents Label60 As System.Windows.Forms.Label
+    Friend WithEvents txtAntincendio As Tormeza.TextBoxAlfaNum
+    Friend WithEvents txtProntoSoccorso As Tormeza.TextBoxAlfaNum
+    Friend WithEvents ButtonSelezionaASPP As System.Windows.Forms.Button
+    Friend WithEvents ButtonSelezionaDirigenti As System.Windows.Forms.Button
+    Friend WithEvents ButtonSelezionaAntincendio As System.Windows.Forms.Button
+    Friend WithEvents ButtonSelezionaProntoSoccorso As System.Windows.Forms.Button
+    Friend WithEvents ButtonSelezionaPreposti As System.Windows.Forms.Button
+    Friend WithEvents PanelPericoli As System.Windows.Forms.Panel
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents TreeViewFamiglie As System.Windows.Forms.TreeView
+    Friend WithEvents dgvPericoli As System.Windows.Forms.DataGridView
+    Friend WithEvents ButtonFamiglie As System.Windows.Forms.Button
+    Friend WithEvents DataGridViewTextBoxColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents txtMedicoCod As Tormeza.TextBoxAlfaNum
+    Friend WithEvents txtRapprLegaleCod As Tormeza.TextBoxAlfaNum
+    Friend WithEvents txtRLSCod As Tormeza.TextBoxAlfaNum
+    Friend WithEvents Label61 As System.Windows.Forms.Label
+    Friend WithEvents txtSedeFraz As Tormeza.TextBoxAlfaNum
+    Friend WithEvents txtSedeCod As Tormeza.TextBoxAlfaNum
+    Friend WithEvents Label62 As System.Windows.Forms.Label
+End Class
