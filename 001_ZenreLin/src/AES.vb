@@ -46,7 +46,7 @@ Public Class AES
             Dim objICryptoTransform As ICryptoTransform = CryptoEngine.CreateDecryptor(Key, IV)
             Dim objCryptoStream As New CryptoStream(objEncryptedMemoryStream, objICryptoTransform, Security.Cryptography.CryptoStreamMode.Read)
 
-            objCryptoStream.Read(Result, 0, Result.Length)
+            ReDim Preserve Result(objCryptoStream.Read(Result, 0, Result.Length) - 1)
 
             objEncryptedMemoryStream.Close()
             objCryptoStream.Close()

@@ -48,17 +48,9 @@ Namespace My.Resources
         
         '''<summary>
         '''  Cerca una stringa localizzata simile a &lt;?xml version=&quot;1.0&quot; encoding=&quot;utf-8&quot;?&gt;
-        '''&lt;xs:schema id=&quot;Schema&quot;
-        '''    targetNamespace=&quot;http://tempuri.org/Schema.xsd&quot;
-        '''    xmlns:mstns=&quot;http://tempuri.org/Schema.xsd&quot;
-        '''    xmlns=&quot;http://tempuri.org/Schema.xsd&quot;
-        '''    xmlns:xs=&quot;http://www.w3.org/2001/XMLSchema&quot;
-        '''    xmlns:msdata=&quot;urn:schemas-microsoft-com:xml-msdata&quot;
-        '''    attributeFormDefault=&quot;qualified&quot;
-        '''    elementFormDefault=&quot;qualified&quot;&gt;
-        '''  &lt;xs:annotation&gt;
-        '''    &lt;xs:appinfo source=&quot;urn:schemas-microsoft-com:xml-msdatasource&quot;&gt;
-        '''      &lt;DataSource DefaultConnectionIndex=&quot;0&quot; FunctionsComponentName=&quot;QueriesTableAdapter&quot; Modifier=&quot;AutoLayout, AnsiClass, Class, Public&quot; SchemaSerializationMode=&quot;IncludeSchema&quot; xmlns=&quot;urn:schemas-microsoft-com:xml-ms [rest of string was truncated]&quot;;.
+        '''&lt;xsl:stylesheet version=&quot;1.0&quot; xmlns:xsl=&quot;http://www.w3.org/1999/XSL/Transform&quot;
+        '''    xmlns:rs=&quot;urn:schemas-microsoft-com:rowset&quot; xmlns:z=&quot;#RowsetSchema&quot;&gt; [rest of string was truncated]&quot;;.
+        '''  Foglio XSLT (parametro tablename): dall'XML del DataSet produce rs:data con uno z:row vuoto per riga.
         '''</summary>
         Friend ReadOnly Property Schema() As String
             Get
