@@ -258,7 +258,7 @@ Public Class MainForm
 
                 l = Licenza.DettaglioLicenza(Moduli.DVR_Standard, dbCon)
 
-                If Moduli.ValidaLicenza(Moduli.DVR_Standard, l.g, idpd) Then cont = True
+                If Moduli.ValidaLicenza(Moduli.DVR_Standard, l.Licenza, idpd) Then cont = True
 
             End If
 
@@ -288,7 +288,7 @@ Public Class MainForm
 
                 l = Licenza.DettaglioLicenza(Moduli.Modulistica, dbCon)
 
-                If Moduli.ValidaLicenza(Moduli.Modulistica, l.g, idpd) Then cont = True
+                If Moduli.ValidaLicenza(Moduli.Modulistica, l.Licenza, idpd) Then cont = True
 
             End If
 
@@ -316,7 +316,7 @@ Public Class MainForm
 
                 l = Licenza.DettaglioLicenza(Moduli.BancaDati, dbCon)
 
-                If Moduli.ValidaLicenza(Moduli.BancaDati, l.g, idpd) Then cont = True
+                If Moduli.ValidaLicenza(Moduli.BancaDati, l.Licenza, idpd) Then cont = True
 
             End If
 

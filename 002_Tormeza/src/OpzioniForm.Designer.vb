@@ -249,7 +249,7 @@ Partial Class OpzioniForm
     Friend WithEvents chkAcqColori As CheckBox
     Friend WithEvents chkHideScannerGUI As CheckBox
     Friend WithEvents GroupBox2 As GroupBox
-    Friend WithEvents cmbScanner As ComboBox
+    Friend WithEvents cmbScanner As System.Windows.Forms.ComboBox
     Friend WithEvents RadioButtonScannerAsk As RadioButton
     Friend WithEvents RadioButtonScannerSetPref As RadioButton
     Friend WithEvents dgvAllegati As DataGridView

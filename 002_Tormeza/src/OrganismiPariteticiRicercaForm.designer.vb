@@ -32,11 +32,11 @@ Partial Class OrganismiPariteticiRicercaForm
         Me.Label1 = New System.Windows.Forms.Label
         Me.Label3 = New System.Windows.Forms.Label
         Me.GroupBox2 = New System.Windows.Forms.GroupBox
-        Me.txtValore = New ZenreLin.TextBoxAlfaNum
+        Me.txtValore = New Tormeza.TextBoxAlfaNum
         Me.Label2 = New System.Windows.Forms.Label
         Me.labelTotale = New System.Windows.Forms.Label
         Me.buttonCerca = New System.Windows.Forms.Button
-        Me.dgvOrganismi = New ZenreLin.DataGridViewColored
+        Me.dgvOrganismi = New Tormeza.DataGridViewColored
         Me.PanelloPrincipale.SuspendLayout()
         Me.TableLayoutPanel1.SuspendLayout()
         Me.GroupBox1.SuspendLayout()
@@ -237,8 +237,8 @@ Partial Class OrganismiPariteticiRicercaForm
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents buttonCerca As System.Windows.Forms.Button
-    Friend WithEvents dgvOrganismi As ZenreLin.DataGridViewColored
-    Friend WithEvents txtValore As ZenreLin.TextBoxAlfaNum
+    Friend WithEvents dgvOrganismi As Tormeza.DataGridViewColored
+    Friend WithEvents txtValore As Tormeza.TextBoxAlfaNum
     Friend WithEvents labelTotale As System.Windows.Forms.Label
     Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
 End Class

@@ -353,7 +353,7 @@ Partial Public Class ValutazioneRischiForm
         With nuovaFase
             .CodiceAzienda = Me.codAz
             .CodiceAttività = codAtt
-            .Fase = Me.txtFase.Text
+            .NomeFase = Me.txtFase.Text
             .Descrizione = Me.txtFaseDescrizione.Text
             ' Areas, equipment, raw materials and job roles are saved as the ";" separated code
             ' strings held in the hidden code boxes.

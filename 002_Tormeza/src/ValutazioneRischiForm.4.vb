@@ -459,7 +459,7 @@ Partial Public Class ValutazioneRischiForm
         ' A code of zero or less leaves the fields empty.
         If codFa > 0 Then
             With Fase.DettaglioFase(codFa, dbCon)
-                txtFase.Text = .Fase
+                txtFase.Text = .NomeFase
                 txtFaseDescrizione.Text = .Descrizione
                 txtFaseAreaCod.Text = .Aree
                 ' Areas, equipment, raw materials and tasks are each stored as semicolon-separated
@@ -567,7 +567,7 @@ Partial Public Class ValutazioneRischiForm
             Dim listaFasi As List(Of Fase) = Fase.ListaFasi(codAtt, dbCon)
             For Each fa As Fase In listaFasi
                 listaCodFasi.Add(fa.Codice)
-                cmbFasi.Items.Add(fa.Fase)
+                cmbFasi.Items.Add(fa.NomeFase)
             Next
             If cmbFasi.Items.Count > 0 Then
                 ' The flag stays True, and the hazard grid is rebuilt, unless the previous phase

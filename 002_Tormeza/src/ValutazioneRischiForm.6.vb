@@ -188,7 +188,7 @@ Partial Public Class ValutazioneRischiForm
             Dim moduloAttivo As Boolean = False
             If Licenza.EsisteLicenza(Moduli.DVR_Standard, dbCon) Then
                 Dim lic As Licenza = Licenza.DettaglioLicenza(Moduli.DVR_Standard, dbCon)
-                If Moduli.ValidaLicenza(Moduli.DVR_Standard, lic.Chiave, PenDrive.GetPenDriveID()) Then
+                If Moduli.ValidaLicenza(Moduli.DVR_Standard, lic.Licenza, PenDrive.GetPenDriveID()) Then
                     moduloAttivo = True
                 End If
             End If
@@ -268,7 +268,7 @@ Partial Public Class ValutazioneRischiForm
             Dim moduloAttivo As Boolean = False
             If Licenza.EsisteLicenza(Moduli.DVR_Standard, dbCon) Then
                 Dim lic As Licenza = Licenza.DettaglioLicenza(Moduli.DVR_Standard, dbCon)
-                If Moduli.ValidaLicenza(Moduli.DVR_Standard, lic.Chiave, PenDrive.GetPenDriveID()) Then
+                If Moduli.ValidaLicenza(Moduli.DVR_Standard, lic.Licenza, PenDrive.GetPenDriveID()) Then
                     moduloAttivo = True
                 End If
             End If
@@ -321,7 +321,7 @@ Partial Public Class ValutazioneRischiForm
             Dim moduloAttivo As Boolean = False
             If Licenza.EsisteLicenza(Moduli.DVR_Standard, dbCon) Then
                 Dim lic As Licenza = Licenza.DettaglioLicenza(Moduli.DVR_Standard, dbCon)
-                If Moduli.ValidaLicenza(Moduli.DVR_Standard, lic.Chiave, PenDrive.GetPenDriveID()) Then
+                If Moduli.ValidaLicenza(Moduli.DVR_Standard, lic.Licenza, PenDrive.GetPenDriveID()) Then
                     moduloAttivo = True
                 End If
             End If
