@@ -48,6 +48,7 @@ Namespace Global.System.Data.OleDb
             Return p
         End Function
 
+        ' The value set afterwards decides the stored form (a Date goes in as a date).
         Public Function Add(ByVal parameterName As String, ByVal oleDbType As OleDbType) As OleDbParameter
             Return Me.AddWithValue(parameterName, Nothing)
         End Function

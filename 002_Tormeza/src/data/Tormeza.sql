@@ -1,18 +1,19 @@
 -- Database di Tormeza (SQLite, letto tramite il sostituto di OleDb in stubs/OleDb).
 -- Tipi: INTEGER = intero lungo, TEXT = testo, BOOLEAN = Sì/No (1/0), DATETIME = data/ora
 -- ('yyyy-MM-dd HH:mm:ss'). L'ordine delle colonne conta: il codice legge per posizione.
--- Nessuna chiave esterna: il codice usa -1 e 0 come valori segnaposto.
+-- Nessuna chiave esterna: il codice usa -1 e 0 come valori segnaposto. Le tabelle con chiave di testo
+-- o doppia sono WITHOUT ROWID, così SELECT * le restituisce in ordine di chiave come Jet.
 
 CREATE TABLE Opzioni (OpzCod INTEGER PRIMARY KEY, OpzRicAut BOOLEAN, OpzDVRStampaNoPres BOOLEAN,
     OpzAcqPwdDoc TEXT, OpzHideScannerGUI BOOLEAN, OzpAcquireColor BOOLEAN);
 CREATE TABLE Acquirente (AcqCod INTEGER PRIMARY KEY, AcqDescr TEXT, AcqPIva TEXT, AcqCF TEXT, AcqTel1 TEXT,
     AcqTel2 TEXT, AcqFax TEXT, AcqMail TEXT);
 CREATE TABLE Licenze (LicModCod INTEGER PRIMARY KEY, LicModLic TEXT);
-CREATE TABLE Regioni (RegiCod TEXT PRIMARY KEY, RegiDes TEXT);
+CREATE TABLE Regioni (RegiCod TEXT PRIMARY KEY, RegiDes TEXT) WITHOUT ROWID;
 CREATE TABLE Comuni (ComuCod TEXT PRIMARY KEY, ComuDes TEXT, ComuProv TEXT, ComuPreTel TEXT, ComuCap TEXT,
-    ComuReg TEXT);
+    ComuReg TEXT) WITHOUT ROWID;
 CREATE TABLE Nazioni (NazCod INTEGER PRIMARY KEY, NazDescr TEXT);
-CREATE TABLE Codici_Ateco2007 (AtecoCod TEXT PRIMARY KEY, AtecoDes TEXT, AtecoLiv TEXT);
+CREATE TABLE Codici_Ateco2007 (AtecoCod TEXT PRIMARY KEY, AtecoDes TEXT, AtecoLiv TEXT) WITHOUT ROWID;
 CREATE TABLE Tipologia_Contrattuale (TicoCod INTEGER PRIMARY KEY, TicoDes TEXT, TicoFile TEXT);
 CREATE TABLE Allegati (AllCod INTEGER PRIMARY KEY, AllModCod INTEGER, AllNum INTEGER, AllDescr TEXT,
     AllFile TEXT, AllTipoCon BOOLEAN, AllLavoPart BOOLEAN, AllPres BOOLEAN);
@@ -35,7 +36,7 @@ CREATE TABLE DPI (DPIId INTEGER PRIMARY KEY, DPIGruDPIId INTEGER, DPINome TEXT, 
 CREATE TABLE DPI_Rischi (DPIRIId INTEGER PRIMARY KEY, DPIRisId INTEGER, DPIDescr TEXT, DPIDPIId INTEGER);
 CREATE TABLE Gruppi_Attrezzature (GruAttrCod INTEGER PRIMARY KEY, GruAttrDes TEXT);
 CREATE TABLE SottoGruppi_Attrezzature (SgruAttrCodGru INTEGER, SgruAttrCod INTEGER, SgruAttrDes TEXT,
-    PRIMARY KEY (SgruAttrCodGru, SgruAttrCod));
+    PRIMARY KEY (SgruAttrCodGru, SgruAttrCod)) WITHOUT ROWID;
 CREATE TABLE Gruppi_DB_Attrezzature (GruAttrId INTEGER PRIMARY KEY, GruAttrDescr TEXT);
 CREATE TABLE Attrezzi (AtrrId INTEGER PRIMARY KEY, AtrrGruAtrrId INTEGER, AtrrTipo INTEGER, AtrrNome TEXT,
     AtrrDescr TEXT, AtrrMisPrev TEXT, AtrrGruAttrCod INTEGER, AtrrSgruAttrCodGru INTEGER);
@@ -117,9 +118,9 @@ CREATE TABLE Rischi_Fasi (RisFaId INTEGER PRIMARY KEY, RisFaAzieCod INTEGER, Ris
 CREATE TABLE DPI_Fasi (DPIFaId INTEGER PRIMARY KEY, DPIFaAzieCod INTEGER, DPIFaFaId INTEGER,
     DPIFaFamId INTEGER, DPIFaPerId INTEGER, DPIFaRisId INTEGER, DPIFaPerFaId INTEGER, DPIFaRisFaId INTEGER,
     DPIFaDPIRIId INTEGER, DPIFaDPIId INTEGER, DPIFaDescr TEXT);
-CREATE TABLE Documenti_Gruppi (GruCod TEXT PRIMARY KEY, GruDes TEXT);
+CREATE TABLE Documenti_Gruppi (GruCod TEXT PRIMARY KEY, GruDes TEXT) WITHOUT ROWID;
 CREATE TABLE Documenti_Sottogruppi (SgruGruCod TEXT, SgruCod TEXT, SgruDes TEXT,
-    PRIMARY KEY (SgruGruCod, SgruCod));
+    PRIMARY KEY (SgruGruCod, SgruCod)) WITHOUT ROWID;
 CREATE TABLE Documenti (DocuId INTEGER PRIMARY KEY, DocuCod TEXT, DocuDes TEXT, DocuSwPassword BOOLEAN,
     DocuSwDataScad BOOLEAN, DocuSwRiconsegna BOOLEAN, DocuNote TEXT, DocuGruCod TEXT, DocuSGruCod TEXT,
     DocuDupl BOOLEAN, DocuRichNote BOOLEAN, DocuUbicaz BOOLEAN, DocuDocuEnt TEXT, DocuSwDocuPriv BOOLEAN);
