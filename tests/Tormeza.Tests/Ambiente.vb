@@ -78,6 +78,13 @@ Public Module Ambiente
         Return f
     End Function
 
+    ' Un clic sullo strumento della barra multifunzione, come lo fa il programma: ToolClick di MainForm
+    Public Sub Clicca(ByVal f As MainForm, ByVal chiave As String)
+        Dim menu As Object = Campo(f, "MainMenù")
+        Chiama(menu, "OnToolClick", menu.Tools(chiave))
+        Application.DoEvents()
+    End Sub
+
     Public Function Campo(ByVal obj As Object, ByVal nome As String) As Object
         Dim t As Type = obj.GetType()
         Do While t IsNot Nothing

@@ -16,6 +16,12 @@ Public Class DatabaseTests
             Assert.False(Protezione.Attiva)
             Assert.Contains(Moduli.DVR_Standard, Moduli.ModuliAttivi)
             Assert.True(Directory.Exists(Path.Combine(Path.GetTempPath(), "Tormeza")))
+            ' Chiudi: la società temporanea -1 viene tolta
+            Dim con As Object = Ambiente.Campo(f, "dbCon")
+            Ambiente.Comando(con, "INSERT INTO Lavoratori (LavoId, LavoAzieCod, LavoNome) VALUES (1, -1, 'Provvisorio')").ExecuteNonQuery()
+            Ambiente.Clicca(f, "Chiudi")
+            Assert.False(f.Visible)
+            Assert.Equal(0, Ambiente.Scalare(con, "SELECT COUNT(*) AS v FROM Lavoratori WHERE LavoAzieCod = -1"))
         Finally
             f.Close()
         End Try
