@@ -15,7 +15,8 @@ Public Class DataGridViewColored
 
         Dim y As New DataGridViewCellStyle
         y.BackColor = Color.LightBlue
-        Me.AlternatingRowsDefaultCellStyle = y
+        ' A new style object asks for another paint: replacing an equal one would never end.
+        If Not y.Equals(Me.AlternatingRowsDefaultCellStyle) Then Me.AlternatingRowsDefaultCellStyle = y
         Me.BackgroundColor = SystemColors.Control
 
         Me.AllowUserToAddRows = False
