@@ -149,7 +149,7 @@ Public Class OrganismiPariteticiRicercaForm
             codOrgPar = CInt(codStr)
             ' The caller reads CodiceOrganismoPariteticoSelezionato after this; it stays -1 if no
             ' row was chosen.
-            Me.Dispose()
+            Me.Close()
         End If
 
     End Sub

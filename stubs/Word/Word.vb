@@ -3,6 +3,7 @@
 ' consecutive lines that begin with "|", one line per row, cells between "|" (in a cell "\|" is a
 ' "|", "\n" a line break and "\\" a backslash). The file has no separate header: the header view
 ' and the Selection search the same text. Save writes the text back, Close and Quit discard it.
+' ExportAsFixedFormat writes the text as a PDF through iTextSharp, one paragraph a line.
 Imports System.IO
 Imports System.Text
 
@@ -20,6 +21,10 @@ Namespace Microsoft.Office.Interop.Word
         wdSeekPrimaryFooter = 4
         wdSeekCurrentPageHeader = 9
         wdSeekCurrentPageFooter = 10
+    End Enum
+
+    Public Enum WdExportFormat
+        wdExportFormatPDF = 17
     End Enum
 
     ''' <summary>The host program: its open documents.</summary>
@@ -123,6 +128,20 @@ Namespace Microsoft.Office.Interop.Word
             Me.documenti.Aperti.Remove(Me)
         End Sub
 
+        ''' <summary>Writes the text as a PDF at OutputFileName, a paragraph a line (only PDF is served).</summary>
+        Public Sub ExportAsFixedFormat(ByVal OutputFileName As String, ByVal ExportFormat As WdExportFormat)
+            If ExportFormat <> WdExportFormat.wdExportFormatPDF Then Throw New NotSupportedException("ExportFormat")
+            Using fs As New FileStream(OutputFileName, FileMode.Create)
+                Dim pdf As New iTextSharp.text.Document(iTextSharp.text.PageSize.A4)
+                iTextSharp.text.pdf.PdfWriter.GetInstance(pdf, fs)
+                pdf.Open()
+                For Each riga As String In Me.Righe()
+                    pdf.Add(New iTextSharp.text.Paragraph(If(riga.Length = 0, " ", riga)))
+                Next
+                pdf.Close()
+            End Using
+        End Sub
+
         ''' <summary>Start and end line of every table, in order.</summary>
         Friend Function BlocchiTabelle() As List(Of Integer())
             Dim righe As String() = Me.Righe()
@@ -177,6 +196,11 @@ Namespace Microsoft.Office.Interop.Word
                 Return New Find(Me)
             End Get
         End Property
+
+        ''' <summary>Appends Text at the end of the range (of the Content: of the document).</summary>
+        Public Sub InsertAfter(ByVal Text As String)
+            Me.Text = Me.leggi() & Text
+        End Sub
 
     End Class
 
