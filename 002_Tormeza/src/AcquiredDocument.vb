@@ -87,7 +87,7 @@ Public Class AcquiredDocument
             Dim lstSeparator As String() = New String(0) {}
             lstSeparator(0) = realSource
             Dim lstPath As String() = docPath.Split(lstSeparator, StringSplitOptions.None)
-            Return My.Settings.DataPath & "\" & realSource & lstPath(1)
+            Return My.Settings.DataPath & IO.Path.DirectorySeparatorChar & realSource & lstPath(1)
         Else
             Return ""
         End If

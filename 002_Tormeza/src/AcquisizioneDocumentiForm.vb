@@ -254,10 +254,10 @@ Public Class AcquisizioneDocumentiForm
                     Dim count As Integer = 1
                     Do
                         'creazione directory e file temporaneo
-                        Dim dirPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "InfoCamp")
+                        Dim dirPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "Tormeza")
                         ' GetTempFileName creates an empty file in the temp folder. Only its name
-                        ' is reused, to get a unique name in the InfoCamp subfolder, which must
-                        ' already exist.
+                        ' is reused, to get a unique name in the Tormeza subfolder that the program
+                        ' creates at start.
                         Dim tmp As String = IO.Path.GetTempFileName()
                         Dim imgPath As String = IO.Path.Combine(dirPath, IO.Path.GetFileName(tmp))
                         ' A nonzero result ends the loop. Pages already acquired stay in imgPaths
@@ -364,7 +364,7 @@ Public Class AcquisizioneDocumentiForm
 
         ' Recupera il dettaglio del documento per determinare 
         ' se richiedere la scadenza e/o le note
-        Dim documento As Documento = Documento.DettaglioDocumento(documentiDescrId(cmbDocumenti.SelectedItem), dbCon)
+        Dim documento As Documento = Tormeza.Documento.DettaglioDocumento(documentiDescrId(cmbDocumenti.SelectedItem), dbCon)
 
         ' delete stays False for a new attachment, including when the user replaces the old one.
         ' It becomes True only when the user keeps the existing attachment and adds pages to it.
@@ -470,8 +470,9 @@ Public Class AcquisizioneDocumentiForm
             End If
             ' The trailing backslash is needed because later names are built as outputFolder &
             ' desc2 with no separator. For example, dataPath "D:\Dati", description "Cliente" and
-            ' code 42 give "D:\Dati\Cliente\42\".
-            outputFolder &= "\" & desc & "\" & mov.CodiceAnagrafica & "\"
+            ' code 42 give "D:\Dati\Cliente\42\". The separators become the system's own, since the
+            ' page images and the PDF are written by libraries that take the path as it is.
+            outputFolder = (outputFolder & "\" & desc & "\" & mov.CodiceAnagrafica & "\").Replace("\"c, IO.Path.DirectorySeparatorChar)
             If Not System.IO.Directory.Exists(outputFolder) Then
                 System.IO.Directory.CreateDirectory(outputFolder)
             End If

@@ -143,7 +143,7 @@ Public Class AtecoRicercaForm
             ' Read later through CodiceAtecoSelezionato. It stays "" if the window closes without
             ' a double-click.
             codAte = CStr(row.Cells("AtecoCod").Value)
-            Me.Dispose()
+            Me.Close()
         End If
     End Sub
 

@@ -465,9 +465,9 @@ Public Class AttrezziForm
 
     ' Chiude il form
     Private Sub SostanzeForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        ' A count of 1 is treated as this form being the last open child, so the main menu is
-        ' restored.
-        If MdiParent.MdiChildren.Length = 1 Then
+        ' No other child is listed (Mono drops the closing form before FormClosed, .NET after), so
+        ' this was the last open child and the main menu is restored.
+        If Array.TrueForAll(MdiParent.MdiChildren, Function(c) c Is Me) Then
             CType(MdiParent, MainForm).MinimizeMenù(False)
         End If
     End Sub

@@ -207,7 +207,7 @@ Public Class AziendeRicercaForm
 
             ' The caller reads CodiceAziendaSelezionata after the form closes. It stays -1 if the
             ' form closes without a double-click.
-            Me.Dispose()
+            Me.Close()
 
         End If
     End Sub

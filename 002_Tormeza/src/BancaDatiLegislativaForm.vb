@@ -119,8 +119,8 @@ Public Class BancaDatiLegislativaForm
 #End Region
 
     Private Sub BancaDatiLegislativaForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
-        ' A result of 1 means this form is the only MDI child still listed.
-        If MdiParent.MdiChildren.Length = 1 Then
+        ' True when no other MDI child is listed (this one may or may not still be).
+        If Array.TrueForAll(MdiParent.MdiChildren, Function(c) c Is Me) Then
             CType(MdiParent, MainForm).MinimizeMenù(False)
         End If
     End Sub

@@ -262,9 +262,9 @@ Public Class BancaDatiLegislativaRicercaForm
             Dim cod As Integer = row.Cells(0).Value
             ' memorizza il valore 
             codLeg = cod
-            ' codLeg is set before Dispose; the caller reads CodiceLegislazioneSelezionata after
+            ' codLeg is set before Close; the caller reads CodiceLegislazioneSelezionata after
             ' the form is closed.
-            Me.Dispose()
+            Me.Close()
         End If
     End Sub
 

@@ -129,9 +129,9 @@ Public Class ComuniForm
 
 
     Private Sub ComuniForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
-        ' This form still counts among the children here, so a length of 1 means no other child
-        ' remains open.
-        If Me.MdiParent.MdiChildren.Length = 1 Then
+        ' This form may still count among the children here (not under Mono): the menu comes back
+        ' when no other child remains open.
+        If Array.TrueForAll(Me.MdiParent.MdiChildren, Function(c) c Is Me) Then
             CType(Me.MdiParent, MainForm).MinimizeMenù(False)
         End If
     End Sub

@@ -235,10 +235,10 @@ Public Class ComuniRicercaForm
             strCodComune = CStr(dgvRow.Cells(0).Value)
 
             ' Stays empty when the form is closed without a choice, and can still be read after
-            ' Dispose.
+            ' Close.
             codComune = strCodComune
 
-            Me.Dispose()
+            Me.Close()
         End If
     End Sub
 

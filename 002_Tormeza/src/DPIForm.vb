@@ -112,8 +112,8 @@ Public Class DPIForm
 #Region "Form events"
 
     Private Sub SostanzeForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
-        ' The menu is restored only when the parent has exactly one MDI child left.
-        If MdiParent.MdiChildren.Length = 1 Then
+        ' The menu is restored only when the parent has no other MDI child left.
+        If Array.TrueForAll(MdiParent.MdiChildren, Function(c) c Is Me) Then
             CType(MdiParent, MainForm).MinimizeMenù(False)
         End If
     End Sub

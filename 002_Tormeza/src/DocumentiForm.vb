@@ -190,8 +190,8 @@ Public Class DocumentiForm
 
     Private Sub DocumentiForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         If Not Me.MdiParent Is Nothing Then
-            ' A count of 1 is taken to mean this is the last child window open.
-            If Me.MdiParent.MdiChildren.Length = 1 Then
+            ' No other child listed means this is the last child window open.
+            If Array.TrueForAll(Me.MdiParent.MdiChildren, Function(c) c Is Me) Then
                 CType(Me.MdiParent, MainForm).MinimizeMenù(False)
             End If
         End If

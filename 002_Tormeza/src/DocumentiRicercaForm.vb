@@ -138,9 +138,9 @@ Public Class DocumentiRicercaForm
                 ' Cells(0) is the hidden DocuId column.
                 Dim Id As Integer = CType(.Cells(0).Value, Integer)
                 idDoc = Id
-                ' The form is disposed right after idDoc is set, so the caller reads
+                ' The form is closed right after idDoc is set, so the caller reads
                 ' IdentificativoDocumentoSelezionato after the dialog is gone.
-                Me.Dispose()
+                Me.Close()
             End With
         End If
 

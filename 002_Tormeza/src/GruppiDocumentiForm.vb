@@ -95,7 +95,7 @@ Public Class GruppiDocumentiForm
     Private Sub GruppiDocumentiForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         If Me.MdiParent IsNot Nothing Then
             ' The parent menu call runs only when this form is the last open MDI child.
-            If Me.MdiParent.MdiChildren.Length = 1 Then
+            If Array.TrueForAll(Me.MdiParent.MdiChildren, Function(c) c Is Me) Then
                 CType(Me.MdiParent, Tormeza.MainForm).MinimizeMenù(False)
             End If
         End If

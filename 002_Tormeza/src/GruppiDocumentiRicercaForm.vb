@@ -217,9 +217,9 @@ Public Class GruppiDocumentiRicercaForm
             ' Column 0 is GruCod because of the column order in the SELECT.
             cellVal = row.Cells(0).Value
             codGru = cellVal
-            ' codGru is set before disposing, so the caller can still read it after the window
+            ' codGru is set before closing, so the caller can still read it after the window
             ' closes.
-            Me.Dispose()
+            Me.Close()
         End If
     End Sub
 

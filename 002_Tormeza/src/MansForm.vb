@@ -110,8 +110,8 @@ Public Class MansForm
     'Gestisco la chiusura della Form
     Private Sub MansForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         'Mi accerto di ripristinare le funzionalità del menù se è stata chiusa l'ultima form
-        If Me.MdiParent.MdiChildren.Length = 1 Then
-            ' A count of 1 is taken to mean this form is the only MDI child left.
+        If Array.TrueForAll(Me.MdiParent.MdiChildren, Function(c) c Is Me) Then
+            ' No other MDI child is left (this form may still be listed).
             CType(Me.MdiParent, MainForm).MinimizeMenù(False)
         End If
     End Sub
@@ -358,7 +358,7 @@ Public Class MansForm
                     If Not TreeViewMansioni.SelectedNode Is Nothing Then
                         TreeViewMansioni.SelectedNode.BackColor = TreeViewMansioni.BackColor
                     End If
-                    TreeViewMansioni.SelectedNode = TreeViewMansioni.Nodes(0).Nodes(codGruppo.ToString).Nodes(CStr(codGruppo) & "." & mansione.CodiceSottoGruppo).Nodes(CStr(codGruppo) & "." & mansione.CodiceSottoGruppo & "." & codMans)
+                    TreeViewMansioni.SelectedNode = TreeViewMansioni.Nodes(0).Nodes(codGruppo.ToString).Nodes(CStr(codGruppo) & "." & mansione.CodiceSottoGruppo).Nodes(CStr(codGruppo) & "." & mansione.CodiceSottoGruppo & "." & mansione.Codice)
                     'Coloro lo sfondo della Label
                     TreeViewMansioni.SelectedNode.BackColor = Color.LightBlue
                     Me.codMans = mansione.Codice

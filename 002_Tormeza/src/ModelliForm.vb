@@ -185,9 +185,9 @@ Public Class ModelliForm
     End Sub
 
     Private Sub BancaDatiLegislativaForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        ' The closing form is still counted among the children, so 1 means this is the last one
-        ' open.
-        If Me.MdiParent.MdiChildren.Length = 1 Then
+        ' The closing form may still be counted among the children (not under Mono), so no other
+        ' child means this is the last one open.
+        If Array.TrueForAll(Me.MdiParent.MdiChildren, Function(c) c Is Me) Then
             Dim mdi As MainForm = Me.MdiParent
             mdi.MinimizeMenù(False)
         End If

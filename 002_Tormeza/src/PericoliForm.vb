@@ -324,7 +324,7 @@ Public Class PericoliForm
 
     Private Sub PericoliForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         ' Ultimo figlio aperto: ripristina il menu
-        If MdiParent.MdiChildren.Length = 1 Then
+        If Array.TrueForAll(MdiParent.MdiChildren, Function(c) c Is Me) Then
             CType(MdiParent, MainForm).MinimizeMenù(False)
         End If
     End Sub

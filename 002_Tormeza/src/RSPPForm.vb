@@ -98,6 +98,7 @@ Public Class RSPPForm
             .DataInizioRASPP = txtDataDesignazione.Value
             .DataFineRASPP = txtDataFineIncarico.Value
             .RSPPEsterno = chkEsterno.Checked
+            .RSPP = True
         End With
 
         ' An empty date field reads as Nothing, i.e. Date.MinValue. The certificate is built only

@@ -143,11 +143,11 @@ Public Class RischiRicercaForm
         ' RowIndex is -1 on the column header, so double-clicking a header selects nothing.
         If e.RowIndex >= 0 Then
             Dim row As DataGridViewRow = dgvRischi.Rows(e.RowIndex)
-            ' The code and description are stored before Dispose so the public properties can
+            ' The code and description are stored before Close so the public properties can
             ' still return them afterwards.
             codRis = CInt(row.Cells("RisId").Value)
             descrRis = CStr(row.Cells("RisDescr").Value)
-            Me.Dispose()
+            Me.Close()
         End If
     End Sub
 

@@ -207,6 +207,8 @@ Public Class SostanzeAttrezziMansioniRicercaForm
     End Sub
 
     Private Sub Cerca()
+        ' Under Mono, Expand in CreateTree creates the tree's handle and raises AfterSelect before the table is read
+        If dataTable Is Nothing Then Exit Sub
         'cosa cercare
         Dim valore As String = ""
         If tipoCampo.Equals("testo") Then
@@ -378,9 +380,9 @@ Public Class SostanzeAttrezziMansioniRicercaForm
                     codGru = CInt(riga.Cells("SoGruGruMansCod").Value)
                     codSottoGru = CInt(riga.Cells("MansSoGruMansCod").Value)
             End Select
-            ' The codes stay readable after Dispose, since the properties only return the stored
+            ' The codes stay readable after Close, since the properties only return the stored
             ' fields.
-            Me.Dispose()
+            Me.Close()
         End If
     End Sub
 

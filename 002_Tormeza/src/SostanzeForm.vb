@@ -463,8 +463,8 @@ Public Class SostanzeForm
 #Region " Form "
 
     Private Sub SostanzeForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
-        ' A count of 1 is treated as this form being the only MDI child still open.
-        If MdiParent.MdiChildren.Length = 1 Then
+        ' No other child listed means this form was the only MDI child still open.
+        If Array.TrueForAll(MdiParent.MdiChildren, Function(c) c Is Me) Then
             CType(MdiParent, MainForm).MinimizeMenù(False)
         End If
     End Sub

@@ -173,7 +173,7 @@ Public Class SottoGruppiDocumentiForm
     ''' Quando la finestra viene chiusa e' l'ultima visibile, indica al parent di smaximizzare la finestra
     ''' </summary>
     Private Sub SottoGruppiDocumentiForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        If (MdiParent IsNot Nothing AndAlso MdiParent.MdiChildren.Length = 1) Then
+        If (MdiParent IsNot Nothing AndAlso Array.TrueForAll(MdiParent.MdiChildren, Function(c) c Is Me)) Then
             DirectCast(MdiParent, MainForm).MinimizeMenù(False)
         End If
     End Sub

@@ -167,7 +167,7 @@ Public Class SottoGruppiDocumentiRicercaForm
             codSottoGru = codiceSottoGruppo
             Dim codiceGruppo As String = CStr(row.Cells(2).Value)
             codGru = codiceGruppo
-            Dispose()
+            Close()
         End If
 
     End Sub

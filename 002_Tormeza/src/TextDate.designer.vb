@@ -40,6 +40,7 @@ Partial Class TextDate
         Me.txtData.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.txtData.Location = New System.Drawing.Point(0, 0)
+        Me.txtData.CausesValidation = False
         Me.txtData.MaxLength = 8
         Me.txtData.Name = "txtData"
         Me.txtData.Size = New System.Drawing.Size(73, 20)

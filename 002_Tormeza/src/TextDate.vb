@@ -35,6 +35,9 @@ Public Class TextDate : Inherits UserControl
         Dim lTesto As String = txtData.Text
         ' Slashes are stripped on entry so the 8-character limit fits the digits.
         txtData.Text = lTesto.Replace("/", "") : whenEnter = True : Me.Text = lTesto : whenEnter = False
+        ' Only typed text is checked: a form closing under Mono validates every child, and the
+        ' digits-only box would wipe a date shown with its slashes.
+        txtData.CausesValidation = True
         If enable Then Me.txtData.BackColor = Color.LightBlue
     End Sub
 
@@ -45,6 +48,7 @@ Public Class TextDate : Inherits UserControl
     Private Sub dtpData_ValueChanged(sender As Object, e As System.EventArgs) Handles dtpData.ValueChanged
         ' MaxLength limits only typing, so the picker's short-date text with slashes still fits.
         txtData.Text = dtpData.Value.ToShortDateString()
+        txtData.CausesValidation = False
     End Sub
 
     Private Sub txtData_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles txtData.Validating
@@ -74,6 +78,7 @@ Public Class TextDate : Inherits UserControl
                 End Try
             End If
         End If
+        txtData.CausesValidation = e.Cancel
     End Sub
 
     ''' <summary>

@@ -743,6 +743,7 @@ Partial Public Class ValutazioneRischiForm
     Private Sub TreeViewFamiglie_Validating(sender As System.Object, e As System.ComponentModel.CancelEventArgs) Handles TreeViewFamiglie.Validating
         ' Runs when the tree loses focus; the light blue background keeps the chosen family
         ' visible, and AfterSelect resets it when the selection moves.
+        If TreeViewFamiglie.SelectedNode Is Nothing Then Exit Sub
         TreeViewFamiglie.SelectedNode.BackColor = Color.LightBlue
         Me.previousSeletedNode = TreeViewFamiglie.SelectedNode
     End Sub

@@ -305,7 +305,8 @@ Partial Public Class ValutazioneRischiForm
             Dim azPath As String = EntityDescription.GetDirectory(My.Settings.DataPath, "A", codAz)
             planFile = Path.Combine(azPath, planFile)
             If File.Exists(planFile) Then
-                PictureBoxPlanimetria.Load(planFile)
+                ' Read through the file functions, which resolve the path as the copy did.
+                PictureBoxPlanimetria.Image = Image.FromStream(New MemoryStream(File.ReadAllBytes(planFile)))
                 ButtonPlanimetriaDel.Enabled = True
             Else
                 PictureBoxPlanimetria.Image = My.Resources.no_plan_disp

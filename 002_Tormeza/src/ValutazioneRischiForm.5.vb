@@ -35,12 +35,16 @@ Partial Public Class ValutazioneRischiForm
             CType(dgvPericoli.Rows(riga).Cells("ColumnValuta"), DataGridViewImageCell).Value = My.Resources.aggiungi
 
             dgvPericoli.Rows(riga).Cells("ColumnElimina") = New DataGridViewTextBoxCell
+            ' Mono's DataGridView inserts the new cell instead of replacing it: the old one, pushed
+            ' one place on, is taken out (the row then has one cell per column again).
+            If dgvPericoli.Rows(riga).Cells.Count > dgvPericoli.ColumnCount Then dgvPericoli.Rows(riga).Cells.RemoveAt(dgvPericoli.Columns("ColumnElimina").Index + 1)
             'Il campo eliminazione non è abbilitato, per cui lo copio qui:
             Try
                 ' Replacing the check box with a text cell marks this row as a family header.
                 ' SelezionaRighe only applies the selection filter to rows whose PerFaPres cell is
                 ' still a DataGridViewCheckBoxCell, so headers are never hidden by that filter.
                 dgvPericoli.Rows(riga).Cells("PerFaPres") = New DataGridViewTextBoxCell
+                If dgvPericoli.Rows(riga).Cells.Count > dgvPericoli.ColumnCount Then dgvPericoli.Rows(riga).Cells.RemoveAt(dgvPericoli.Columns("PerFaPres").Index + 1)
             Catch ex As Exception
 
             End Try
@@ -163,9 +167,8 @@ Partial Public Class ValutazioneRischiForm
     End Sub
 
     Private Sub ValutazioneRischiForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        ' A count of 1 is taken to mean this form is the only MDI child left, so the main menu is
-        ' restored.
-        If MdiParent.MdiChildren.Length = 1 Then
+        ' The main menu is restored when no other MDI child is left (this form may still be listed).
+        If Array.TrueForAll(MdiParent.MdiChildren, Function(c) c Is Me) Then
             CType(MdiParent, MainForm).MinimizeMenù(False)
         End If
     End Sub

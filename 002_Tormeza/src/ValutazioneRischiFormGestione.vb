@@ -223,7 +223,7 @@ Partial Public Class ValutazioneRischiForm
                 End If
                 ' Overwrites an existing plan with the same extension.
                 System.IO.File.Copy(filepath, fileName, True)
-                PictureBoxPlanimetria.Load(fileName)
+                PictureBoxPlanimetria.Image = Image.FromStream(New System.IO.MemoryStream(System.IO.File.ReadAllBytes(fileName)))
                 ' Only the file name is stored; the folder is rebuilt from codAz when the file is
                 ' needed.
                 txtPlanFile.Text = System.IO.Path.GetFileName(fileName)

@@ -12,6 +12,8 @@ Public Module Ambiente
     Public ReadOnly Messaggi As New List(Of String)
     ''' <summary>Risposta data al prossimo messaggio (poi si torna a OK)</summary>
     Public Risposte As New Queue(Of DialogResult)
+    ''' <summary>Percorsi dati ai prossimi dialoghi di file o cartelle (Annulla se la coda è vuota)</summary>
+    Public Percorsi As New Queue(Of String)
     Private WithEvents Timer As New Timer With {.Interval = 50}
 
     Sub New()
@@ -118,13 +120,28 @@ Public Module Ambiente
     End Function
 
     ' Chiude i messaggi (MsgBox / MessageBox) che il codice apre mentre il test lo guida, ne
-    ' conserva il testo e risponde con la prossima risposta in coda (OK se la coda è vuota).
+    ' conserva il testo e risponde con la prossima risposta in coda (OK se la coda è vuota); ai
+    ' dialoghi di file e cartelle dà il prossimo percorso in coda, o li annulla.
     Private Sub Timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Timer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
+            If Not f.Visible Then Continue For
+            If f.GetType().Name = "MessageBoxForm" Then
                 Dim testo As Object = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(f)
                 Messaggi.Add(CStr(testo))
                 f.DialogResult = If(Risposte.Count > 0, Risposte.Dequeue(), DialogResult.OK)
+            ElseIf f.GetType().Name = "DialogForm" Then
+                Dim dialogo As Object = f.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
+                If Percorsi.Count = 0 Then
+                    f.DialogResult = DialogResult.Cancel
+                ElseIf TypeOf dialogo Is FileDialog Then
+                    Dim campi As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+                    ' ComboBox qui sarebbe quello del programma (Tormeza.ComboBox)
+                    CType(GetType(FileDialog).GetField("fileNameComboBox", campi).GetValue(dialogo), System.Windows.Forms.ComboBox).Text = Percorsi.Dequeue()
+                    CType(GetType(FileDialog).GetField("openSaveButton", campi).GetValue(dialogo), Button).PerformClick()
+                Else
+                    CType(dialogo, FolderBrowserDialog).SelectedPath = Percorsi.Dequeue()
+                    f.DialogResult = DialogResult.OK
+                End If
             End If
         Next
     End Sub
