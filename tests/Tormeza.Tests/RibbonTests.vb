@@ -632,4 +632,33 @@ Public Class RibbonTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Database_BackupPercorsoECartellaDocumenti()
+        Dim db As String = Ambiente.NuovoDatabase()
+        Dim f As MainForm = Ambiente.AvviaMainForm(db)
+        Try
+            ' Backup: il database in uso copiato nel file scelto
+            Dim copia As String = Path.Combine(Ambiente.Cartella, Guid.NewGuid().ToString("N") & ".mdb")
+            Ambiente.Percorsi.Enqueue(copia)
+            Ambiente.Clicca(f, "Backup Database")
+            Assert.Equal({"Backup creato correttamente!"}, Ambiente.Messaggi)
+            Assert.Equal(File.ReadAllBytes(db), File.ReadAllBytes(copia))
+
+            ' Percorso Database: la copia diventa il database in uso
+            Ambiente.Comando(Ambiente.Connessione(copia), "INSERT INTO Comuni (ComuCod, ComuDes) VALUES ('X999', 'Solo nella copia')").ExecuteNonQuery()
+            Ambiente.Percorsi.Enqueue(copia)
+            Ambiente.Clicca(f, "Percorso Database")
+            Assert.Equal("Database: " & copia, CType(Ambiente.Campo(f, "ToolStripStatusLabelDB"), ToolStripStatusLabel).Text)
+            Assert.Equal("Solo nella copia", Ambiente.Scalare(Ambiente.Campo(f, "dbCon"), "SELECT ComuDes AS v FROM Comuni WHERE ComuCod = 'X999'"))
+
+            ' Percorso Cartella: la nuova cartella dei documenti nella barra di stato
+            Dim cartella As String = Directory.CreateDirectory(Path.Combine(Ambiente.Cartella, Guid.NewGuid().ToString("N"))).FullName
+            Ambiente.Percorsi.Enqueue(cartella)
+            Ambiente.Clicca(f, "Percorso Cartella Documenti")
+            Assert.Equal("Cartella documenti acquisiti: " & cartella, CType(Ambiente.Campo(f, "ToolStripStatusLabelDoc"), ToolStripStatusLabel).Text)
+        Finally
+            Chiudi(f)
+        End Try
+    End Sub
+
 End Class
