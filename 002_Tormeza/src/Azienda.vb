@@ -505,7 +505,7 @@ Public Class Azienda
 
             End Try
             ' Eliminazione Rischi Fasi
-            query = "DELETE FROM Rischi_Fasi WHERE PerFaAzieCod = " & codAz
+            query = "DELETE FROM Rischi_Fasi WHERE RisFaAzieCod = " & codAz
             comm = New OleDbCommand(query, dbCon)
             Try
                 comm.ExecuteNonQuery()

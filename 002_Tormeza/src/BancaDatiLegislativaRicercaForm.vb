@@ -335,7 +335,7 @@ Public Class BancaDatiLegislativaRicercaForm
     End Sub
 
 
-    Private Sub dtpData_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dtpData_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpData.ValueChanged
         If ricercaAutomatica Then
             CType(sender, DateTimePicker).Cursor = Cursors.WaitCursor
             Cerca()

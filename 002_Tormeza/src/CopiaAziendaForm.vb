@@ -87,6 +87,7 @@ Public Class CopiaAziendaForm
 
                 'Copio il Rappresentante Legale
                 Dim rl As RappresentanteLegale = RappresentanteLegale.DettaglioRappresentanteLegaleAzienda(CodiceAziendaDaCopiare, dbCon)
+                If rl IsNot Nothing Then
                 With rl
                     .CodiceAzienda = CodiceNuovaAzienda
                     .EMail = .EMail.Replace("'", "''")
@@ -96,9 +97,11 @@ Public Class CopiaAziendaForm
                     .NumeroTelefono = .NumeroTelefono.Replace("'", "''")
                 End With
                 RappresentanteLegale.InserisciRappresentanteLegale(rl, dbCon)
+                End If
 
                 'Copio il Medico Competente
                 Dim m As Medico = Medico.DettaglioMedicoAzienda(CodiceAziendaDaCopiare, dbCon)
+                If m IsNot Nothing Then
                 With m
                     .CodiceAzienda = CodiceNuovaAzienda
                     .EMail = .EMail.Replace("'", "''")
@@ -108,6 +111,7 @@ Public Class CopiaAziendaForm
                     .NumeroTelefono = .NumeroTelefono.Replace("'", "''")
                 End With
                 Medico.InserisciMedico(m, dbCon)
+                End If
 
                 'Copio i lavoratori
                 Dim lavoratoreCorrente As Lavoratore

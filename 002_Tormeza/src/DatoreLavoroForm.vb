@@ -178,7 +178,7 @@ Public Class DatoreLavoroForm
             Return
         End If
 
-        Dim datore As New Lavoratore
+        Dim datore As Lavoratore = If(codLavo = -1, New Lavoratore, Lavoratore.DettaglioLavoratore(codLavo, dbConn))
 
         With datore
             .CodiceAzienda = codAz
@@ -190,6 +190,7 @@ Public Class DatoreLavoroForm
 
             ' Role flags are set only while chkSPP is checked. With it unchecked, every role is
             ' saved as False, whatever the inner boxes show.
+            .RSPP = False : .ASPP = False : .ProntoSoccorso = False : .Antincendio = False
             If chkSPP.Checked Then
                 If chkRSPP.Checked Then
                     .RSPP = True

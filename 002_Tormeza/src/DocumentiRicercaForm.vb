@@ -96,15 +96,15 @@ Public Class DocumentiRicercaForm
                 Case "Uguale a"
                     filtro &= " = '" & valoreDaRicercare & "'"
                 Case "Maggiore di"
-                    filtro &= " > " & valoreDaRicercare
+                    filtro &= " > '" & valoreDaRicercare & "'"
                 Case "Maggiore uguale di"
-                    filtro &= " >= " & valoreDaRicercare
+                    filtro &= " >= '" & valoreDaRicercare & "'"
                 Case "Minore uguale di"
-                    filtro &= " <= " & valoreDaRicercare
+                    filtro &= " <= '" & valoreDaRicercare & "'"
                 Case "Minore di"
-                    filtro &= " < " & valoreDaRicercare
+                    filtro &= " < '" & valoreDaRicercare & "'"
                 Case Else 'Diverso da
-                    filtro &= " <> " & valoreDaRicercare
+                    filtro &= " <> '" & valoreDaRicercare & "'"
             End Select
         End If
 

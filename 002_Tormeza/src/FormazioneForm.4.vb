@@ -396,7 +396,7 @@ Partial Public Class FormazioneForm
     ''' there do not update joint-body fields already filled on this form. The user has to search
     ''' again to pick up the changes.
     ''' </summary>
-    Private Sub ButtonGestisciOrgParDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonGestisciOrgParDir.Click, ButtonGestisciOrgParPrep.Click, ButtonGestisciOrgParLavA.Click, ButtonGestisciOrgParLavB.Click
+    Private Sub ButtonGestisciOrgParDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonGestisciOrgParDir.Click, ButtonGestisciOrgParPrep.Click, ButtonGestisciOrgParLavA.Click, ButtonGestisciOrgParLavM.Click, ButtonGestisciOrgParLavB.Click
         Dim form As New OrganismiPariteticiForm(opz, dbCon)
         form.Icon = Me.Icon
         form.ShowDialog()

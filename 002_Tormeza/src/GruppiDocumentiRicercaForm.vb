@@ -136,26 +136,24 @@ Public Class GruppiDocumentiRicercaForm
 
                 Case "Maggiore di"
 
-                    ' For the comparison criteria the value is inserted without quotes, so it must
-                    ' parse as a DataTable expression literal such as a number.
-                    filterField = filterField & " > " & testoCerca
+                    filterField = filterField & " > '" & testoCerca & "'"
 
                 Case "Maggiore uguale di"
 
-                    filterField = filterField & " >= " & testoCerca
+                    filterField = filterField & " >= '" & testoCerca & "'"
 
                 Case "Minore uguale di"
 
-                    filterField = filterField & " <= " & testoCerca
+                    filterField = filterField & " <= '" & testoCerca & "'"
 
                 Case "Minore di"
 
-                    filterField = filterField & " < " & testoCerca
+                    filterField = filterField & " < '" & testoCerca & "'"
 
                 ' Every unmatched criterion text ends up here as "<>".
                 Case Else ' Diverso da
 
-                    filterField = filterField & " <> " & testoCerca
+                    filterField = filterField & " <> '" & testoCerca & "'"
 
             End Select
         End If

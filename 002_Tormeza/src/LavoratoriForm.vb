@@ -210,6 +210,9 @@ Public Class LavoratoriForm
                     Case "DI"
                         txtDataDesignazione.Value = .DataInizioDirigente
                         txtDataFineIncarico.Value = .DataFineDirigente
+                    Case "PR"
+                        txtDataDesignazione.Value = .DataInizioPreposto
+                        txtDataFineIncarico.Value = .DataFinePreposto
                     Case "PS"
                         txtDataDesignazione.Value = .DataInizioProntoSoccorso
                         txtDataFineIncarico.Value = .DataFineProntoSoccorso
@@ -471,7 +474,7 @@ Public Class LavoratoriForm
         End If
 
         ' Dichiarazione varibili
-        Dim datiLavoratore As New Lavoratore
+        Dim datiLavoratore As Lavoratore = If(isNew, New Lavoratore, Lavoratore.DettaglioLavoratore(codLavo, dbCon))
         Dim cfLav As AttestatoLavoratore = Nothing
 
         With datiLavoratore
@@ -576,9 +579,7 @@ Public Class LavoratoriForm
 
                 lav = Lavoratore.DettaglioLavoratore(codLavo, dbCon)
 
-                ' The Lavoratore object starts empty, so Datore and the flags and dates of every
-                ' other role are copied from the stored record. Without this, ModificaLavoratore
-                ' would write this role's data over blank values for the others.
+                ' Datore and the flags and dates of every other role are copied from the stored record.
                 Select Case type
                     Case "AP"
                         datiLavoratore.Datore = lav.Datore
@@ -778,7 +779,7 @@ Public Class LavoratoriForm
             trovato = False
             I = 0
             While Not trovato And I < dgvLavoratori.RowCount
-                If Not dgvLavoratori.Rows(I).Cells("LavoId").Value = codLavo Then ' valore non trovato continua a leggere
+                If Not dgvLavoratori.Rows(I).Cells("LavoId").Value = codice Then ' valore non trovato continua a leggere
                     I += 1
                 Else ' Valore trovato
                     trovato = True
@@ -786,7 +787,7 @@ Public Class LavoratoriForm
             End While
 
             dgvLavoratori.Rows(I).Cells("LavoNome").Selected = True
-            codLavo = codLavo
+            codLavo = codice
             LoadLavoratore(codLavo)
 
         End If

@@ -154,11 +154,9 @@ Public Class Licenza
     ''' </summary>
     ''' <param name="dbCon">Indica l'oggetto su cui è instaurata la connessione al database</param>
     Public Shared Function RimuoviLicenze(ByRef dbCon As OleDb.OleDbConnection) As Boolean
-        ' This returns True when the user declines as well, and False only when the delete
-        ' throws.
-        RimuoviLicenze = True
         Dim risp As Integer = MsgBox("Rimuovere le licenze?" & Environment.NewLine & "ATTENZIONE: L'operazione non è reversibile", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, "Richiesta Conferma")
         If risp = vbYes Then
+            RimuoviLicenze = True
             ' There is no WHERE clause, so every module's licence is removed.
             Dim sql As String = "DELETE FROM Licenze"
             Dim com As New OleDb.OleDbCommand(sql, dbCon)

@@ -102,15 +102,15 @@ Public Class OrganismiPariteticiRicercaForm
                 Case "Uguale a"
                     rowFilter &= " = '" & ricerca & "'"
                 Case "Maggiore di"
-                    rowFilter &= " > " & ricerca
+                    rowFilter &= " > '" & ricerca & "'"
                 Case "Maggiore uguale di"
-                    rowFilter &= " >= " & ricerca
+                    rowFilter &= " >= '" & ricerca & "'"
                 Case "Minore uguale di"
-                    rowFilter &= " <= " & ricerca
+                    rowFilter &= " <= '" & ricerca & "'"
                 Case "Minore di"
-                    rowFilter &= " < " & ricerca
+                    rowFilter &= " < '" & ricerca & "'"
                 Case Else
-                    rowFilter &= " <> " & ricerca
+                    rowFilter &= " <> '" & ricerca & "'"
             End Select
 
 

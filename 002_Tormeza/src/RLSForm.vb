@@ -64,7 +64,7 @@ Public Class RLSForm
 
     Private Sub LoadAttestato(ByVal codAtt As Integer)
         If codAtt > 0 Then
-            Dim att As AttestatoLavoratore = AttestatoLavoratore.DettaglioAttestatoLavoratore(codAtt, dbConn)
+            Dim att As AttestatoLavoratore = AttestatoLavoratore.DettaglioAttestatoLavoratore(codAtt, "RS", dbConn)
             If Not att Is Nothing Then
                 With att
                     Me.txtDataEmissione.Value = .DataEmissione
@@ -87,7 +87,7 @@ Public Class RLSForm
             Return
         End If
 
-        Dim rls As New Lavoratore
+        Dim rls As Lavoratore = If(codRls = -1, New Lavoratore, Lavoratore.DettaglioLavoratore(codRls, dbConn))
         With rls
             .CodiceAzienda = codAz
             .Nominativo = txtAnag.Text

@@ -120,15 +120,15 @@ Public Class SottoGruppiDocumentiRicercaForm
                 Case "Uguale a"
                     filter = filter & " = '" & campoTextBox & "'"
                 Case "Maggiore di"
-                    filter = filter & " > " & campoTextBox
+                    filter = filter & " > '" & campoTextBox & "'"
                 Case "Maggiore uguale di"
-                    filter = filter & " >= " & campoTextBox
+                    filter = filter & " >= '" & campoTextBox & "'"
                 Case "Minore uguale di"
-                    filter = filter & " <= " & campoTextBox
+                    filter = filter & " <= '" & campoTextBox & "'"
                 Case "Minore di"
-                    filter = filter & " < " & campoTextBox
+                    filter = filter & " < '" & campoTextBox & "'"
                 Case Else
-                    filter = filter & " <> " & campoTextBox
+                    filter = filter & " <> '" & campoTextBox & "'"
 
             End Select
         End If

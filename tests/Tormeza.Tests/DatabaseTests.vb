@@ -6,6 +6,7 @@ Public Class DatabaseTests
 
     <Fact>
     Public Sub AvvioApreIlDatabaseECaricaLeOpzioni()
+        Ambiente.Messaggi.Clear()
         Dim f As MainForm = Ambiente.AvviaMainForm()
         Try
             Assert.NotNull(Ambiente.Campo(f, "dbCon"))

@@ -81,10 +81,6 @@ Public Class FormazioneTests
         Return Text.RegularExpressions.Regex.Replace(String.Join(" ", parti), "\s+", " ")
     End Function
 
-    <Runtime.InteropServices.DllImport("__Internal")>
-    Private Shared Function mono_runtime_set_main_args(ByVal argc As Integer, ByVal argv As String()) As Integer
-    End Function
-
     <Fact>
     Public Sub CorsoSalvatoERilettoConIPartecipanti()
         Ambiente.Messaggi.Clear() : Ambiente.Risposte.Clear()
@@ -194,16 +190,8 @@ Public Class FormazioneTests
                               C(Of CheckBox)(ff, "chkSelTuttiLavA").Checked = True
                               Dim corso As Tormeza.Formazione = Tormeza.Formazione.ListaFormazione(codAz, dbCon).Single()
                               Dim datore As Lavoratore = Lavoratore.ListaLavoratori("DL", codAz, dbCon)(0)
-                              ' Application.StartupPath viene dal primo argomento del processo, qui l'esecutore dei
-                              ' test: per la compilazione diventa Tormeza.exe, accanto al quale la build copia res\
-                              Dim argomenti As String() = Environment.GetCommandLineArgs()
-                              mono_runtime_set_main_args(1, {Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Tormeza.exe")})
-                              Try
-                                  Assert.True(File.Exists(Path.Combine(Application.StartupPath, "res\1\ALTO_COMUNICAZIONE.dat")), "I modelli si aprono con i percorsi del programma: serve MONO_IOMAP=all all'avvio dei test")
-                                  pdf = CType(Ambiente.Chiama(ff, "CompilaFormazione", corso, "LA", Azienda.DettaglioAzienda(codAz, dbCon), "_____________", datore), List(Of String))
-                              Finally
-                                  mono_runtime_set_main_args(argomenti.Length, argomenti)
-                              End Try
+                              Assert.True(File.Exists(Path.Combine(Application.StartupPath, "res\1\ALTO_COMUNICAZIONE.dat")), "I modelli si aprono con i percorsi del programma: serve MONO_IOMAP=all all'avvio dei test")
+                              pdf = CType(Ambiente.Chiama(ff, "CompilaFormazione", corso, "LA", Azienda.DettaglioAzienda(codAz, dbCon), "_____________", datore), List(Of String))
                           End Sub)
             Assert.Equal(6, pdf.Count)
             Assert.All(pdf, Sub(p) Assert.True(File.Exists(p) AndAlso p.EndsWith(".pdf"), p))
