@@ -55,7 +55,7 @@ Public Class BancaDatiLegislativaForm
             ' so it is moved to the last display position. Example: 7 columns give DisplayIndex 6.
             dgvLegislazione.Columns("Apri").DisplayIndex = dgvLegislazione.Columns.Count - 1
         Else
-            dgvLegislazione.Columns.Clear()
+            dgvLegislazione.DataSource = Nothing
         End If
         ' With rows present, the first entry becomes current. With none, codLeg goes back to -1.
         If dgvLegislazione.RowCount > 0 Then

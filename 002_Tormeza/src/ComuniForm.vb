@@ -283,6 +283,7 @@ Public Class ComuniForm
             Dim ris As Integer = MsgBox("Salvare le modifiche apportate al Comune?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, MsgBoxStyle), "Richiesta Conferma")
             If ris = MsgBoxResult.Yes Then
                 If Comune.ModificaComune(c, dbCon) Then
+                    dgvComuni.Enabled = True
                     ' Codice cannot change in edit mode, and the reload sorts by ComuCod. So the
                     ' edited entry is taken back by its old row index, with the flag keeping
                     ' codComune and selectedRow fixed meanwhile.

@@ -43,7 +43,9 @@ Public Class RevisioniForm
     Private Sub loadRevisioni()
 
         Dim dsRev As New DataSet
-        Dim daRev As New OleDb.OleDbDataAdapter("SELECT RevCod, RevNum, RevDescr, RevData FROM Revisioni", dbCon)
+        Dim daRev As New OleDb.OleDbDataAdapter("SELECT RevCod, RevNum, RevDescr, RevData FROM Revisioni WHERE RevAzCod = ? AND RevModCod = ?", dbCon)
+        daRev.SelectCommand.Parameters.AddWithValue("@RevAzCod", codAz)
+        daRev.SelectCommand.Parameters.AddWithValue("@RevModCod", codMod)
 
         daRev.Fill(dsRev)
         dgvRevisioni.DataSource = dsRev.Tables(0)

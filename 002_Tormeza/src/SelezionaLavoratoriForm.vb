@@ -14,6 +14,7 @@ Public Class SelezionaLavoratoriForm
     Dim dgvLavoratoriWidth As Integer
     Private insLavo As New Hashtable
     Private onlyOne As Boolean = False
+    Private confermato As Boolean
 
     Public ReadOnly Property InsiemeLavoratori As Hashtable
         Get
@@ -113,8 +114,8 @@ Public Class SelezionaLavoratoriForm
 
     Private Sub LavoratoriForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        ' Runs on every close, cancel included, so InsiemeLavoratori holds whatever was ticked
-        ' when the form shut.
+        ' On cancel the saved ticks are reloaded, so InsiemeLavoratori holds the saved selection.
+        If Not confermato Then dgvLavoratori.Rows.Clear() : LoadLavoratori()
         For Each dgvr As DataGridViewRow In dgvLavoratori.Rows
             If dgvr.Cells("Seleziona").Value = True Then
                 insLavo.Add(dgvr.Cells("LavoId").Value, dgvr.Cells("LavoNome").Value)
@@ -204,6 +205,7 @@ Public Class SelezionaLavoratoriForm
                 End If
             End If
         Next
+        confermato = True
         Me.Close()
 
     End Sub
