@@ -120,7 +120,9 @@ Public Class TextDate : Inherits UserControl
             Return txtData.Text
         End Get
         Set(value As String)
-            txtData.Text = value.Replace("/", "")
+            ' Slashes are stripped only on entry (OnEnter): a date set by code keeps them, so that
+            ' Value can read it back.
+            txtData.Text = If(whenEnter, value.Replace("/", ""), value)
         End Set
     End Property
 

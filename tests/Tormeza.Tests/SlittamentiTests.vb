@@ -178,4 +178,13 @@ Public Class SlittamentiTests
         End Using
     End Sub
 
+    ' Le scadenze automatiche (RSPPForm, LavoratoriForm, ...) scrivono una data in Text: Value la rilegge
+    <Fact>
+    Public Sub DataScrittaInTextSiRilegge()
+        Using t As New TextDate()
+            t.Text = New Date(2029, 6, 15)
+            Assert.Equal(New Date(2029, 6, 15), t.Value)
+        End Using
+    End Sub
+
 End Class
