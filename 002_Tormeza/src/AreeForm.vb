@@ -649,10 +649,7 @@ Public Class AreeForm
         If codArea > 0 Then
 
             Dim objArea As Area = Area.DettaglioArea(codArea, dbCon)
-            ' Apostrophes are doubled, so "Sala d'attesa" becomes "Copia di Sala d''attesa".
-            ' Inside a quoted SQL string, each pair stands for one literal apostrophe.
-            objArea.Nome = "Copia di " & objArea.Nome.Replace("'", "''")
-            objArea.Descrizione = objArea.Descrizione.Replace("'", "''")
+            objArea.Nome = "Copia di " & objArea.Nome
 
             Dim codice As Integer = Area.InserisciArea(objArea, dbCon)
 

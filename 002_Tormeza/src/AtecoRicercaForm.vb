@@ -60,7 +60,7 @@ Public Class AtecoRicercaForm
         Dim dv As String = ""
         ' Any other tipoCampo leaves dv empty, which skips the filter and shows all rows.
         If tipoCampo.Equals("testo") Then
-            dv = txtValore.Text
+            dv = txtValore.Text.Replace("'", "''")
         End If
         Dim f As String = ""
         If dv.Length > 0 Then

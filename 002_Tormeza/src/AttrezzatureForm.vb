@@ -623,15 +623,12 @@ Public Class AttrezzatureForm
 
                 att.CodiceAzienda = Me.codAz
 
-                ' Typographic apostrophes are turned into plain ones first so that the doubling on
-                ' the next line catches them too. The same pair of steps is applied to the
-                ' description and preventive measures.
+                ' Typographic apostrophes are turned into plain ones, here and in the description
+                ' and preventive measures.
                 .Nome = .Nome.Replace("’", "'")
-                .Nome = .Nome.Replace("'", "''")
                 att.Nome = .Nome
 
                 .Descrizione = .Descrizione.Replace("’", "'")
-                .Descrizione = .Descrizione.Replace("'", "''")
                 att.Descrizione = .Descrizione
 
                 ' The catalogue code is kept in the record, which is how the new row is found
@@ -642,7 +639,6 @@ Public Class AttrezzatureForm
                 att.CodiceSottogruppo = .CodiceSottoGruppoAttrezzature
 
                 .MisurePreventive = .MisurePreventive.Replace("’", "'")
-                .MisurePreventive = .MisurePreventive.Replace("'", "''")
                 att.ProceduraUtilizzo = .MisurePreventive
 
                 Attrezzatura.InserisciAttrezzatura(att, Me.dbCon)
@@ -682,13 +678,7 @@ Public Class AttrezzatureForm
         Me.ButtonAttrCopia.Cursor = Cursors.WaitCursor
         If (Me.codAttr > 0) Then
             Dim att As Attrezzatura = Attrezzatura.DettaglioAttrezzatura(Me.codAttr, Me.dbCon)
-            ' Values read back from the store are doubled for apostrophes before the insert, as
-            ' the import path does.
-            att.Nome = "Copia di " & att.Nome.Replace("'", "''")
-            att.Descrizione = att.Descrizione.Replace("'", "''")
-            att.MarcaModello = att.MarcaModello.Replace("'", "''")
-            att.Matricola = att.Matricola.Replace("'", "''")
-            att.ProceduraUtilizzo = att.ProceduraUtilizzo.Replace("'", "''")
+            att.Nome = "Copia di " & att.Nome
             Dim codAtt As Integer
             codAtt = Attrezzatura.InserisciAttrezzatura(att, Me.dbCon)
             If (codAtt > 0) Then

@@ -974,8 +974,7 @@ Public Class AttrezziForm
             .Formazione = chkRischiFormazione.Checked
             .Addestramento = chkRischiAddestramento.Checked
             .SorveglianzaSanitaria = chkRischiSorveglianza.Checked
-            ' Single quotes are doubled for this plain combo text before it is stored.
-            .SorveglianzaSanitariaDescrizione = cmbRischiSorveglianza.Text.Replace("'", "''")
+            .SorveglianzaSanitariaDescrizione = cmbRischiSorveglianza.Text
 
             .StrumentiSupporto = txtRischiSupporto.Text
             .MisureMiglioramento = txtRischiMiglioramento.Text
@@ -1115,22 +1114,20 @@ Public Class AttrezziForm
                 attrezzoRiDaInserireOModificare = New RischioAttrezzo
                 With attrezzoRiDaInserireOModificare
                     .CodiceAttrezzo = codAttr
-                    ' Values copied from another risk have their single quotes doubled before
-                    ' being inserted.
-                    .Descrizione = rischioEseguito.Descrizione.Replace("'", "''")
+                    .Descrizione = rischioEseguito.Descrizione
                     .Danno = rischioEseguito.Danno
                     .Probabilità = rischioEseguito.Probabilità
-                    .Misure = rischioEseguito.Misure.Replace("'", "''")
-                    .StrumentiSupporto = rischioEseguito.StrumentiSupporto.Replace("'", "''")
+                    .Misure = rischioEseguito.Misure
+                    .StrumentiSupporto = rischioEseguito.StrumentiSupporto
                     .Informazione = rischioEseguito.Informazione
                     .Formazione = rischioEseguito.Formazione
                     .Addestramento = rischioEseguito.Addestramento
                     .SorveglianzaSanitaria = rischioEseguito.SorveglianzaSanitaria
-                    .SorveglianzaSanitariaDescrizione = rischioEseguito.SorveglianzaSanitariaDescrizione.Replace("'", "''")
+                    .SorveglianzaSanitariaDescrizione = rischioEseguito.SorveglianzaSanitariaDescrizione
                     .MisureMiglioramento = rischioEseguito.MisureMiglioramento
                     .TermineAttuazione = rischioEseguito.TermineAttuazione
                     .TerminaAttuazioneData = rischioEseguito.TerminaAttuazioneData
-                    .Incaricati = rischioEseguito.Incaricati.Replace("'", "''")
+                    .Incaricati = rischioEseguito.Incaricati
                 End With
                 ' The new risk must exist before its DPIs are copied, because each DPI row is
                 ' linked through the code returned here.
@@ -1146,7 +1143,7 @@ Public Class AttrezziForm
                     With DPIRischio
                         .CodiceRischioAttrezzo = codice
                         .CodiceDPI = dpi.CodiceDPI
-                        .Descrizione = dpi.Descrizione.Replace("'", "''")
+                        .Descrizione = dpi.Descrizione
                     End With
                     DPIRischiAttrezzi.InserisciDPIRischiAttrezzi(DPIRischio, dbCon)
                 Next

@@ -89,7 +89,7 @@ Public Class AziendeRicercaForm
 
         Dim valoreCercato As String
         If Me.tipoCampo.Equals("testo") Then
-            valoreCercato = Me.txtValore.Text
+            valoreCercato = Me.txtValore.Text.Replace("'", "''")
         Else
             valoreCercato = Me.txtValoreNumerico.Text
         End If

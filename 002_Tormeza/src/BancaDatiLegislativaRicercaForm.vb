@@ -132,7 +132,7 @@ Public Class BancaDatiLegislativaRicercaForm
 
             Select Case tipoCampo
                 Case "testo"
-                    valoreCercare = .txtValore.Text
+                    valoreCercare = .txtValore.Text.Replace("'", "''")
                 Case Else
                     ' Month and day are not zero-padded: 7 March 2015 gives "2015/3/7", used
                     ' inside a #...# date literal.

@@ -110,7 +110,7 @@ Public Class ComuniRicercaForm
         ' text shown in the list.
         If tipoCampo.Equals("testo") Then
             'Testo
-            valoreDaCercare = txtValore.Text
+            valoreDaCercare = txtValore.Text.Replace("'", "''")
         Else
             'Combobox con descrizione regione
             valoreDaCercare = CStr(regioneDescrCod(cmbValore.SelectedItem))

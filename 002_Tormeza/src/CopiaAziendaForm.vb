@@ -45,20 +45,7 @@ Public Class CopiaAziendaForm
             Dim AziendaDaCopiare As Azienda = Azienda.DettaglioAzienda(CodiceAziendaDaCopiare, dbCon)
             With AziendaDaCopiare
                 .Codice = Azienda.GetCode(dbCon)
-                .AttivitàEconomica = .AttivitàEconomica.Replace("'", "''")
-                .CAP = .CAP.Replace("'", "''")
-                .CodiceATECO = .CodiceATECO.Replace("'", "''")
-                .CodiceComune = .CodiceComune.Replace("'", "''")
-                .CodiceFiscale = .CodiceFiscale.Replace("'", "''")
-                .CodiceSedeOperativa = .CodiceSedeOperativa.Replace("'", "''")
-                .Comune = .Comune.Replace("'", "''")
-                .Frazione = .Frazione.Replace("'", "''")
-                .Indirizzo = .Indirizzo.Replace("'", "''")
-                .NumeroFax = .NumeroFax.Replace("'", "''")
-                .NumeroTelefono = .NumeroTelefono.Replace("'", "''")
-                .PartitaIVA = .PartitaIVA.Replace("'", "''")
-                .Provincia = .Provincia.Replace("'", "''")
-                .RagioneSociale = "Copia di " & .RagioneSociale.Replace("'", "''")
+                .RagioneSociale = "Copia di " & .RagioneSociale
             End With
             If Azienda.InserisciAzienda(AziendaDaCopiare, dbCon) Then
                 Dim CodiceNuovaAzienda As Integer = AziendaDaCopiare.Codice
@@ -67,13 +54,7 @@ Public Class CopiaAziendaForm
                 Dim CodiceSedeOperativa As Integer = -1
                 For Each sedeCorrente In Sede.ListaSedi(CodiceAziendaDaCopiare, dbCon)
                     With sedeCorrente
-                        .CAP = .CAP.Replace("'", "''")
-                        .Città = .Città.Replace("'", "''")
                         .CodiceAzienda = CodiceNuovaAzienda
-                        .CodiceComune = .CodiceComune.Replace("'", "''")
-                        .Frazione = .Frazione.Replace("'", "''")
-                        .Indirizzo = .Indirizzo.Replace("'", "''")
-                        .Provincia = .Provincia.Replace("'", "''")
                     End With
                     Dim CodiceNuovaSede As Integer = Sede.InserisciSede(sedeCorrente, dbCon)
                     If CodiceSedeOperativa = -1 Then
@@ -90,11 +71,6 @@ Public Class CopiaAziendaForm
                 If rl IsNot Nothing Then
                 With rl
                     .CodiceAzienda = CodiceNuovaAzienda
-                    .EMail = .EMail.Replace("'", "''")
-                    .LuogoNascita = .LuogoNascita.Replace("'", "''")
-                    .Nominativo = .Nominativo.Replace("'", "''")
-                    .NumeroCellulare = .NumeroCellulare.Replace("'", "''")
-                    .NumeroTelefono = .NumeroTelefono.Replace("'", "''")
                 End With
                 RappresentanteLegale.InserisciRappresentanteLegale(rl, dbCon)
                 End If
@@ -104,11 +80,6 @@ Public Class CopiaAziendaForm
                 If m IsNot Nothing Then
                 With m
                     .CodiceAzienda = CodiceNuovaAzienda
-                    .EMail = .EMail.Replace("'", "''")
-                    .LuogoNascita = .LuogoNascita.Replace("'", "''")
-                    .Nominativo = .Nominativo.Replace("'", "''")
-                    .NumeroCellulare = .NumeroCellulare.Replace("'", "''")
-                    .NumeroTelefono = .NumeroTelefono.Replace("'", "''")
                 End With
                 Medico.InserisciMedico(m, dbCon)
                 End If
@@ -118,12 +89,6 @@ Public Class CopiaAziendaForm
                 For Each lavoratoreCorrente In Lavoratore.ListaLavoratori("", CodiceAziendaDaCopiare, dbCon)
                     With lavoratoreCorrente
                         .CodiceAzienda = CodiceNuovaAzienda
-                        .EMail = .EMail.Replace("'", "''")
-                        .LuogoNascita = .LuogoNascita.Replace("'", "''")
-                        .Nominativo = .Nominativo.Replace("'", "''")
-                        .NumeroCellulare = .NumeroCellulare.Replace("'", "''")
-                        .NumeroTelefono = .NumeroTelefono.Replace("'", "''")
-                        .Sesso = .Sesso.Replace("'", "''")
                     End With
                     Lavoratore.InserisciLavoratore(lavoratoreCorrente, dbCon)
                 Next
@@ -133,8 +98,6 @@ Public Class CopiaAziendaForm
                 For Each areaCorrente In Area.ListaAree(CodiceAziendaDaCopiare, dbCon)
                     With areaCorrente
                         .CodiceAzienda = CodiceNuovaAzienda
-                        .Nome = .Nome.Replace("'", "''")
-                        .Descrizione = .Descrizione.Replace("'", "''")
                     End With
                     Area.InserisciArea(areaCorrente, dbCon)
                 Next
@@ -144,11 +107,6 @@ Public Class CopiaAziendaForm
                 For Each attrezzaturaCorrente In Attrezzatura.ListaAttrezzature(CodiceAziendaDaCopiare, dbCon)
                     With attrezzaturaCorrente
                         .CodiceAzienda = CodiceNuovaAzienda
-                        .Descrizione = .Descrizione.Replace("'", "''")
-                        .MarcaModello = .MarcaModello.Replace("'", "''")
-                        .Matricola = .Matricola.Replace("'", "''")
-                        .Nome = .Nome.Replace("'", "''")
-                        .ProceduraUtilizzo = .ProceduraUtilizzo.Replace("'", "''")
                     End With
                     Attrezzatura.InserisciAttrezzatura(attrezzaturaCorrente, dbCon)
                 Next
@@ -158,10 +116,6 @@ Public Class CopiaAziendaForm
                 For Each materiaPrimaCorrente In MateriaPrima.ListaMateriePrime(CodiceAziendaDaCopiare, dbCon)
                     With materiaPrimaCorrente
                         .CodiceAzienda = CodiceNuovaAzienda
-                        .Descrizione = .Descrizione.Replace("'", "''")
-                        .Nome = .Nome.Replace("'", "''")
-                        .ProceduraUtilizzo = .ProceduraUtilizzo.Replace("'", "''")
-                        .Produttore = .Produttore.Replace("'", "''")
 
                     End With
                     MateriaPrima.InserisciMateriaPrima(materiaPrimaCorrente, dbCon)
@@ -172,8 +126,6 @@ Public Class CopiaAziendaForm
                 For Each mansioneCorrente In Mansione.ListaMansioni(CodiceAziendaDaCopiare, dbCon)
                     With mansioneCorrente
                         .CodiceAzienda = CodiceNuovaAzienda
-                        .Descrizione = .Descrizione.Replace("'", "''")
-                        .Nome = .Nome.Replace("'", "''")
                     End With
                     Mansione.InserisciMansione(mansioneCorrente, dbCon)
                 Next

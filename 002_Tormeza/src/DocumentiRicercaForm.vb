@@ -67,7 +67,7 @@ Public Class DocumentiRicercaForm
         GridViewResizer.Resize(dgvDocumenti, dgvDocumentiWidth)
     End Sub
     Private Sub Cerca()
-        Dim valoreDaRicercare As String = txtValore.Text
+        Dim valoreDaRicercare As String = txtValore.Text.Replace("'", "''")
 
         Dim filtro As String = ""
 

@@ -603,9 +603,6 @@ Public Class Fase
                 With pf
                     .CodiceFase = codNFa
                     .CodiceAzienda = nFa.CodiceAzienda
-                    .Descrizione = .Descrizione.Replace("'", "''")
-                    .Note = .Note.Replace("'", "''")
-                    .RiferimentoLegislativo = .RiferimentoLegislativo.Replace("'", "''")
                 End With
                 codNPf = PericoloFase.InserisciPericoloFase(pf, dbCon)
 
@@ -615,12 +612,6 @@ Public Class Fase
                         .CodiceFase = codNFa
                         .CodiceAzienda = nFa.CodiceAzienda
                         .CodicePericoloFase = codNPf
-                        .Descrizione = .Descrizione.Replace("'", "''")
-                        .Incaricati = .Incaricati.Replace("'", "''")
-                        .MisureMiglioramento = .MisureMiglioramento.Replace("'", "''")
-                        .Prevenzione = .Prevenzione.Replace("'", "''")
-                        .SorveglianzaSanitariaDescrizione = .SorveglianzaSanitariaDescrizione.Replace("'", "''")
-                        .StrumentiSupporto = .StrumentiSupporto.Replace("'", "''")
                     End With
                     codNRf = RischioFase.InserisciRischioFase(rf, dbCon)
                     dfList = DPIFase.ListaDPIFase(rf.Codice, dbCon)
@@ -630,7 +621,7 @@ Public Class Fase
                             .CodiceAzienda = nFa.CodiceAzienda
                             .CodicePericoloFase = codNPf
                             .CodiceRischioFase = codNRf
-                            .Descrizione = df.Descrizione.Replace("'", "''")
+                            .Descrizione = df.Descrizione
                         End With
                         DPIFase.InserisciDPIFase(df, dbCon)
                     Next

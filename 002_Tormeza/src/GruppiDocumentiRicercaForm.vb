@@ -99,7 +99,7 @@ Public Class GruppiDocumentiRicercaForm
     Private Sub Cerca()
 
         ' Testo da cercare
-        Dim testoCerca As String = txtValore.Text
+        Dim testoCerca As String = txtValore.Text.Replace("'", "''")
 
         ' Definizione dei criteri di ricerca
         Dim filterField As String = ""

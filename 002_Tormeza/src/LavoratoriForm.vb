@@ -754,19 +754,12 @@ Public Class LavoratoriForm
         datiLavoratore = Lavoratore.DettaglioLavoratore(codLavo, dbCon)
 
         With datiLavoratore
-            ' Apostrophes are doubled in every text field copied from the stored record before it
-            ' is inserted.
-            .Nominativo = "Copia di " & .Nominativo.Replace("'", "''")
+            .Nominativo = "Copia di " & .Nominativo
             .Datore = False
             .RSPP = False
             .RSPPEsterno = False
             .RLST = False
             .IsRLST = False
-            .LuogoNascita = .LuogoNascita.Replace("'", "''")
-            .EMail = .EMail.Replace("'", "''")
-            .NumeroCellulare = .NumeroCellulare.Replace("'", "''")
-            .NumeroTelefono = .NumeroTelefono.Replace("'", "''")
-            .Sesso = .Sesso.Replace("'", "''")
         End With
 
         codice = Lavoratore.InserisciLavoratore(datiLavoratore, dbCon)

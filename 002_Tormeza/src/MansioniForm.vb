@@ -509,8 +509,8 @@ Public Class MansioniForm
                 ' Imported roles always go into group 1. The tree then returns to the root, so the
                 ' new row is listed whatever group was shown before.
                 .CodiceGruppo = 1
-                .Nome = mansImportata.Nome.Replace("'", "''")
-                .Descrizione = mansImportata.Descrizione.Replace("'", "''")
+                .Nome = mansImportata.Nome
+                .Descrizione = mansImportata.Descrizione
             End With
             'inserisco
             Dim codMansione As Integer = Mansione.InserisciMansione(dm, dbCon)
@@ -541,8 +541,7 @@ Public Class MansioniForm
         Dim m As Mansione = Mansione.DettaglioMansione(codMans, dbCon)
         ' The copy keeps the source group and gets a "Copia di " prefix on its name. codMans must
         ' name an existing role at this point.
-        m.Nome = "Copia di " & m.Nome.Replace("'", "''")
-        m.Descrizione = m.Descrizione.Replace("'", "''")
+        m.Nome = "Copia di " & m.Nome
         Dim codMansione As Integer = Mansione.InserisciMansione(m, dbCon)
         If (codMansione > 0) Then
             Dim index As String = CStr(m.CodiceGruppo)

@@ -643,20 +643,16 @@ Public Class MateriePrimeForm
             Dim mp As New MateriaPrima
             With mp
                 .CodiceAzienda = codAz
-                ' Curly apostrophes become straight ones first so that both kinds end up doubled;
-                ' "d’acqua" becomes "d''acqua". The Sostanza object's own fields are changed in
-                ' place.
+                ' Curly apostrophes become straight ones. The Sostanza object's own fields are
+                ' changed in place.
                 s.Nome = s.Nome.Replace("’", "'")
-                s.Nome = s.Nome.Replace("'", "''")
                 .Nome = s.Nome
                 s.Descrizione = s.Descrizione.Replace("’", "'")
-                s.Descrizione = s.Descrizione.Replace("'", "''")
                 .Descrizione = s.Descrizione
                 .CodiceSostanza = s.Codice
                 .CodiceGruppo = s.CodiceGruppoMateriePrime
                 .CodiceSottogruppo = s.CodiceSottoGruppoMateriePrime
                 s.MisurePreventive = s.MisurePreventive.Replace("’", "'")
-                s.MisurePreventive = s.MisurePreventive.Replace("'", "''")
                 .ProceduraUtilizzo = s.MisurePreventive
             End With
 
@@ -707,13 +703,7 @@ Public Class MateriePrimeForm
         'Leggo materia prima e la reinserisco come "Copia di"
         Dim elementToCopy As MateriaPrima = MateriaPrima.DettaglioMateriaPrima(codMat, dbCon)
 
-        'Prima di reinserire correggo apici
-        elementToCopy.Nome = "Copia di " + elementToCopy.Nome.Replace("'", "''")
-        ' As with Nome above, quotes in the text fields are doubled before the insert, the same
-        ' way ButtonImporta_Click does it.
-        elementToCopy.Descrizione = elementToCopy.Descrizione.Replace("'", "''")
-        elementToCopy.ProceduraUtilizzo = elementToCopy.ProceduraUtilizzo.Replace("'", "''")
-        elementToCopy.Produttore = elementToCopy.Produttore.Replace("'", "''")
+        elementToCopy.Nome = "Copia di " + elementToCopy.Nome
 
         'A questo punto inserisco nel datatabase
         Dim ins As Integer = MateriaPrima.InserisciMateriaPrima(elementToCopy, dbCon)

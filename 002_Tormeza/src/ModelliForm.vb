@@ -99,7 +99,7 @@ Public Class ModelliForm
     End Sub
 
     Private Sub Cerca()
-        Dim criterio As String = txtValore.Text
+        Dim criterio As String = txtValore.Text.Replace("'", "''")
         Dim filtro As String = ""
         ' With empty text no condition is built, so every template is listed whatever criterion is
         ' selected.

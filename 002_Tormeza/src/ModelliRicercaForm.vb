@@ -110,7 +110,7 @@ Public Class ModelliRicercaForm
     ''' <remarks></remarks>
     Private Sub Cerca()
 
-        Dim valRicerca As String = Me.txtValore.Text ' messaggio di ricerca
+        Dim valRicerca As String = Me.txtValore.Text.Replace("'", "''") ' messaggio di ricerca
         Dim filtroRicerca As String = "" ' Filtro di ricerca
 
         ' andiamo a costruire il filtro di ricerca

@@ -79,7 +79,7 @@ Public Class OrganismiPariteticiRicercaForm
     ''' Effettua la ricerca degli organismi paritetici in base alla stringa ed ai criteri impostati
     ''' </summary>
     Private Sub Cerca()
-        Dim ricerca As String = txtValore.Text
+        Dim ricerca As String = txtValore.Text.Replace("'", "''")
         Dim rowFilter As String = ""
         'Imposta Condizione di ricerca
         If ricerca.Length > 0 Then

@@ -217,25 +217,23 @@ Public Class PericoloFase
                         .CodiceRischio = ris.Codice
                         .CodicePericoloFase = perFaId
 
-                        ' Apostrophes are doubled before the copy, and this escaped text is what
-                        ' is handed to RischioFase.InserisciRischioFase.
-                        .Descrizione = ris.Descrizione.Replace("'", "''")
-                        .Prevenzione = ris.Misure.Replace("'", "''")
+                        .Descrizione = ris.Descrizione
+                        .Prevenzione = ris.Misure
                         .Danno = ris.Danno
                         .Probabilità = ris.Probabilità
                         ' Gravità is the product of damage and probability, e.g. Danno 3 and
                         ' Probabilità 2 give 6.
                         .Gravità = ris.Danno * ris.Probabilità
-                        .StrumentiSupporto = ris.StrumentiSupporto.Replace("'", "''")
+                        .StrumentiSupporto = ris.StrumentiSupporto
                         .Informazione = ris.Informazione
                         .Formazione = ris.Formazione
                         .Addestramento = ris.Addestramento
                         .SorveglianzaSanitaria = ris.SorveglianzaSanitaria
-                        .SorveglianzaSanitariaDescrizione = ris.SorveglianzaSanitariaDescrizione.Replace("'", "''")
+                        .SorveglianzaSanitariaDescrizione = ris.SorveglianzaSanitariaDescrizione
                         .MisureMiglioramento = ris.MisureMiglioramento
                         .TermineAttuazione = ris.TermineAttuazione
                         .TerminaAttuazioneData = ris.TerminaAttuazioneData
-                        .Incaricati = ris.Incaricati.Replace("'", "''")
+                        .Incaricati = ris.Incaricati
                     End With
 
                     Dim rischioFaseId As Integer = RischioFase.InserisciRischioFase(rischioF, dbCon)
@@ -255,7 +253,7 @@ Public Class PericoloFase
 
                             .CodiceRischioDPI = dpi.Codice
                             .CodiceDPI = dpi.CodiceDPI
-                            .Descrizione = dpi.Descrizione.Replace("'", "''")
+                            .Descrizione = dpi.Descrizione
                         End With
 
                         DPIFase.InserisciDPIFase(dpiF, dbCon)
@@ -345,8 +343,8 @@ Public Class PericoloFase
                             .CodiceFamiglia = fam.Codice
                             .CodicePericolo = -1
                             .Presente = True
-                            .Descrizione = attr.Nome.Replace("'", "''")
-                            .RiferimentoLegislativo = Pericolo.DettaglioPericolo(codPer, dbCon).Legislazione.Replace("'", "''")
+                            .Descrizione = attr.Nome
+                            .RiferimentoLegislativo = Pericolo.DettaglioPericolo(codPer, dbCon).Legislazione
                             .CodiceAttrezzatura = attr.Codice
                         End With
                         Dim perFaId As Integer = InserisciPericoloFase(pericoloF, dbCon)
@@ -368,21 +366,21 @@ Public Class PericoloFase
                                     .CodiceRischio = ris.Codice
                                     .CodicePericoloFase = perFaId
 
-                                    .Descrizione = ris.Descrizione.Replace("'", "''")
-                                    .Prevenzione = ris.Misure.Replace("'", "''")
+                                    .Descrizione = ris.Descrizione
+                                    .Prevenzione = ris.Misure
                                     .Danno = ris.Danno
                                     .Probabilità = ris.Probabilità
                                     .Gravità = ris.Danno * ris.Probabilità
-                                    .StrumentiSupporto = ris.StrumentiSupporto.Replace("'", "''")
+                                    .StrumentiSupporto = ris.StrumentiSupporto
                                     .Informazione = ris.Informazione
                                     .Formazione = ris.Formazione
                                     .Addestramento = ris.Addestramento
                                     .SorveglianzaSanitaria = ris.SorveglianzaSanitaria
-                                    .SorveglianzaSanitariaDescrizione = ris.SorveglianzaSanitariaDescrizione.Replace("'", "''")
+                                    .SorveglianzaSanitariaDescrizione = ris.SorveglianzaSanitariaDescrizione
                                     .MisureMiglioramento = ris.MisureMiglioramento
                                     .TermineAttuazione = ris.TermineAttuazione
                                     .TerminaAttuazioneData = ris.TerminaAttuazioneData
-                                    .Incaricati = ris.Incaricati.Replace("'", "''")
+                                    .Incaricati = ris.Incaricati
                                 End With
 
                                 Dim rischioFaseId As Integer = RischioFase.InserisciRischioFase(rischioF, dbCon)
@@ -403,7 +401,7 @@ Public Class PericoloFase
 
                                         .CodiceRischioDPI = dpi.Codice
                                         .CodiceDPI = dpi.CodiceDPI
-                                        .Descrizione = dpi.Descrizione.Replace("'", "''")
+                                        .Descrizione = dpi.Descrizione
                                     End With
 
                                     DPIFase.InserisciDPIFase(dpiF, dbCon)
@@ -423,21 +421,21 @@ Public Class PericoloFase
                                     .CodiceRischio = ris.Codice
                                     .CodicePericoloFase = perFaId
 
-                                    .Descrizione = ris.Descrizione.Replace("'", "''")
-                                    .Prevenzione = ris.Misure.Replace("'", "''")
+                                    .Descrizione = ris.Descrizione
+                                    .Prevenzione = ris.Misure
                                     .Danno = ris.Danno
                                     .Probabilità = ris.Probabilità
                                     .Gravità = ris.Danno * ris.Probabilità
-                                    .StrumentiSupporto = ris.StrumentiSupporto.Replace("'", "''")
+                                    .StrumentiSupporto = ris.StrumentiSupporto
                                     .Informazione = ris.Informazione
                                     .Formazione = ris.Formazione
                                     .Addestramento = ris.Addestramento
                                     .SorveglianzaSanitaria = ris.SorveglianzaSanitaria
-                                    .SorveglianzaSanitariaDescrizione = ris.SorveglianzaSanitariaDescrizione.Replace("'", "''")
+                                    .SorveglianzaSanitariaDescrizione = ris.SorveglianzaSanitariaDescrizione
                                     .MisureMiglioramento = ris.MisureMiglioramento
                                     .TermineAttuazione = ris.TermineAttuazione
                                     .TerminaAttuazioneData = ris.TerminaAttuazioneData
-                                    .Incaricati = ris.Incaricati.Replace("'", "''")
+                                    .Incaricati = ris.Incaricati
                                 End With
 
                                 Dim rischioFaseId As Integer = RischioFase.InserisciRischioFase(rischioF, dbCon)
@@ -458,7 +456,7 @@ Public Class PericoloFase
 
                                         .CodiceRischioDPI = dpi.Codice
                                         .CodiceDPI = dpi.CodiceDPI
-                                        .Descrizione = dpi.Descrizione.Replace("'", "''")
+                                        .Descrizione = dpi.Descrizione
                                     End With
 
                                     DPIFase.InserisciDPIFase(dpiF, dbCon)
@@ -479,7 +477,7 @@ Public Class PericoloFase
                     .CodiceFamiglia = Famiglia.CodiceFamigliaAltro
                     .CodicePericolo = -1
                     .Presente = True
-                    .Descrizione = attr.Nome.Replace("'", "''")
+                    .Descrizione = attr.Nome
                     .RiferimentoLegislativo = ""
                     .CodiceAttrezzatura = attr.Codice
                 End With
@@ -525,8 +523,8 @@ Public Class PericoloFase
                             .CodiceFamiglia = fam.Codice
                             .CodicePericolo = -1
                             .Presente = True
-                            .Descrizione = matrPr.Nome.Replace("'", "''")
-                            .RiferimentoLegislativo = Pericolo.DettaglioPericolo(codPer, dbCon).Legislazione.Replace("'", "''")
+                            .Descrizione = matrPr.Nome
+                            .RiferimentoLegislativo = Pericolo.DettaglioPericolo(codPer, dbCon).Legislazione
                             .CodiceMateriaPrima = matrPr.Codice
                         End With
                         Dim perFaId As Integer = InserisciPericoloFase(pericoloF, dbCon)
@@ -548,21 +546,21 @@ Public Class PericoloFase
                                     .CodiceRischio = ris.Codice
                                     .CodicePericoloFase = perFaId
 
-                                    .Descrizione = ris.Descrizione.Replace("'", "''")
-                                    .Prevenzione = ris.Misure.Replace("'", "''")
+                                    .Descrizione = ris.Descrizione
+                                    .Prevenzione = ris.Misure
                                     .Danno = ris.Danno
                                     .Probabilità = ris.Probabilità
                                     .Gravità = ris.Danno * ris.Probabilità
-                                    .StrumentiSupporto = ris.StrumentiSupporto.Replace("'", "''")
+                                    .StrumentiSupporto = ris.StrumentiSupporto
                                     .Informazione = ris.Informazione
                                     .Formazione = ris.Formazione
                                     .Addestramento = ris.Addestramento
                                     .SorveglianzaSanitaria = ris.SorveglianzaSanitaria
-                                    .SorveglianzaSanitariaDescrizione = ris.SorveglianzaSanitariaDescrizione.Replace("'", "''")
+                                    .SorveglianzaSanitariaDescrizione = ris.SorveglianzaSanitariaDescrizione
                                     .MisureMiglioramento = ris.MisureMiglioramento
                                     .TermineAttuazione = ris.TermineAttuazione
                                     .TerminaAttuazioneData = ris.TerminaAttuazioneData
-                                    .Incaricati = ris.Incaricati.Replace("'", "''")
+                                    .Incaricati = ris.Incaricati
                                 End With
 
                                 Dim rischioFaseId As Integer = RischioFase.InserisciRischioFase(rischioF, dbCon)
@@ -583,7 +581,7 @@ Public Class PericoloFase
 
                                         .CodiceRischioDPI = dpi.Codice
                                         .CodiceDPI = dpi.CodiceDPI
-                                        .Descrizione = dpi.Descrizione.Replace("'", "''")
+                                        .Descrizione = dpi.Descrizione
                                     End With
 
                                     DPIFase.InserisciDPIFase(dpiF, dbCon)
@@ -603,21 +601,21 @@ Public Class PericoloFase
                                     .CodiceRischio = ris.Codice
                                     .CodicePericoloFase = perFaId
 
-                                    .Descrizione = ris.Descrizione.Replace("'", "''")
-                                    .Prevenzione = ris.Misure.Replace("'", "''")
+                                    .Descrizione = ris.Descrizione
+                                    .Prevenzione = ris.Misure
                                     .Danno = ris.Danno
                                     .Probabilità = ris.Probabilità
                                     .Gravità = ris.Danno * ris.Probabilità
-                                    .StrumentiSupporto = ris.StrumentiSupporto.Replace("'", "''")
+                                    .StrumentiSupporto = ris.StrumentiSupporto
                                     .Informazione = ris.Informazione
                                     .Formazione = ris.Formazione
                                     .Addestramento = ris.Addestramento
                                     .SorveglianzaSanitaria = ris.SorveglianzaSanitaria
-                                    .SorveglianzaSanitariaDescrizione = ris.SorveglianzaSanitariaDescrizione.Replace("'", "''")
+                                    .SorveglianzaSanitariaDescrizione = ris.SorveglianzaSanitariaDescrizione
                                     .MisureMiglioramento = ris.MisureMiglioramento
                                     .TermineAttuazione = ris.TermineAttuazione
                                     .TerminaAttuazioneData = ris.TerminaAttuazioneData
-                                    .Incaricati = ris.Incaricati.Replace("'", "''")
+                                    .Incaricati = ris.Incaricati
                                 End With
 
                                 Dim rischioFaseId As Integer = RischioFase.InserisciRischioFase(rischioF, dbCon)
@@ -638,7 +636,7 @@ Public Class PericoloFase
 
                                         .CodiceRischioDPI = dpi.Codice
                                         .CodiceDPI = dpi.CodiceDPI
-                                        .Descrizione = dpi.Descrizione.Replace("'", "''")
+                                        .Descrizione = dpi.Descrizione
                                     End With
 
                                     DPIFase.InserisciDPIFase(dpiF, dbCon)
@@ -660,7 +658,7 @@ Public Class PericoloFase
                     .CodiceFamiglia = Famiglia.CodiceFamigliaAltro
                     .CodicePericolo = -1
                     .Presente = True
-                    .Descrizione = matrPr.Nome.Replace("'", "''")
+                    .Descrizione = matrPr.Nome
                     .RiferimentoLegislativo = ""
                     .CodiceMateriaPrima = matrPr.Codice
                 End With
@@ -720,15 +718,14 @@ Public Class PericoloFase
         Dim result As Integer = GetCode(dbCon)
         Dim query As String = ""
         With perFa
-            ' Descrizione goes into the SQL as given, so callers double its apostrophes
-            ' beforehand, as the equipment and raw-material paths do. RiferimentoLegislativo and
-            ' Note are doubled here and must not be Nothing. Presente is written as the text True
+            ' Descrizione, RiferimentoLegislativo and Note have their apostrophes doubled here and
+            ' must not be Nothing. Presente is written as the text True
             ' or False.
             query = "INSERT INTO Pericoli_Fasi(PerFaId, PerFaAzieCod, PerFaFaId, PerFaFamId, PerFaPerId, " _
                 & "PerFaPres, PerFaDes, PerFaRifLeg, PerFaNote, PerFaAttrId, PerFaMaprId) " _
                 & "VALUES(" & result & "," & .CodiceAzienda & ", " & .CodiceFase _
                 & "," & .CodiceFamiglia & "," & .CodicePericolo _
-                & "," & .Presente & ",'" & .Descrizione & "','" & .RiferimentoLegislativo.Replace("'", "''") & "','" & .Note.Replace("'", "''") _
+                & "," & .Presente & ",'" & .Descrizione.Replace("'", "''") & "','" & .RiferimentoLegislativo.Replace("'", "''") & "','" & .Note.Replace("'", "''") _
                 & "'," & .CodiceAttrezzatura & "," & .CodiceMateriaPrima _
                 & ")"
         End With

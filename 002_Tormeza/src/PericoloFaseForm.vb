@@ -749,7 +749,7 @@ Public Class PericoloFaseForm
             .Formazione = chkRischiFormazione.Checked
             .Addestramento = chkRischiAddestramento.Checked
             .SorveglianzaSanitaria = chkRischiSorveglianza.Checked
-            .SorveglianzaSanitariaDescrizione = cmbRischiSorveglianza.Text.Replace("'", "''")
+            .SorveglianzaSanitariaDescrizione = cmbRischiSorveglianza.Text
             .StrumentiSupporto = txtRischiSupporto.Text
             .MisureMiglioramento = txtRischiMiglioramento.Text
             .TermineAttuazione = cmbRischiTermine.SelectedIndex
@@ -881,8 +881,8 @@ Public Class PericoloFaseForm
                     ' are saved with -1.
                     .CodiceRischio = rischio.Codice
                     .CodicePericoloFase = perFa.Codice
-                    .Descrizione = rischio.Descrizione.Replace("'", "''")
-                    .Prevenzione = rischio.Misure.Replace("'", "''")
+                    .Descrizione = rischio.Descrizione
+                    .Prevenzione = rischio.Misure
                     .Danno = rischio.Danno
                     .Probabilità = rischio.Probabilità
                 End With
@@ -907,7 +907,7 @@ Public Class PericoloFaseForm
                         .CodiceRischioFase = idRiskFa
                         .CodiceRischioDPI = d.Codice
                         .CodiceDPI = d.CodiceDPI
-                        .Descrizione = d.Descrizione.Replace("'", "''")
+                        .Descrizione = d.Descrizione
                     End With
 
                     DPIFase.InserisciDPIFase(dpi, dbCon)

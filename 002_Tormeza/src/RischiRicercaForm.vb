@@ -64,7 +64,7 @@ Public Class RischiRicercaForm
     Private Sub Cerca()
         Dim valore As String = ""
         If tipoCampo.Equals("testo") Then
-            valore = txtValore.Text
+            valore = txtValore.Text.Replace("'", "''")
         End If
         Dim filtro = ""
         ' With an empty value filtro stays empty, and Select("") returns every row, so clearing

@@ -547,13 +547,8 @@ Public Class SediOperativeForm
         ButtonCopia.Cursor = Cursors.WaitCursor
         ' Copio il record
         Dim copiaSede As Sede = Sede.DettaglioSede(codSede, dbCon)
-        ' Text read back from the database gets its apostrophes doubled before being inserted
-        ' again, and the address gets the "Copia di " prefix. A value without apostrophes is
-        ' unchanged.
-        copiaSede.Indirizzo = "Copia di " & copiaSede.Indirizzo.Replace("'", "''")
-        copiaSede.Frazione = copiaSede.Frazione.Replace("'", "''")
-        copiaSede.Città = copiaSede.Città.Replace("'", "''")
-        copiaSede.Provincia = copiaSede.Provincia.Replace("'", "''")
+        ' The address gets the "Copia di " prefix.
+        copiaSede.Indirizzo = "Copia di " & copiaSede.Indirizzo
         ' A result of zero or less means the insert failed, and the list and selection stay as
         ' they were.
         Dim newId As Integer = Sede.InserisciSede(copiaSede, dbCon)

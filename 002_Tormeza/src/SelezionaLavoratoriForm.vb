@@ -190,11 +190,6 @@ Public Class SelezionaLavoratoriForm
                     End If
             End Select
 
-            ' Quotes are doubled on the copy just reloaded for this row, so each save doubles them
-            ' once.
-            lavo.Nominativo = lavo.Nominativo.Replace("'", "''")
-            lavo.LuogoNascita = lavo.LuogoNascita.Replace("'", "''")
-
             Lavoratore.ModificaLavoratore(lavo, dbCon)
             ' An unticked worker loses his certificate for this role code, if he has one; ticked
             ' workers keep theirs.

@@ -212,7 +212,7 @@ Public Class SostanzeAttrezziMansioniRicercaForm
         'cosa cercare
         Dim valore As String = ""
         If tipoCampo.Equals("testo") Then
-            valore = txtValore.Text
+            valore = txtValore.Text.Replace("'", "''")
         End If
 
         'Creating the filter

@@ -898,8 +898,7 @@ Public Class SostanzeForm
             .Formazione = chkRischiFormazione.Checked
             .Addestramento = chkRischiAddestramento.Checked
             .SorveglianzaSanitaria = chkRischiSorveglianza.Checked
-            ' Doubles the apostrophes in the text typed into this combo before it is saved.
-            .SorveglianzaSanitariaDescrizione = cmbRischiSorveglianza.Text.Replace("'", "''")
+            .SorveglianzaSanitariaDescrizione = cmbRischiSorveglianza.Text
             .StrumentiSupporto = txtRischiSupporto.Text
             .MisureMiglioramento = txtRischiMiglioramento.Text
             .TermineAttuazione = cmbRischiTermine.SelectedIndex
@@ -1040,20 +1039,20 @@ Public Class SostanzeForm
                 Dim rs As New RischioSostanza
                 With rs
                     .CodiceSostanza = codSost
-                    .Descrizione = r.Descrizione.Replace("'", "''")
+                    .Descrizione = r.Descrizione
                     .Danno = r.Danno
                     .Probabilità = r.Probabilità
-                    .Misure = r.Misure.Replace("'", "''")
-                    .StrumentiSupporto = r.StrumentiSupporto.Replace("'", "''")
+                    .Misure = r.Misure
+                    .StrumentiSupporto = r.StrumentiSupporto
                     .Informazione = r.Informazione
                     .Formazione = r.Formazione
                     .Addestramento = r.Addestramento
                     .SorveglianzaSanitaria = r.SorveglianzaSanitaria
-                    .SorveglianzaSanitariaDescrizione = r.SorveglianzaSanitariaDescrizione.Replace("'", "''")
+                    .SorveglianzaSanitariaDescrizione = r.SorveglianzaSanitariaDescrizione
                     .MisureMiglioramento = r.MisureMiglioramento
                     .TermineAttuazione = r.TermineAttuazione
                     .TerminaAttuazioneData = r.TerminaAttuazioneData
-                    .Incaricati = r.Incaricati.Replace("'", "''")
+                    .Incaricati = r.Incaricati
                 End With
                 ' The copied risk is attached to the current substance, and the catalogue
                 ' protective equipment is then linked to the new id.
@@ -1066,7 +1065,7 @@ Public Class SostanzeForm
                     With dpiRischioSostanza
                         .CodiceRischioSostanza = codiceRischioSostanza
                         .CodiceDPI = dpiRischio.CodiceDPI
-                        .Descrizione = dpiRischio.Descrizione.Replace("'", "''")
+                        .Descrizione = dpiRischio.Descrizione
                     End With
                     DPIRischiSostanze.InserisciDPIRischiSostanze(dpiRischioSostanza, dbCon)
                 Next

@@ -92,7 +92,7 @@ Public Class SottoGruppiDocumentiRicercaForm
 
     Private Sub Cerca()
 
-        Dim campoTextBox As String = txtValore.Text
+        Dim campoTextBox As String = txtValore.Text.Replace("'", "''")
         Dim filter As String = ""
         ' With empty text the filter stays "", so Select returns every row.
         If campoTextBox.Length > 0 Then

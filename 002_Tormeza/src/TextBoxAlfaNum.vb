@@ -65,19 +65,12 @@ Public Class TextBoxAlfaNum
     End Property
 
     ''' <summary>
-    ''' When HandleApostrophe is True, reading doubles every apostrophe, e.g. l'anno becomes
-    ''' l''anno. The setter stores the value as given, so reading back what was just written can
-    ''' differ.
+    ''' Returns the text as typed: the entity writes take it as a parameter or escape it
+    ''' themselves, and the search forms double the apostrophes of their filter values.
     ''' </summary>
     Public Overrides Property Text() As String
         Get
-            If Not apostrofo Then
-                Return MyBase.Text
-            Else
-                ' raddoppia gli apostrofi inseriti dall'utente 
-                Return MyBase.Text.Replace("'", "''")
-            End If
-
+            Return MyBase.Text
         End Get
 
         Set(ByVal Value As String)

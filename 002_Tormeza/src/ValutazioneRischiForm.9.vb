@@ -334,13 +334,6 @@ Partial Public Class ValutazioneRischiForm
         copia.RSPPEsterno = False
         copia.RLST = False
         copia.IsRLST = False
-        ' Single quotes in these fields are doubled before the insert. This follows the SQL
-        ' string-literal convention, for example "D'Amico" becomes "D''Amico".
-        copia.LuogoNascita = copia.LuogoNascita.Replace("'", "''")
-        copia.EMail = copia.EMail.Replace("'", "''")
-        copia.NumeroCellulare = copia.NumeroCellulare.Replace("'", "''")
-        copia.NumeroTelefono = copia.NumeroTelefono.Replace("'", "''")
-        copia.Sesso = copia.Sesso.Replace("'", "''")
         newCodice = Lavoratore.InserisciLavoratore(copia, dbCon)
         If newCodice > 0 Then
             LoadLavoratori()

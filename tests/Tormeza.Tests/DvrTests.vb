@@ -182,7 +182,7 @@ Public Class DvrTests
     Public Sub ComuneAtecoRicercaAzienda()
         ' Il database portato non ha comuni: l'utente li inserisce con lo strumento Comuni
         Esegui("INSERT INTO Comuni VALUES ('F205', 'Milano', 'MI', '02', '20100', '03')")
-        Dim cod As Integer = NuovaAzienda("Alfa")
+        Dim cod As Integer = NuovaAzienda("Bar d'Alfa")
         Premi("ButtonModifica")
         Dialogo(Of ComuniRicercaForm)(Sub(c)
                                           Testo("txtValore", c).Text = "Mil"
@@ -204,13 +204,13 @@ Public Class DvrTests
         ' Riaperta la finestra, l'azienda si trova con la ricerca
         Riapri()
         Dialogo(Of AziendeRicercaForm)(Sub(r)
-                                           Testo("txtValore", r).Text = "Alf"
+                                           Testo("txtValore", r).Text = "Bar d'A"
                                            Premi("buttonCerca", r)
                                            DoppioClic(CType(Ambiente.Campo(r, "dgvAziende"), DataGridView), 0)
                                        End Sub)
         Premi("ButtonCercaAzienda")
         Assert.Equal(cod, Ambiente.Campo(v, "codAz"))
-        Assert.Equal("Alfa", Testo("txtAzRagSoc").Text)
+        Assert.Equal("Bar d'Alfa", Testo("txtAzRagSoc").Text)
         Assert.Equal("F205", Testo("txtAzCom").Text)
         Assert.Equal("20100", Testo("txtAzCap").Text)
         Assert.Equal("MI", Testo("txtAzProv").Text)
@@ -475,7 +475,7 @@ Public Class DvrTests
     Public Sub PericoliDellaFaseConRischiDPIEIncaricati()
         ' Il catalogo dei pericoli (strumento Pericoli): il database portato non ne ha
         Esegui("INSERT INTO Pericoli (PerId, PerDescr, PerLeg, PerFamId, PerSgruAttrCodGru, PerSgruMaprCodGru) VALUES (10, 'Contatto con parti in tensione', 'D.Lgs. 81/08 art. 80', 2, 0, 0)")
-        Esegui("INSERT INTO Rischi (RisId, RisFamId, RisNumFP, RisPerId, RisDescr, RisDanno, RisProb, RisMis, RisSupp, RisInfo, RsiForma, RisAdd, RisSorv, RisSorvDescr, RisMigl, RisAttuaz, RisIncaricati) VALUES (20, 2, 1, 10, 'Elettrocuzione', 4, 2, 'Impianto a norma', '', 1, 1, 0, 0, '', '', 1, '')")
+        Esegui("INSERT INTO Rischi (RisId, RisFamId, RisNumFP, RisPerId, RisDescr, RisDanno, RisProb, RisMis, RisSupp, RisInfo, RsiForma, RisAdd, RisSorv, RisSorvDescr, RisMigl, RisAttuaz, RisIncaricati) VALUES (20, 2, 1, 10, 'Elettrocuzione dell''operatore', 4, 2, 'Impianto a norma', '', 1, 1, 0, 0, '', '', 1, '')")
         Esegui("INSERT INTO DPI (DPIId, DPIGruDPIId, DPINome, DPIDescr, DPIReq, DPIDur, DPIUM) VALUES (30, 5, 'Guanti isolanti', 'Guanti dielettrici', 'EN 60903', 12, 'mesi')")
         Esegui("INSERT INTO DPI (DPIId, DPIGruDPIId, DPINome, DPIDescr, DPIReq, DPIDur, DPIUM) VALUES (31, 1, 'Elmetto', 'Elmetto dielettrico', 'EN 50365', 24, 'mesi')")
         Esegui("INSERT INTO DPI_Rischi (DPIRIId, DPIRisId, DPIDescr, DPIDPIId) VALUES (40, 20, 'Guanti isolanti', 30)")
@@ -542,12 +542,12 @@ Public Class DvrTests
                                                                              Premi("ButtonConferma", pr)
                                                                          End Sub)
                                          Premi("ButtonCercaPericolo", pf)
-                                         Testo("txtDescrizione", pf).Text &= " (cantiere)"
+                                         Testo("txtDescrizione", pf).Text &= " (d'officina)"
                                          Premi("ButtonSalva", pf)
                                      End Sub)
         albero.SelectedNode = albero.Nodes(0)
         Clic("ColumnValuta", g.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("ColumnPericoli").Value) = "Altro").Index)
-        Assert.NotNull(albero.Nodes(0).Nodes("Altro").Nodes("Contatto con parti in tensione (cantiere)"))
+        Assert.NotNull(albero.Nodes(0).Nodes("Altro").Nodes("Contatto con parti in tensione (d'officina)"))
 
         Riapri(cod)
         Valutazione()
@@ -555,12 +555,12 @@ Public Class DvrTests
         riga = RigaPericolo("Contatto con parti in tensione")
         Assert.Equal(True, g.Rows(riga).Cells("PerFaPres").Value)
         Assert.Equal("Verifica annuale", g.Rows(riga).Cells("PerFaNote").Value)
-        Assert.Equal("Elettrocuzione" & Environment.NewLine & "Arco elettrico", g.Rows(riga).Cells("ColumnRischi").Value)
+        Assert.Equal("Elettrocuzione dell'operatore" & Environment.NewLine & "Arco elettrico", g.Rows(riga).Cells("ColumnRischi").Value)
         Assert.Equal("Datore di Lavoro", Dato("SELECT RisFaIncaricati AS v FROM Rischi_Fasi WHERE RisFaDescr = 'Arco elettrico'"))
         Assert.Equal("Elmetto", Dato("SELECT DPIFaDescr AS v FROM DPI_Fasi, Rischi_Fasi WHERE DPIFaRisFaId = RisFaId AND RisFaDescr = 'Arco elettrico'"))
         ' Eliminazione del pericolo aggiunto
         Ambiente.Risposte.Enqueue(DialogResult.Yes)
-        Clic("ColumnElimina", RigaPericolo("Contatto con parti in tensione (cantiere)"))
+        Clic("ColumnElimina", RigaPericolo("Contatto con parti in tensione (d'officina)"))
         Riapri(cod)
         Assert.Equal(8, Griglia("dgvPericoli").RowCount)
     End Sub

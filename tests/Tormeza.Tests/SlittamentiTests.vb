@@ -21,7 +21,8 @@ Public Class SlittamentiTests
             Assert.Equal(0, CInt(Ambiente.Scalare(con, "SELECT COUNT(*) AS v FROM Rischi_Fasi")))
     End Sub
 
-    ' CopiaAziendaForm: un'azienda senza medico si copia (prima NullReferenceException a metà copia)
+    ' CopiaAziendaForm: un'azienda senza medico si copia (prima NullReferenceException a metà
+    ' copia), col nome e il suo apostrofo una volta sola
     <Fact>
     Public Sub CopiaAziendaSenzaMedico()
         Dim f As MainForm = Ambiente.AvviaMainForm()
@@ -29,7 +30,7 @@ Public Class SlittamentiTests
         Try
             Ambiente.Messaggi.Clear() : Ambiente.Risposte.Clear()
             Dim con As Object = Ambiente.Campo(f, "dbCon")
-            Ambiente.Comando(con, "INSERT INTO Aziende VALUES (1, 'Officina Rossi', 'Via Roma 1', '', '35100', '', 'Padova', 'PD', 'Meccanica', '25.62', 1, '01234567890', '', '049000000', '', '')").ExecuteNonQuery()
+            Ambiente.Comando(con, "INSERT INTO Aziende VALUES (1, 'Officina d''Orso', 'Via Roma 1', '', '35100', '', 'Padova', 'PD', 'Meccanica', '25.62', 1, '01234567890', '', '049000000', '', '')").ExecuteNonQuery()
             Ambiente.Comando(con, "INSERT INTO Sedi_Operative VALUES (1, 1, 'Via Roma 1', '', '35100', '', 'Padova', 'PD')").ExecuteNonQuery()
             Ambiente.Comando(con, "INSERT INTO Anagrafica_Rapp_Legali (RaleId, RaleAzieCod, RaleNome, RaleCittaNasc, RaleTel, RaleCell, RaleEmail) VALUES (1, 1, 'Mario Rossi', 'Padova', '', '', '')").ExecuteNonQuery()
             d = New CopiaAziendaForm(Ambiente.Campo(f, "opz"), con)
@@ -39,6 +40,7 @@ Public Class SlittamentiTests
             Application.DoEvents()
             Assert.Equal(1, CInt(Ambiente.Scalare(con, "SELECT COUNT(*) AS v FROM Anagrafica_Rapp_Legali WHERE RaleAzieCod = 2")))
             Assert.Equal(0, CInt(Ambiente.Scalare(con, "SELECT COUNT(*) AS v FROM Anagrafica_Medici")))
+            Assert.Equal("Copia di Officina d'Orso", Ambiente.Scalare(con, "SELECT AzieRaso AS v FROM Aziende WHERE AzieCod = 2"))
         Finally
             If d IsNot Nothing Then d.Dispose()
             f.Close()
@@ -65,10 +67,10 @@ Public Class SlittamentiTests
             premi("ButtonSalva")
             Ambiente.Comando(con, "UPDATE Lavoratori SET LavoTel = '049 1', LavoMans = 'Saldatore; '").ExecuteNonQuery()
             premi("ButtonModifica")
-            CType(Ambiente.Campo(l, "txtNominativo"), Control).Text = "Sara Rosi"
+            CType(Ambiente.Campo(l, "txtNominativo"), Control).Text = "Sara D'Orsi"
             Ambiente.Risposte.Enqueue(DialogResult.Yes)
             premi("ButtonSalva")
-            Assert.Equal("049 1", Ambiente.Scalare(con, "SELECT LavoTel AS v FROM Lavoratori WHERE LavoNome = 'Sara Rosi' AND LavoSwPreposto = True"))
+            Assert.Equal("049 1", Ambiente.Scalare(con, "SELECT LavoTel AS v FROM Lavoratori WHERE LavoNome = 'Sara D''Orsi' AND LavoSwPreposto = True"))
             Assert.Equal("Saldatore; ", Ambiente.Scalare(con, "SELECT LavoMans AS v FROM Lavoratori"))
         Finally
             If l IsNot Nothing Then l.Dispose()
