@@ -493,8 +493,8 @@ Public Class AttrezziForm
             LoadAttrezzo(attrezzoSostSoggSelezionato)
             TreeViewFamiglie.SelectedNode.BackColor = TreeViewFamiglie.BackColor
             ' This looks up the item through group, "group.subgroup" and item keys, the same path
-            ' CreateTree builds.
-            TreeViewFamiglie.SelectedNode = TreeViewFamiglie.Nodes(0).Nodes(gruppoAttrSostSoggSelezionato.ToString).Nodes(gruppoAttrSostSoggSelezionato & "." & sottogruppoAttrSostSoggSelezionato).Nodes(attrezzoSostSoggSelezionato.ToString)
+            ' CreateTree builds; with no node for it the root stays selected.
+            TreeViewFamiglie.SelectedNode = If(TreeViewFamiglie.Nodes(0).Nodes(gruppoAttrSostSoggSelezionato.ToString)?.Nodes(gruppoAttrSostSoggSelezionato & "." & sottogruppoAttrSostSoggSelezionato)?.Nodes(attrezzoSostSoggSelezionato.ToString), TreeViewFamiglie.Nodes(0))
             TreeViewFamiglie.SelectedNode.BackColor = Color.LightBlue
         End If
     End Sub
@@ -704,11 +704,12 @@ Public Class AttrezziForm
                 End If
 
                 ' With a subgroup, the new item is found under group, then "group.subgroup", then
-                ' its code.
+                ' its code. An item with no node (no subgroup, or the group "Altro") leaves the
+                ' root selected, as CreateTree does.
                 If attrezzoDaInserireOModificare.CodiceSottoGruppoAttrezzature > 0 Then
                     TreeViewFamiglie.SelectedNode = TreeViewFamiglie.Nodes(0).Nodes(attrezzoDaInserireOModificare.CodiceGruppoAttrezzature.ToString).Nodes(attrezzoDaInserireOModificare.CodiceGruppoAttrezzature & "." & attrezzoDaInserireOModificare.CodiceSottoGruppoAttrezzature).Nodes(codice.ToString)
                 Else
-                    TreeViewFamiglie.SelectedNode = TreeViewFamiglie.Nodes(0).Nodes(attrezzoDaInserireOModificare.CodiceGruppoAttrezzature.ToString).Nodes(codice.ToString)
+                    TreeViewFamiglie.SelectedNode = If(TreeViewFamiglie.Nodes(0).Nodes(attrezzoDaInserireOModificare.CodiceGruppoAttrezzature.ToString)?.Nodes(codice.ToString), TreeViewFamiglie.Nodes(0))
                 End If
 
                 TreeViewFamiglie.SelectedNode.BackColor = Color.LightBlue
@@ -750,8 +751,8 @@ Public Class AttrezziForm
                     End If
 
                     ' The node path is rebuilt from the saved values, so it follows the item if
-                    ' its group or subgroup changed.
-                    TreeViewFamiglie.SelectedNode = TreeViewFamiglie.Nodes(0).Nodes(attrezzoDaInserireOModificare.CodiceGruppoAttrezzature.ToString).Nodes(attrezzoDaInserireOModificare.CodiceGruppoAttrezzature & "." & attrezzoDaInserireOModificare.CodiceSottoGruppoAttrezzature).Nodes(attrezzoDaInserireOModificare.Codice.ToString)
+                    ' its group or subgroup changed; with no node for it the root stays selected.
+                    TreeViewFamiglie.SelectedNode = If(TreeViewFamiglie.Nodes(0).Nodes(attrezzoDaInserireOModificare.CodiceGruppoAttrezzature.ToString)?.Nodes(attrezzoDaInserireOModificare.CodiceGruppoAttrezzature & "." & attrezzoDaInserireOModificare.CodiceSottoGruppoAttrezzature)?.Nodes(attrezzoDaInserireOModificare.Codice.ToString), TreeViewFamiglie.Nodes(0))
                     TreeViewFamiglie.SelectedNode.BackColor = Color.LightBlue
 
                     ' Ricarica l'attrezzatura modificata
