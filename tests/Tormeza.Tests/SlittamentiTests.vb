@@ -48,7 +48,7 @@ Public Class SlittamentiTests
     End Sub
 
     ' LavoratoriForm dei preposti, come lo apre la valutazione dei rischi: Modifica → Salva tiene
-    ' telefono e mansioni del lavoratore (prima li cancellava)
+    ' telefono e mansioni del lavoratore (prima li cancellava); la copia si seleziona
     <Fact>
     Public Sub LavoratoreModificatoTieneTelefonoEMansioni()
         Dim f As MainForm = Ambiente.AvviaMainForm()
@@ -72,6 +72,9 @@ Public Class SlittamentiTests
             premi("ButtonSalva")
             Assert.Equal("049 1", Ambiente.Scalare(con, "SELECT LavoTel AS v FROM Lavoratori WHERE LavoNome = 'Sara D''Orsi' AND LavoSwPreposto = True"))
             Assert.Equal("Saldatore; ", Ambiente.Scalare(con, "SELECT LavoMans AS v FROM Lavoratori"))
+            ' Copia → si apre la copia, col nome e il suo apostrofo una volta sola
+            premi("ButtonCopia")
+            Assert.Equal("Copia di Sara D'Orsi", CType(Ambiente.Campo(l, "txtNominativo"), Control).Text)
         Finally
             If l IsNot Nothing Then l.Dispose()
             f.Close()
