@@ -152,9 +152,11 @@ Partial Public Class CompilaDocumentoForm
             oDoc.Close()
             resultDoc = docMaster
             ScriviStato("Compilazione completata.")
-            ProgressBar1.Style = ProgressBarStyle.Continuous
-            ProgressBar1.Value = ProgressBar1.Maximum
-            ButtonInterrompi.Visible = False
+            Me.Invoke(New MethodInvoker(Sub()
+                                            ProgressBar1.Style = ProgressBarStyle.Continuous
+                                            ProgressBar1.Value = ProgressBar1.Maximum
+                                            ButtonInterrompi.Visible = False
+                                        End Sub))
 
         Catch ex As Threading.ThreadAbortException
             ' Interrompi: il thread finisce qui

@@ -51,6 +51,9 @@ Partial Public Class CompilaDocumentoForm
     End Sub
 
     Private Sub ScriviStato(ByVal text As String)
+        ' From the build thread the line goes through the form's thread: under Mono, drawing from
+        ' two threads at once corrupts the heap.
+        If Me.InvokeRequired Then Me.Invoke(New Action(Of String)(AddressOf ScriviStato), text) : Exit Sub
         ListBoxProgressi.Items.Add(text)
         ' Selecting the last item scrolls the list so the newest status line is visible.
         ListBoxProgressi.SelectedIndex = ListBoxProgressi.Items.Count - 1
