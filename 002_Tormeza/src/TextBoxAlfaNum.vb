@@ -65,21 +65,6 @@ Public Class TextBoxAlfaNum
     End Property
 
     ''' <summary>
-    ''' Returns the text as typed: the entity writes take it as a parameter or escape it
-    ''' themselves, and the search forms double the apostrophes of their filter values.
-    ''' </summary>
-    Public Overrides Property Text() As String
-        Get
-            Return MyBase.Text
-        End Get
-
-        Set(ByVal Value As String)
-            MyBase.Text = Value
-        End Set
-
-    End Property
-
-    ''' <summary>
     ''' Enter moves focus only in single-line mode. In multiline mode Enter still skips the KeyUp
     ''' handlers.
     ''' </summary>
