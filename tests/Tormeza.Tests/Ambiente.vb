@@ -109,6 +109,20 @@ Public Module Ambiente
         Throw New MissingMemberException(obj.GetType().Name, nome)
     End Sub
 
+    ''' <summary>Guida il dialogo di tipo T che il codice apre con ShowDialog, appena compare</summary>
+    Public Sub AlDialogo(Of T As Form)(ByVal azione As Action(Of T))
+        Dim tm As New Timer With {.Interval = 50}
+        AddHandler tm.Tick, Sub()
+                                Dim d As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+                                If d IsNot Nothing Then
+                                    tm.Stop()
+                                    tm.Dispose()
+                                    azione(d)
+                                End If
+                            End Sub
+        tm.Start()
+    End Sub
+
     ''' <summary>Chiama un metodo privato (per esempio un gestore di evento) dell'oggetto</summary>
     Public Function Chiama(ByVal obj As Object, ByVal nome As String, ParamArray args() As Object) As Object
         Dim mi As MethodInfo = obj.GetType().GetMethods(BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).First(Function(m) m.Name = nome AndAlso m.GetParameters().Length = args.Length)

@@ -13,18 +13,6 @@ Public Class ArchivioTests
         Return GetType(MainForm).Assembly.GetType("Tormeza.My.MySettings").GetProperty("Default").GetValue(Nothing)
     End Function
 
-    ' Quando il codice apre una finestra di tipo T, il test la compila e ne preme un pulsante
-    Private Shared Sub Rispondi(Of T As Form)(ByVal azione As Action(Of T))
-        Dim tm As New Timer With {.Interval = 50}
-        AddHandler tm.Tick, Sub()
-                                Dim frm As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
-                                If frm Is Nothing Then Return
-                                tm.Dispose()
-                                azione(frm)
-                            End Sub
-        tm.Start()
-    End Sub
-
     ' Gruppo, sottogruppo e tipo di documento aggiunti con le loro maschere (i pulsanti "+" di
     ' AcquisizioneDocumentiForm), aperte con Show
     Private Shared Sub NuovoTipoDocumento(ByVal opz As Object, ByVal dbCon As Object, ByVal descr As String, Optional ByVal chiede As Boolean = False)
@@ -161,15 +149,15 @@ Public Class ArchivioTests
             Dim opz As Object = Ambiente.Campo(f, "opz")
             Dim dbCon As Object = Ambiente.Campo(f, "dbCon")
             NuovoTipoDocumento(opz, dbCon, "Visura", True)
-            Rispondi(Of SelezionaDataForm)(Sub(d)
+            AlDialogo(Of SelezionaDataForm)(Sub(d)
                                                  Ambiente.Campo(d, "dtpData").Value = New Date(2030, 6, 30)
                                                  Ambiente.Campo(d, "buttonAddData").PerformClick()
                                              End Sub)
-            Rispondi(Of NoteForm)(Sub(n)
+            AlDialogo(Of NoteForm)(Sub(n)
                                         Ambiente.Campo(n, "txtNote").Text = "copia conforme"
                                         Ambiente.Campo(n, "ButtonConferma").PerformClick()
                                     End Sub)
-            Rispondi(Of UbicazioneForm)(Sub(u)
+            AlDialogo(Of UbicazioneForm)(Sub(u)
                                               Ambiente.Campo(u, "txtUbicaz").Text = "armadio 3"
                                               Ambiente.Campo(u, "ButtonConferma").PerformClick()
                                           End Sub)
@@ -263,7 +251,7 @@ Public Class ArchivioTests
             elenco.Show()
             Dim estratto As String = Path.Combine(Path.GetTempPath(), "Tormeza", Path.GetFileNameWithoutExtension(origine) & ".tech")
             For Each pwd As String In {"sbagliata", "segreta"}
-                Rispondi(Of ControlloPasswordForm)(Sub(c)
+                AlDialogo(Of ControlloPasswordForm)(Sub(c)
                                                          Ambiente.Campo(c, "txtPassword").Text = pwd
                                                          Ambiente.Campo(c, "ButtonConferma").PerformClick()
                                                      End Sub)

@@ -16,14 +16,6 @@ Public Class LicenzeTests
         Dim chiave As String = Environment.GetEnvironmentVariable(VarChiave)
         Dim f As New AttivazioneForm("R", con)
         Dim anteprima As String = Nothing
-        ' L'anteprima si apre con ShowDialog: il test ne legge il testo e la chiude
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each a As AnteprimaStampaForm In Application.OpenForms.OfType(Of AnteprimaStampaForm)().Where(Function(x) x.Visible).ToList()
-                                   anteprima = Ambiente.Campo(a, "CrystalReportViewer1").Controls(0).Text
-                                   a.Close()
-                               Next
-                           End Sub
         Try
             Ambiente.Messaggi.Clear() : Ambiente.Risposte.Clear()
             f.Show()
@@ -54,9 +46,12 @@ Public Class LicenzeTests
             Ambiente.Campo(f, "txtMail").Text = "info@rossi.example"
             Ambiente.Campo(f, "txtFax").Text = "0301234567"
             Ambiente.Messaggi.Clear()
-            t.Start()
+            ' L'anteprima si apre con ShowDialog: il test ne legge il testo e la chiude
+            AlDialogo(Of AnteprimaStampaForm)(Sub(a)
+                                                 anteprima = Ambiente.Campo(a, "CrystalReportViewer1").Controls(0).Text
+                                                 a.Close()
+                                             End Sub)
             stampa.PerformClick()
-            t.Stop()
             Assert.Empty(Ambiente.Messaggi)
             Assert.Equal("Officine Rossi Srl", Ambiente.Scalare(con, "SELECT AcqDescr AS v FROM Acquirente WHERE AcqCod = 1"))
             Assert.Equal("0301234567", Ambiente.Scalare(con, "SELECT AcqFax AS v FROM Acquirente WHERE AcqCod = 1"))
@@ -78,7 +73,6 @@ Public Class LicenzeTests
             Assert.Equal("1 - DVR Standard;2 - Modulistica;3 - Banca Dati Legislativa;", r.Moduli)
             Assert.NotEmpty(r.Release)
         Finally
-            t.Dispose()
             f.Close()
             Environment.SetEnvironmentVariable(VarChiave, chiave)
             Ambiente.Messaggi.Clear()

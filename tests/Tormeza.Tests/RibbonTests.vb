@@ -62,20 +62,6 @@ Public Class RibbonTests
         Assert.True(c.SelectedIndex >= 0, voce & " non in " & nome)
     End Sub
 
-    ' Guida il dialogo di tipo T che il codice apre con ShowDialog, appena compare
-    Private Sub AlDialogo(Of T As Form)(ByVal azione As Action(Of T))
-        Dim tm As New Timer With {.Interval = 50}
-        AddHandler tm.Tick, Sub()
-                                Dim d As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
-                                If d IsNot Nothing Then
-                                    tm.Stop()
-                                    tm.Dispose()
-                                    azione(d)
-                                End If
-                            End Sub
-        tm.Start()
-    End Sub
-
     ' Nel dialogo di ricerca a griglia: valore, Cerca, doppio clic sulla prima riga trovata
     Private Sub CercaInGriglia(ByVal d As Form, ByVal valore As String, ByVal griglia As String, ByVal doppioClic As String, Optional ByVal attese As Integer = 1)
         Scrivi(d, "txtValore", valore)

@@ -27,15 +27,8 @@ Public Class SlittamentiAnagraficheTests
             Assert.Equal("Carrello", CType(Ambiente.Campo(a, "txtNome"), Control).Text)
             ' e si ritrova con la ricerca
             premi("ButtonNuovo") : premi("ButtonAnnulla")
-            Using t As New Timer With {.Interval = 50}
-                AddHandler t.Tick, Sub()
-                                       For Each r As Form In Application.OpenForms.OfType(Of SostanzeAttrezziMansioniRicercaForm)().Where(Function(x) x.Visible).ToList()
-                                           Ambiente.Chiama(r, "dgvAliquote_CellDoubleClick", Nothing, New DataGridViewCellMouseEventArgs(0, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)))
-                                       Next
-                                   End Sub
-                t.Start()
-                premi("ButtonCerca")
-            End Using
+            AlDialogo(Of SostanzeAttrezziMansioniRicercaForm)(Sub(r) Ambiente.Chiama(r, "dgvAliquote_CellDoubleClick", Nothing, New DataGridViewCellMouseEventArgs(0, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))))
+            premi("ButtonCerca")
             Assert.Equal("Carrello", CType(Ambiente.Campo(a, "txtNome"), Control).Text)
         Finally
             For Each c As Form In f.MdiChildren : c.Dispose() : Next
@@ -107,13 +100,11 @@ Public Class SlittamentiAnagraficheTests
         Dim con As Object = Ambiente.Connessione()
         Ambiente.Comando(con, "INSERT INTO Aziende VALUES (1, 'Officina Rossi', 'Via Roma 1', '', '35100', '', 'Padova', 'PD', 'Meccanica', '', 1, '01234567890', '', '049000000', '', '')").ExecuteNonQuery()
         Dim aperta As Boolean = False
-        Using ff As New FormazioneForm(1, New Opzioni(), con), t As New Timer With {.Interval = 50}
-            AddHandler t.Tick, Sub()
-                                   For Each o As OrganismiPariteticiForm In Application.OpenForms.OfType(Of OrganismiPariteticiForm)().Where(Function(x) x.Visible).ToList()
-                                       aperta = True : o.DialogResult = DialogResult.Cancel
-                                   Next
-                               End Sub
-            t.Start()
+        Using ff As New FormazioneForm(1, New Opzioni(), con)
+            AlDialogo(Of OrganismiPariteticiForm)(Sub(o)
+                                                      aperta = True
+                                                      o.DialogResult = DialogResult.Cancel
+                                                  End Sub)
             Ambiente.Chiama(Ambiente.Campo(ff, "ButtonGestisciOrgParLavM"), "OnClick", EventArgs.Empty)
         End Using
         Assert.True(aperta)
