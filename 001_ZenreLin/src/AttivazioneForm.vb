@@ -35,6 +35,6 @@ Public Class AttivazioneForm
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim ab As New Attivazione
-        ab.ReadActivationFile("C:\lix.xml")
+        ab.ReadActivationFile("C:\lix.aps")
     End Sub
 End Class

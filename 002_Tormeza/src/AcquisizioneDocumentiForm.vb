@@ -456,7 +456,7 @@ Public Class AcquisizioneDocumentiForm
         End If
 
         ' When this returns -1, no file or attachment is written, but the temporary images are
-        ' still deleted and the form is disposed.
+        ' still deleted and the form is closed.
         Dim movId As Integer = MovimentoAcquisizione.InserisciMovimento(mov, dbCon)
 
         If movId <> -1 Then
@@ -635,10 +635,10 @@ Public Class AcquisizioneDocumentiForm
 
         ' Cancella le immagini temporanee create/copiate e chiude la maschera
         CancellaImmaginiTemporanee()
-        ' Both the panel, which a host may have taken through the Panel property, and the form are
-        ' disposed, so neither can be used after Fine.
+        ' The panel, which a host may have taken through the Panel property, is disposed and the
+        ' form closed, so neither can be used after Fine.
         PanelloPrincipale.Dispose()
-        Me.Dispose()
+        Me.Close()
 
     End Sub
 
@@ -646,7 +646,7 @@ Public Class AcquisizioneDocumentiForm
         ' Cancella le immagini temporanee e chiude la maschera
         CancellaImmaginiTemporanee()
         PanelloPrincipale.Dispose()
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub buttonAddDocumento_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonAddDocumento.Click

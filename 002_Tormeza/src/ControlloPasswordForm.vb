@@ -16,14 +16,14 @@ Public Class ControlloPasswordForm
 
     'pulsante annulla
     Private Sub ButtonAnnulla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAnnulla.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     'pulsante conferma
     Private Sub ButtonConferma_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonConferma.Click
-        ' Read the text before Dispose, which also disposes the text box.
+        ' Password stays readable after the form closes.
         pwd = Me.txtPassword.Text
-        Me.Dispose()
+        Me.Close()
     End Sub
 
 End Class

@@ -37,7 +37,7 @@ Public Class DatiDocumentoAllegatoForm
     End Sub
 
     Private Sub ButtonAnnulla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAnnulla.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub ButtonConferma_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonConferma.Click
@@ -63,7 +63,7 @@ Public Class DatiDocumentoAllegatoForm
         ' OperazioneConfermata False.
         confermato = True
 
-        Me.Dispose()
+        Me.Close()
 
     End Sub
 

@@ -15,13 +15,13 @@ Public Class NoteForm
     End Sub
 
     Private Sub ButtonAnnulla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAnnulla.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub ButtonConferma_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonConferma.Click
-        ' Copy before Dispose; Note stays readable afterwards.
+        ' Note stays readable after the form closes.
         nota = txtNote.Text
-        Me.Dispose()
+        Me.Close()
     End Sub
 
 

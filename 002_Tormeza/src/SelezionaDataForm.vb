@@ -70,7 +70,7 @@ Public Class SelezionaDataForm
         ' Date is a value type, so Nothing sets the default 01/01/0001 rather than an empty value.
         ' Callers can tell a cleared date only by an empty StringaDataSelezionata.
         data = Nothing
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub buttonAddData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonAddData.Click
@@ -78,6 +78,6 @@ Public Class SelezionaDataForm
         ' also keeps the picker's time of day.
         dataString = Me.dtpData.Value.ToShortDateString
         data = Me.dtpData.Value
-        Me.Dispose()
+        Me.Close()
     End Sub
 End Class

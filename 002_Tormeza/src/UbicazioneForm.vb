@@ -19,12 +19,12 @@ Public Class UbicazioneForm
     End Sub
 
     Private Sub ButtonAnnulla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAnnulla.Click
-        Me.Dispose()
+        Me.Close()
 
     End Sub
 
     Private Sub ButtonConferma_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonConferma.Click
         ubic = txtUbicaz.Text
-        Me.Dispose()
+        Me.Close()
     End Sub
 End Class

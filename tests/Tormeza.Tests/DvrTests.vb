@@ -600,11 +600,23 @@ Public Class DvrTests
         Dim prima As Object = Dato("SELECT AllPres AS v FROM Allegati WHERE AllCod = 1")
         Premi("ButtonOpzioni")
         Assert.NotEqual(prima, Dato("SELECT AllPres AS v FROM Allegati WHERE AllCod = " & CStr(allegato)))
-        ' I documenti dell'azienda: nessuno ancora acquisito
-        Dim documenti As Integer = -1
-        Dialogo(Of AziendaDocumentiForm)(Sub(d) documenti = Griglia("dgvDocumenti", d).RowCount)
+        ' I documenti dell'azienda: nessuno ancora acquisito; Acquisisci, annullato, lascia l'elenco
+        ' abilitato e il suo pulsante riapre l'acquisizione
+        Dim documenti As Integer = -1, acquisizioni As Integer = 0
+        Dialogo(Of AziendaDocumentiForm)(Sub(d)
+                                             documenti = Griglia("dgvDocumenti", d).RowCount
+                                             For i As Integer = 1 To 2
+                                                 Dialogo(Of AcquisizioneDocumentiForm)(Sub(a)
+                                                                                           acquisizioni += 1
+                                                                                           Premi("buttonAnnulla", a)
+                                                                                       End Sub)
+                                                 Premi("buttonAcquisisci", d)
+                                                 Assert.True(d.Enabled)
+                                             Next
+                                         End Sub)
         Premi("ButtonDocumenti")
         Assert.Equal(0, documenti)
+        Assert.Equal(2, acquisizioni)
 
         Riapri(cod)
         Assert.Equal("1", Testo("txtRevNum").Text)

@@ -454,8 +454,8 @@ Public Class RibbonTests
         End Try
     End Sub
 
-    ' Banca dati legislativa: la legge si aggiunge, si trova, si modifica e si elimina; aprirne il
-    ' testo resta dietro il controllo della versione dimostrativa
+    ' Banca dati legislativa: il testo di ogni legge portata dal programma si apre, dietro il
+    ' controllo della versione dimostrativa; la legge si aggiunge, si trova, si modifica e si elimina
     <Fact>
     Public Sub BancaDatiLegislativa_CreaTrovaModificaElimina()
         ' Le date si scrivono e si leggono come in Italia
@@ -468,6 +468,19 @@ Public Class RibbonTests
             Assert.Equal(4, dgv.RowCount)
             Ambiente.Chiama(frm, "dgvLegislazione_CellMouseClick", dgv, New DataGridViewCellMouseEventArgs(dgv.Columns("Apri").Index, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
             Assert.Equal({"L'apertura del documento non è disponibile nella versione demo!"}, Ambiente.Messaggi)
+            ' Dietro il controllo demo Apri estrae il testo di ogni legge portata dal programma e
+            ' lo passa al sistema (qui nessun programma lo apre)
+            Protezione.Demo = False
+            For i As Integer = 0 To 3
+                Dim pdf As String = Path.Combine(Path.GetTempPath(), "Tormeza", Path.ChangeExtension(CStr(dgv.Rows(i).Cells("LegFile").Value), ".pdf"))
+                File.Delete(pdf)
+                Dim ex As Exception = Record.Exception(Sub() Ambiente.Chiama(frm, "dgvLegislazione_CellMouseClick", dgv, New DataGridViewCellMouseEventArgs(dgv.Columns("Apri").Index, i, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))))
+                Assert.True(ex Is Nothing OrElse TypeOf ex Is ComponentModel.Win32Exception)
+                Dim lettore As New iTextSharp.text.pdf.PdfReader(pdf)
+                Assert.Equal(1, lettore.NumberOfPages)
+                lettore.Close()
+            Next
+            Assert.Single(Ambiente.Messaggi)
 
             Dim testo As String = Path.Combine(Ambiente.Cartella, "circolare.pdf")
             File.WriteAllText(testo, "%PDF-1.4")
@@ -501,11 +514,12 @@ Public Class RibbonTests
             Assert.Equal(4, Conta(f, "Legislazione"))
         Finally
             Chiudi(f)
+            Protezione.Demo = True
             Threading.Thread.CurrentThread.CurrentCulture = cultura
         End Try
     End Sub
 
-    ' Modulistica: la ricerca dei modelli; salvarne una copia resta dietro il controllo demo
+    ' Modulistica: la ricerca dei modelli; salvarne una copia, dietro il controllo demo
     <Fact>
     Public Sub Modulistica_CercaESalvataggioDemo()
         Dim f As MainForm = Ambiente.AvviaMainForm()
@@ -519,9 +533,23 @@ Public Class RibbonTests
             Assert.Equal("Registro delle presenze ai corsi", dgv.Rows(0).Cells("ModDescr").Value)
             Ambiente.Chiama(frm, "dgvLegislazione_CellMouseClick", dgv, New DataGridViewCellMouseEventArgs(dgv.Columns("Salva").Index, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
             Assert.Equal({"Il salvataggio del documento non è disponibile nella versione demo!"}, Ambiente.Messaggi)
+            ' Dietro il controllo demo ogni modello portato dal programma si salva dove si sceglie
+            Protezione.Demo = False
+            Scrivi(frm, "txtValore", "")
+            Premi(frm, "ButtonCerca")
+            Dim titoli As String() = {"CONSEGNA DEI DISPOSITIVI", "REGISTRO DELLE PRESENZE", "SEGNALAZIONE DI INFORTUNIO"}
+            For i As Integer = 0 To 2
+                Dim copia As String = Path.Combine(Ambiente.Cartella, Guid.NewGuid().ToString("N") & ".doc")
+                Ambiente.Percorsi.Enqueue(copia)
+                Ambiente.Chiama(frm, "dgvLegislazione_CellMouseClick", dgv, New DataGridViewCellMouseEventArgs(dgv.Columns("Salva").Index, i, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+                Assert.Equal("Documento salvato correttamente!", Ambiente.Messaggi.Last())
+                Assert.Contains(titoli(i), File.ReadAllText(copia))
+            Next
+            Assert.Equal(4, Ambiente.Messaggi.Count)
             ChiudiFigli(f)
         Finally
             Chiudi(f)
+            Protezione.Demo = True
         End Try
     End Sub
 
@@ -584,7 +612,7 @@ Public Class RibbonTests
     End Sub
 
     ' Informazioni su..., Guida, Web, i programmi ospiti e i tre strumenti di attivazione: qui
-    ' nessun programma ospite né manuale c'è, e per ognuno compare il messaggio del codice
+    ' nessun programma ospite c'è, e per ognuno compare il messaggio del codice
     <Fact>
     Public Sub Informazioni_Programmi_Attivazione()
         Dim f As MainForm = Ambiente.AvviaMainForm()
@@ -600,14 +628,17 @@ Public Class RibbonTests
             Assert.False(String.IsNullOrEmpty(titolo))
             Assert.Matches("^Versione \d+\.\d\d$", versione)
 
-            For Each k As String In {"WordNewDoc", "ExcelNewDoc", "AccessNewDoc", "Guida", "Richiedi chiave di attivazione", "Attiva modulo", "Rimuovi Licenze"}
+            For Each k As String In {"WordNewDoc", "ExcelNewDoc", "AccessNewDoc", "Richiedi chiave di attivazione", "Attiva modulo", "Rimuovi Licenze"}
                 Ambiente.Clicca(f, k)
             Next
-            Assert.Equal({"Microsoft Word non risulta correttamente installato!", "Microsoft Excel non risulta correttamente installato!", "Microsoft Access non risulta correttamente installato!", "Impossibile trovare il file " & Application.StartupPath & "\guide\Manuale TORMEZA.pdf", "Funzione non disponibile nella versione demo!", "Funzione non disponibile nella versione demo!", "Funzione non disponibile nella versione demo!"}, Ambiente.Messaggi)
+            Assert.Equal({"Microsoft Word non risulta correttamente installato!", "Microsoft Excel non risulta correttamente installato!", "Microsoft Access non risulta correttamente installato!", "Funzione non disponibile nella versione demo!", "Funzione non disponibile nella versione demo!", "Funzione non disponibile nella versione demo!"}, Ambiente.Messaggi)
             ' Blocco note e calcolatrice mostrano il messaggio dell'eccezione
             Ambiente.Clicca(f, "Blocco Note")
             Ambiente.Clicca(f, "Calcolatrice")
-            Assert.Equal(9, Ambiente.Messaggi.Count)
+            Assert.Equal(8, Ambiente.Messaggi.Count)
+            ' La Guida trova il manuale portato dal programma e lo passa al sistema
+            Ambiente.Clicca(f, "Guida")
+            Assert.DoesNotContain(Ambiente.Messaggi, Function(m) m.StartsWith("Impossibile trovare il file"))
             ' Web avvia l'indirizzo senza Try: senza browser l'eccezione arriva al chiamante
             Dim ex As Exception = Record.Exception(Sub() Ambiente.Clicca(f, "Web"))
             Assert.True(ex Is Nothing OrElse TypeOf ex Is ComponentModel.Win32Exception)

@@ -206,14 +206,14 @@ INSERT INTO Modulistica VALUES (17, 'Datore di lavoro addetto antincendio', 'Dat
 INSERT INTO Modulistica VALUES (18, 'Datore di lavoro ASPP', 'Datore ASPP.doc', 'Datore di lavoro');
 INSERT INTO Modulistica VALUES (19, 'Verbale di sopralluogo', 'Verbale sopralluogo.doc', '');
 
-INSERT INTO Modelli VALUES (1, 'Verbale di consegna dei DPI', 'Verbale consegna DPI.dat');
+INSERT INTO Modelli VALUES (1, 'Verbale di consegna dei DPI', 'modulistica\Consegna DPI.doc');
 INSERT INTO Modelli VALUES (2, 'Registro delle presenze ai corsi', 'Registro presenze.dat');
 INSERT INTO Modelli VALUES (3, 'Segnalazione di infortunio', 'Segnalazione infortunio.dat');
 
-INSERT INTO Legislazione VALUES (1, '2008-04-09 00:00:00', 'Decreto legislativo', '81', 'Tutela della salute e della sicurezza nei luoghi di lavoro', 'DLgs 81-2008.pdf', 1);
-INSERT INTO Legislazione VALUES (2, '2009-08-03 00:00:00', 'Decreto legislativo', '106', 'Disposizioni integrative e correttive del decreto legislativo 9 aprile 2008, n. 81', 'DLgs 106-2009.pdf', 1);
-INSERT INTO Legislazione VALUES (3, '1998-03-10 00:00:00', 'Decreto ministeriale', '', 'Criteri generali di sicurezza antincendio e per la gestione dell''emergenza nei luoghi di lavoro', 'DM 10-03-1998.pdf', 1);
-INSERT INTO Legislazione VALUES (4, '2003-07-15 00:00:00', 'Decreto ministeriale', '388', 'Regolamento sul pronto soccorso aziendale', 'DM 388-2003.pdf', 1);
+INSERT INTO Legislazione VALUES (1, '2008-04-09 00:00:00', 'Decreto legislativo', '81', 'Tutela della salute e della sicurezza nei luoghi di lavoro', 'DLgs 81-2008.dat', 1);
+INSERT INTO Legislazione VALUES (2, '2009-08-03 00:00:00', 'Decreto legislativo', '106', 'Disposizioni integrative e correttive del decreto legislativo 9 aprile 2008, n. 81', 'DLgs 106-2009.dat', 1);
+INSERT INTO Legislazione VALUES (3, '1998-03-10 00:00:00', 'Decreto ministeriale', '', 'Criteri generali di sicurezza antincendio e per la gestione dell''emergenza nei luoghi di lavoro', 'DM 10-03-1998.dat', 1);
+INSERT INTO Legislazione VALUES (4, '2003-07-15 00:00:00', 'Decreto ministeriale', '388', 'Regolamento sul pronto soccorso aziendale', 'DM 388-2003.dat', 1);
 
 INSERT INTO Famiglie VALUES (1, 'Luoghi di lavoro', -1, '');
 INSERT INTO Famiglie VALUES (2, 'Rischio elettrico', -1, '');
