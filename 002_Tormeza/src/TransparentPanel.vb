@@ -20,8 +20,39 @@ Public Class TransparentPanel : Inherits Panel
     Protected Overrides Sub OnPaintBackground(ByVal e As PaintEventArgs)
     End Sub
 
+    ''' <summary>
+    ''' Where WS_EX_TRANSPARENT is ignored (Mono), the panel draws what lies beneath it: its parent,
+    ''' then each sibling it covers but other panels, since DrawToBitmap leaves a control's children
+    ''' out there.
+    ''' </summary>
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso Parent IsNot Nothing Then
+            For Each c As Control In {Parent}.Concat(Parent.Controls.Cast(Of Control)().Reverse().Where(Function(s) Not TypeOf s Is TransparentPanel AndAlso s.Visible AndAlso s.Bounds.IntersectsWith(Bounds)))
+                Using bmp As New Bitmap(Math.Max(1, c.Width), Math.Max(1, c.Height))
+                    c.DrawToBitmap(bmp, New Rectangle(Point.Empty, bmp.Size))
+                    e.Graphics.DrawImage(bmp, If(c Is Parent, Point.Empty, c.Location) - New Size(Location))
+                End Using
+            Next
+        End If
         Dim fillBrush As SolidBrush = New SolidBrush(Color.Transparent)
         e.Graphics.FillRectangle(fillBrush, New Rectangle(0, 0, Me.Width, Me.Height))
+    End Sub
+
+    ''' <summary>
+    ''' There the panel is painted again whenever its parent or a sibling but another panel is, so a
+    ''' field written while locked shows its new text.
+    ''' </summary>
+    Protected Overrides Sub OnParentChanged(ByVal e As EventArgs)
+        MyBase.OnParentChanged(e)
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso Parent IsNot Nothing Then
+            For Each c As Control In {Parent}.Concat(Parent.Controls.Cast(Of Control)().Where(Function(s) Not TypeOf s Is TransparentPanel))
+                RemoveHandler c.Invalidated, AddressOf Ridisegna
+                AddHandler c.Invalidated, AddressOf Ridisegna
+            Next
+        End If
+    End Sub
+
+    Private Sub Ridisegna(ByVal sender As Object, ByVal e As InvalidateEventArgs)
+        Me.Invalidate()
     End Sub
 End Class
