@@ -4,6 +4,8 @@ Imports System.Drawing.Drawing2D
 ''' </summary>
 Public Class TransparentPanel : Inherits Panel
 
+    Private Shared ReadOnly SottoMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+
     Protected Overrides ReadOnly Property CreateParams() As CreateParams
         Get
             Dim lparams As Windows.Forms.CreateParams = MyBase.CreateParams
@@ -26,7 +28,7 @@ Public Class TransparentPanel : Inherits Panel
     ''' out there.
     ''' </summary>
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
-        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso Parent IsNot Nothing Then
+        If SottoMono AndAlso Parent IsNot Nothing Then
             For Each c As Control In {Parent}.Concat(Parent.Controls.Cast(Of Control)().Reverse().Where(Function(s) Not TypeOf s Is TransparentPanel AndAlso s.Visible AndAlso s.Bounds.IntersectsWith(Bounds)))
                 Using bmp As New Bitmap(Math.Max(1, c.Width), Math.Max(1, c.Height))
                     c.DrawToBitmap(bmp, New Rectangle(Point.Empty, bmp.Size))
@@ -44,7 +46,7 @@ Public Class TransparentPanel : Inherits Panel
     ''' </summary>
     Protected Overrides Sub OnParentChanged(ByVal e As EventArgs)
         MyBase.OnParentChanged(e)
-        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso Parent IsNot Nothing Then
+        If SottoMono AndAlso Parent IsNot Nothing Then
             For Each c As Control In {Parent}.Concat(Parent.Controls.Cast(Of Control)().Where(Function(s) Not TypeOf s Is TransparentPanel))
                 RemoveHandler c.Invalidated, AddressOf Ridisegna
                 AddHandler c.Invalidated, AddressOf Ridisegna
@@ -52,7 +54,10 @@ Public Class TransparentPanel : Inherits Panel
         End If
     End Sub
 
+    ''' <summary>
+    ''' A panel taken off its field (enabling clears it) unhooks itself instead of painting again.
+    ''' </summary>
     Private Sub Ridisegna(ByVal sender As Object, ByVal e As InvalidateEventArgs)
-        Me.Invalidate()
+        If Parent Is Nothing Then RemoveHandler CType(sender, Control).Invalidated, AddressOf Ridisegna Else Me.Invalidate()
     End Sub
 End Class
