@@ -32,6 +32,10 @@ Namespace Global.System.Data.OleDb
         Public Sub Open()
             Me.Sqlite.Open()
         End Sub
+
+        Public Sub Dispose()
+            Me.Sqlite.Dispose()
+        End Sub
     End Class
 
     Public Class OleDbParameter
@@ -55,6 +59,8 @@ Namespace Global.System.Data.OleDb
     End Class
 
     Public Class OleDbCommand
+        Implements IDisposable
+
         Private ReadOnly testo As String
         Private ReadOnly con As OleDbConnection
         Public ReadOnly Property Parameters As New OleDbParameterCollection
@@ -76,7 +82,7 @@ Namespace Global.System.Data.OleDb
             End Using
         End Function
 
-        Public Sub Dispose()
+        Public Sub Dispose() Implements IDisposable.Dispose
         End Sub
 
         ' Date and time in the one form stored for every date column.
