@@ -6,10 +6,11 @@ Imports System.Xml.Xsl
 Public Class ConvertToRs
 
     Friend Function GetADORS(ByVal ds As System.Data.DataSet, ByVal outputfile As String) As Long
+        Dim output As XmlTextWriter = Nothing
         Try
             'Create a new empty textstream and a converted stream
             Dim tstr As MemoryStream
-            Dim output As New XmlTextWriter(outputfile, System.Text.Encoding.Default)
+            output = New XmlTextWriter(outputfile, System.Text.Encoding.Default)
 
             'Write -  NameSpaces, Schema , and data'
             WriteADONamespaces(output)
@@ -24,6 +25,7 @@ Public Class ConvertToRs
             'Return one on sucessful completation'
             Return 1
         Catch ex As Exception
+            If output IsNot Nothing Then output.Close()
             Err.Raise(100, ex.Source, ex.ToString)
         End Try
     End Function
