@@ -46,7 +46,11 @@ Public Class AnteprimaImmagine
             If Not Value Is Nothing Then
                 If Value.Length > 0 Then
                     ' Image.FromFile keeps the file open for as long as the image exists.
+                    Dim oldImage As Image = Me.PictureBox.Image
                     Me.PictureBox.Image = Image.FromFile(Value)
+                    If oldImage IsNot Nothing Then
+                        oldImage.Dispose()
+                    End If
                     PictureBox.SizeMode = PictureBoxSizeMode.StretchImage
                 Else
                     If Me.PictureBox.Image IsNot Nothing Then
