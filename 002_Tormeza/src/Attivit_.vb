@@ -177,6 +177,7 @@ Public Class Attività
             If Not rd.IsDBNull(0) Then n = rd.GetInt32(0)
         End While
         rd.Close()
+        cmd.Dispose()
 
         If n = 0 Then
             ' DefaultButton2 makes No the default, so pressing Enter alone never deletes.
