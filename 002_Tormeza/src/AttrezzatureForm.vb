@@ -617,6 +617,7 @@ Public Class AttrezzatureForm
         formRicercaAttrezzi.ShowDialog()
 
         Dim codiceSostanzaAttrezzoSelezionato As Integer = formRicercaAttrezzi.CodiceSostanzaAttrezzoSelezionato
+        formRicercaAttrezzi.Dispose()
         If (codiceSostanzaAttrezzoSelezionato > 0) Then
             With Attrezzo.DettaglioAttrezzo(codiceSostanzaAttrezzoSelezionato, Me.dbCon)
                 Dim att As New Attrezzatura()
