@@ -366,6 +366,7 @@ Public Class Azienda
         comm.Parameters.AddWithValue("@AziePlanFile", If(planFileName, ""))
         Try
             comm.ExecuteNonQuery()
+            isIns = True
         Catch ex As Exception
             isIns = False
         End Try
@@ -514,6 +515,7 @@ Public Class Azienda
             End Try
         End If
 
+        resEli = True
         Return resEli
     End Function
 
@@ -529,7 +531,7 @@ Public Class Azienda
         ' code. It does not touch the Aziende rows, and it does not move work areas, hazards
         ' or attachments. The four steps are separate statements with no transaction, so an
         ' error leaves earlier steps applied. The error is shown and the next step still runs.
-        Dim resEli As Boolean = False
+        Dim resEli As Boolean = True
         Dim query As String = ""
         ' 1. Travasamento sedi Operative
         query = "UPDATE Sedi_Operative SET SeopAzieCod = " & codAzNew _
@@ -541,6 +543,7 @@ Public Class Azienda
             comm.ExecuteNonQuery()
         Catch ex As Exception
             MsgBox(ex.Message)
+            resEli = False
         End Try
         ' 2. Travasamento Lavoratori
         query = "UPDATE Lavoratori SET LavoAzieCod = " & codAzNew _
@@ -550,6 +553,7 @@ Public Class Azienda
             comm.ExecuteNonQuery()
         Catch ex As Exception
             MsgBox(ex.Message)
+            resEli = False
         End Try
         ' 3. Travasamento rappresentanti legali
         query = "UPDATE Anagrafica_Rapp_Legali SET RaleAzieCod = " & codAzNew _
@@ -559,6 +563,7 @@ Public Class Azienda
             comm.ExecuteNonQuery()
         Catch ex As Exception
             MsgBox(ex.Message)
+            resEli = False
         End Try
         ' 4. Travasamento medici
         query = "UPDATE Anagrafica_Medici SET MediAzieCod = " & codAzNew _
@@ -568,7 +573,9 @@ Public Class Azienda
             comm.ExecuteNonQuery()
         Catch ex As Exception
             MsgBox(ex.Message)
+            resEli = False
         End Try
+        Return resEli
     End Function
 
     ''' <summary>
