@@ -79,6 +79,7 @@ Public Class AziendaDocumentiForm
         ' ShowDialog blocks until the form closes, and the list is reloaded whatever the outcome.
         frm.Icon = Icon
         frm.ShowDialog()
+        frm.Dispose()
 
         ' Effettua il reload dell'elenco dei documenti
         loadDocumenti()
@@ -112,6 +113,7 @@ Public Class AziendaDocumentiForm
         frm.ShowDialog()
         ' Effettua il reload del dataGridView
         If frm.OperazioneConfermata Then loadDocumenti()
+        frm.Dispose()
     End Sub
 
     Private Sub dgvDocumenti_CellMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvDocumenti.CellMouseDoubleClick
@@ -126,6 +128,7 @@ Public Class AziendaDocumentiForm
                 pwdForm.Icon = Icon
                 pwdForm.ShowDialog()
                 Dim pwd As String = pwdForm.Password
+                pwdForm.Dispose()
                 ' A wrong password exits before the file is opened.
                 If Not pwd.Equals(opz.OpzioniDiAcquisizione.PasswordDocumenti) Then
                     MsgBox("Password errata!", MsgBoxStyle.Exclamation)
@@ -148,6 +151,7 @@ Public Class AziendaDocumentiForm
             Dim row As DataGridViewRow = dgvDocumenti.SelectedRows(0)
             Dim allegato As String = row.Cells("DocFile").Value
             Dim elencoFile As List(Of String) = AcquiredDocument.Extract(allegato)
+            Dim errori As Boolean = False
             For Each nomeFile As String In elencoFile
                 Try
                     ' Only the file name is kept, and copies overwrite existing files, so two
@@ -157,6 +161,7 @@ Public Class AziendaDocumentiForm
                 Catch ex As Exception
                     ' A failed copy is reported and the loop continues with the next file.
                     MsgBox(ex.Message, MsgBoxStyle.Critical)
+                    errori = True
                 End Try
             Next
             Dim msg As String = ""
@@ -165,7 +170,7 @@ Public Class AziendaDocumentiForm
             Else
                 msg = "Documenti copiati correttamente!"
             End If
-            MsgBox(msg, MsgBoxStyle.Information)
+            If Not errori Then MsgBox(msg, MsgBoxStyle.Information)
         End If
     End Sub
 
