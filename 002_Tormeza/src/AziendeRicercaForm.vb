@@ -67,7 +67,7 @@ Public Class AziendeRicercaForm
         Me.dgvAziende.Columns("AzieFraz").Width = 150
         Me.dgvAziende.Columns("AzieFraz").HeaderText = "Frazione"
         Me.dgvAziende.Columns("AzieCap").Width = 80
-        Me.dgvAziende.Columns("AzieCod").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+        Me.dgvAziende.Columns("AzieCap").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         Me.dgvAziende.Columns("AzieCap").HeaderText = "CAP"
         Me.dgvAziende.Columns("AzieCitta").Width = 200
         Me.dgvAziende.Columns("AzieCitta").HeaderText = "Città"
