@@ -160,11 +160,11 @@ Public Class BancaDatiLegislativaRicercaForm
                 ' text.
                 Select Case cmbCriteri.SelectedItem
                     Case "Contiene"
-                        sql += " LIKE '%" & valoreCercare & "%'"
+                        sql += " LIKE '%" & EscapeLike(valoreCercare) & "%'"
                     Case "Inizia con"
-                        sql += " LIKE '" & valoreCercare & "%'"
+                        sql += " LIKE '" & EscapeLike(valoreCercare) & "%'"
                     Case "Finisce con"
-                        sql += " LIKE '%" & valoreCercare & "'"
+                        sql += " LIKE '%" & EscapeLike(valoreCercare) & "'"
                     Case "Uguale a"
                         Select Case tipoCampo
                             Case "testo"

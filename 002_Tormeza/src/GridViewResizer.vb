@@ -4,6 +4,14 @@
 Public Module Utility
 
     ''' <summary>
+    ''' Racchiude tra parentesi quadre i caratteri speciali di un'espressione LIKE di un filtro
+    ''' (DataTable.Select), così che il testo cercato valga lettera per lettera.
+    ''' </summary>
+    Public Function EscapeLike(ByVal valore As String) As String
+        Return System.Text.RegularExpressions.Regex.Replace(valore, "[\[\]*%]", "[$0]")
+    End Function
+
+    ''' <summary>
     ''' Adatta la larghezza delle colonne di una griglia alla sua larghezza attuale, partendo dalle
     ''' larghezze impostate per la larghezza di riferimento (quella del designer).
     ''' </summary>
