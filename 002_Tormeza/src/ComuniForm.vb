@@ -168,7 +168,7 @@ Public Class ComuniForm
     Private Sub dgvModPag_Sorted(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvComuni.Sorted
         Dim finito As Boolean = False
         Dim i As Integer = 0
-        While Not finito
+        While Not finito And i < dgvComuni.RowCount
             If dgvComuni.Rows(i).Cells(0).Value = codComune Then
                 dgvComuni.Rows(i).Cells(0).Selected = True
                 finito = True
@@ -284,11 +284,16 @@ Public Class ComuniForm
             If ris = MsgBoxResult.Yes Then
                 If Comune.ModificaComune(c, dbCon) Then
                     dgvComuni.Enabled = True
-                    ' Codice cannot change in edit mode, and the reload sorts by ComuCod. So the
-                    ' edited entry is taken back by its old row index, with the flag keeping
-                    ' codComune and selectedRow fixed meanwhile.
+                    ' Codice cannot change in edit mode, so the edited entry is found again by its
+                    ' code after the reload, with the flag keeping codComune and selectedRow fixed
+                    ' meanwhile.
                     alreadySelected = True
                     loadComuni()
+                    Dim r As Integer = 0
+                    While r < dgvComuni.RowCount - 1 AndAlso Not dgvComuni.Item(0, r).Value = c.Codice
+                        r += 1
+                    End While
+                    selectedRow = r
                     dgvComuni.Item(0, selectedRow).Selected = True
                     Dim codice As String = dgvComuni.Item(0, selectedRow).Value
                     codComune = codice
@@ -311,6 +316,7 @@ Public Class ComuniForm
         form.Icon = Me.Icon
         form.ShowDialog()
         Dim cod As String = form.CodiceComuneSelezionato
+        form.Dispose()
         ' An empty code leaves the current entry as it is.
         If cod.Length > 0 Then
             codComune = cod
