@@ -9,9 +9,10 @@ Public Class CopiaAziendaForm
         InitializeComponent()
     End Sub
     Private Sub txtCodice_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCodice.LostFocus
-        If txtCodice.Text.Length > 0 Then
-            If Azienda.EsisteAzienda(CInt(txtCodice.Text), dbCon) Then
-                txtAzRagSoc.Text = Azienda.DettaglioAzienda(CInt(txtCodice.Text), dbCon).RagioneSociale
+        Dim codice As Integer
+        If txtCodice.Text.Length > 0 AndAlso Integer.TryParse(txtCodice.Text, codice) Then
+            If Azienda.EsisteAzienda(codice, dbCon) Then
+                txtAzRagSoc.Text = Azienda.DettaglioAzienda(codice, dbCon).RagioneSociale
             Else
                 txtAzRagSoc.Text = ""
             End If
@@ -24,6 +25,7 @@ Public Class CopiaAziendaForm
         aziende.Icon = Me.Icon
         aziende.ShowDialog()
         Dim CodAzienda As Integer = aziende.CodiceAziendaSelezionata
+        aziende.Dispose()
         If CodAzienda > -1 Then
             txtCodice.Text = CStr(CodAzienda)
             txtAzRagSoc.Text = Azienda.DettaglioAzienda(CodAzienda, dbCon).RagioneSociale
@@ -36,7 +38,7 @@ Public Class CopiaAziendaForm
         If txtCodice.Text.Length = 0 Then
             MsgBox("Seleziona l'azienda da copiare!", MsgBoxStyle.Exclamation)
             txtCodice.Focus()
-        ElseIf Not Azienda.EsisteAzienda(CInt(txtCodice.Text), dbCon) Then
+        ElseIf Not Integer.TryParse(txtCodice.Text, Nothing) OrElse Not Azienda.EsisteAzienda(CInt(txtCodice.Text), dbCon) Then
             MsgBox("Il codice inserito non è associato a nessun'azienda!", MsgBoxStyle.Exclamation)
             txtCodice.Focus()
         Else
