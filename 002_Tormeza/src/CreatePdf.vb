@@ -33,6 +33,7 @@ Public Class CreatePdf
 
         Catch ex As Exception
             doc.Close()
+            Throw
 
         End Try
 
@@ -44,6 +45,8 @@ Public Class CreatePdf
         ' The result is written to "_temp.pdf" in the Tormeza temp folder, which must already
         ' exist, and then replaces the original file.
         Dim oInputFs As FileStream = New FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.Read)
+        Dim oOutputFs As FileStream = Nothing
+        Dim oPdfReader As iTextSharp.text.pdf.PdfReader = Nothing
 
         Dim tmpPath As String = Path.Combine(System.IO.Path.GetTempPath(), "Tormeza")
         Dim tmpOutputPath As String = tmpPath & "\_temp.pdf"
@@ -55,9 +58,10 @@ Public Class CreatePdf
             End Try
         End If
 
-        Dim oOutputFs As FileStream = New FileStream(tmpOutputPath, FileMode.Create, FileAccess.Write, FileShare.None)
+        Try
+        oOutputFs = New FileStream(tmpOutputPath, FileMode.Create, FileAccess.Write, FileShare.None)
 
-        Dim oPdfReader As iTextSharp.text.pdf.PdfReader = New iTextSharp.text.pdf.PdfReader(oInputFs)
+        oPdfReader = New iTextSharp.text.pdf.PdfReader(oInputFs)
         ' True opens the stamper in append mode, so the existing content is kept and the new pages
         ' are added as an update.
         Dim oPdfStamper As iTextSharp.text.pdf.PdfStamper = New iTextSharp.text.pdf.PdfStamper(oPdfReader, oOutputFs, "1"c, True)
@@ -73,6 +77,10 @@ Public Class CreatePdf
 
             Dim pdfContentByte As iTextSharp.text.pdf.PdfContentByte = oPdfStamper.GetOverContent(nPageCount)
             pdfContentByte.PdfWriter.SetMargins(0, 0, 0, 0)
+
+            If strImg.StartsWith(".\") Then
+                strImg = Path.Combine(Application.StartupPath, strImg)
+            End If
 
             Dim img As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(New Uri(strImg))
 
@@ -93,6 +101,13 @@ Public Class CreatePdf
 
         oInputFs.Close()
         oOutputFs.Close()
+
+        Catch
+            If oPdfReader IsNot Nothing Then oPdfReader.Close()
+            If oOutputFs IsNot Nothing Then oOutputFs.Close()
+            oInputFs.Close()
+            Throw
+        End Try
 
         Dim fullpath As String = Path.GetFullPath(fileName)
         File.Delete(fileName)
