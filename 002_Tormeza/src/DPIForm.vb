@@ -280,12 +280,11 @@ Public Class DPIForm
             cmbGruppo.Focus()
             Exit Sub
         End If
-        ' If Integer.Parse rejects the text, the exception is swallowed and these checks are
-        ' skipped. The item is then saved without a duration.
+        ' If Integer.Parse rejects the text, the user is warned and the item is not saved.
         If txtDurata.Text.Length > 0 Then
             Try
                 Dim durata As Integer = Integer.Parse(txtDurata.Text)
-                If durata = 0 Then
+                If durata <= 0 Then
                     MsgBox("Inserisci una durata superiore a 0!", MsgBoxStyle.Exclamation)
                     txtDurata.Focus()
                     Exit Sub
@@ -296,6 +295,9 @@ Public Class DPIForm
                     Exit Sub
                 End If
             Catch ex As Exception
+                MsgBox("Inserisci una durata valida!", MsgBoxStyle.Exclamation)
+                txtDurata.Focus()
+                Exit Sub
             End Try
         End If
         Dim currDPI As New DPI
