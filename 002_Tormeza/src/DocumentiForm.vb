@@ -368,8 +368,11 @@ Public Class DocumentiForm
                     ' the row being edited stays the one reselected after the reload.
                     alreadySelected = True
                     loadDocumenti()
-                    ' Reselects by row position rather than by id, so it relies on the reloaded
-                    ' grid keeping the same row order.
+                    ' Reselects the edited document by matching its id in the hidden column 0,
+                    ' because the reloaded grid may not keep the same row order.
+                    For i As Integer = 0 To dgvDocumenti.RowCount - 1
+                        If dgvDocumenti.Item(0, i).Value = doc.Identificativo Then selectedRow = i
+                    Next
                     Me.dgvDocumenti.Item(1, selectedRow).Selected = True
                     Dim code As Integer = Me.dgvDocumenti.Item(0, selectedRow).Value
                     idDoc = code
