@@ -567,6 +567,7 @@ Public Class DocumentoAllegato
 				idAll = dbReader.GetInt32(0)
 			End While
 			dbReader.Close()
+			dbCmd.Dispose()
 
 			' With several matching rows only the last id read is removed.
 			deleted = EliminaDocumentoAllegato(idAll, dbCon)
