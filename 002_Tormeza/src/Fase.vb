@@ -247,8 +247,10 @@ Public Class Fase
             .AddWithValue("@FaNote", fa.Note)
         End With
 
+        Dim inserita As Boolean = False
         Try
             dbCmd.ExecuteNonQuery()
+            inserita = True
             If insPericoli Then
                 ' The code is written back to the caller's object only when hazards are inserted,
                 ' since InserisciPericoli needs the new code; otherwise fa.Codice keeps its
@@ -258,6 +260,23 @@ Public Class Fase
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
+            If inserita Then
+                '' rimuovo la fase appena scritta e i dati ad essa associati
+                Try
+                    For Each delSql As String In New String() { _
+                            "DELETE FROM Dpi_Fasi WHERE DPIFaFaId = ?", _
+                            "DELETE FROM Rischi_Fasi WHERE RisFaFaId = ?", _
+                            "DELETE FROM Pericoli_Fasi WHERE PerFaFaId = ?", _
+                            "DELETE FROM Fasi WHERE FaId = ?"}
+                        Using delCmd As New OleDb.OleDbCommand(delSql, dbCon)
+                            delCmd.Parameters.AddWithValue("@FaId", codFa)
+                            delCmd.ExecuteNonQuery()
+                        End Using
+                    Next
+                Catch exDel As Exception
+                    MsgBox(exDel.Message)
+                End Try
+            End If
             ' A return of -1 tells the caller that the insert failed.
             codFa = -1
         End Try
