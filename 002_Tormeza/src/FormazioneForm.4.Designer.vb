@@ -510,7 +510,7 @@ Partial Class FormazioneForm
         Me.GroupBox56.Size = New System.Drawing.Size(437, 261)
         Me.GroupBox56.TabIndex = 9
         Me.GroupBox56.TabStop = False
-        Me.GroupBox56.Text = "Addetti al servizio antincendio e evacuazione"
+        Me.GroupBox56.Text = "Addetti al servizio di primo soccorso"
         '
         'chkSelTuttiPS
         '
