@@ -358,6 +358,7 @@ Partial Public Class FormazioneForm
 
         ' Read once the dialog has closed, whether the user picked a body or cancelled.
         Dim codOP As Integer = form.CodiceOrganismoPariteticoSelezionato
+        form.Dispose()
 
         ' A code of zero or less means nothing was picked, and the tab's fields keep their current
         ' values.
@@ -400,6 +401,7 @@ Partial Public Class FormazioneForm
         Dim form As New OrganismiPariteticiForm(opz, dbCon)
         form.Icon = Me.Icon
         form.ShowDialog()
+        form.Dispose()
     End Sub
 
 End Class
