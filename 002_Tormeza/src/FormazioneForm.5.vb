@@ -344,6 +344,8 @@ Partial Public Class FormazioneForm
                     Case "TabPageProntoSoccorso"
                         codFormPS = codFormazione
                 End Select
+            Else
+                Exit Sub
             End If
         Else
             Formazione.ModificaFormazione(aFormazione, dbCon)
@@ -373,8 +375,8 @@ Partial Public Class FormazioneForm
                 descrAteco = aAziendaPartecipante.CodiceATECO & " - " & Ateco.DettaglioAteco(aAziendaPartecipante.CodiceATECO, dbCon).Descrizione
             End If
             ' Takes the first worker of type "DL". If there is none, the index throws; the Catch
-            ' below then only closes the waiting form, listaPDF stays empty, and no message is
-            ' shown.
+            ' below then closes the waiting form and shows the error message, and listaPDF stays
+            ' empty.
             Dim datoreLavoro As Lavoratore = Lavoratore.ListaLavoratori("DL", codAz, dbCon)(0)
 
             Select Case TabControl.SelectedTab.Name
@@ -452,6 +454,7 @@ Partial Public Class FormazioneForm
             CloseWaitingForm()
         Catch ex As Exception
             CloseWaitingForm()
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
         ' This is reached on every path, because the Catch does not rethrow.
         Me.Cursor = Cursors.Default
@@ -460,6 +463,7 @@ Partial Public Class FormazioneForm
             ' If the dialog is cancelled, nothing is copied and no message is shown.
             If foldDialog.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                 Dim nomeFold As String = foldDialog.SelectedPath
+                Dim copiaRiuscita As Boolean = True
                 For Each filePDF As String In listaPDF
                     'Salvo il file nella cartella indicata dall'utente
                     Dim nomeFile As String = Path.Combine(nomeFold, Path.GetFileName(filePDF))
@@ -469,11 +473,12 @@ Partial Public Class FormazioneForm
                         File.Copy(filePDF, nomeFile, True)
                     Catch ex As Exception
                         ' A failed copy shows its message and the loop moves on to the next file.
-                        ' The completion message below is still shown afterwards.
+                        ' The completion message below is then not shown.
                         MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+                        copiaRiuscita = False
                     End Try
                 Next
-                MsgBox("Generazione dei documenti completata con successo!", MsgBoxStyle.Information)
+                If copiaRiuscita Then MsgBox("Generazione dei documenti completata con successo!", MsgBoxStyle.Information)
             End If
         End If
 
