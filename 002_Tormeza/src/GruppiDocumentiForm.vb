@@ -250,8 +250,12 @@ Public Class GruppiDocumentiForm
                     Me.dgvGruppi.Enabled = True
                     Me.alreadySelected = True
                     Call loadGruppi()
-                    ' selectedRow is the index from before the reload, so the edited group is
-                    ' taken to keep the same position.
+                    ' The reload may place the edited group anywhere, so its row is found by the
+                    ' code, which an edit cannot change.
+                    Me.selectedRow = 0
+                    Do While Me.selectedRow < Me.dgvGruppi.RowCount - 1 AndAlso Not (Me.dgvGruppi.Item(0, Me.selectedRow).Value = gruppo.Codice)
+                        Me.selectedRow += 1
+                    Loop
                     Me.dgvGruppi.Item(0, Me.selectedRow).Selected = True
                     Dim codGruppo As String = Me.dgvGruppi.Item(0, Me.selectedRow).Value
                     Me.codGru = codGruppo
