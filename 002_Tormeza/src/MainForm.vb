@@ -481,6 +481,12 @@ Public Class MainForm
             '---------------------
             CheckLicenze()
 
+        Else
+
+            ' Closed once Load is over: under Mono a form closed inside its own Load leaves Show
+            ' working on a disposed form.
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
+
         End If
 
     End Sub
@@ -935,6 +941,10 @@ Public Class MainForm
                         ' The switch happens only after the new connection opens, so a failed pick
                         ' keeps the current database.
                         Me.dbPath = temp
+                        If Me.dbCon IsNot Nothing Then
+                            Me.CloseAllChildren()
+                            Me.dbCon.Dispose()
+                        End If
                         Me.dbCon = tempDBCon
                         Registry.LocalMachine.OpenSubKey("Software").OpenSubKey("BrisaLia.Com").OpenSubKey("TormezaPS", True).SetValue("DbPath", Me.dbPath)
                         Me.ToolStripStatusLabelDB.Text = "Database: " & Me.dbPath
