@@ -277,6 +277,7 @@ Public Class Mansione
         sql = "SELECT LavoMans FROM Lavoratori WHERE LEN(LavoMans) > 0"
         dbCmd = New OleDbCommand(sql, dbCon)
         reader = dbCmd.ExecuteReader()
+        Try
         valori = ""
         While reader.Read()
             If reader("LavoMans") IsNot DBNull.Value Then
@@ -297,12 +298,16 @@ Public Class Mansione
                 numLav = numLav + 1
             End If
         End While
-        reader.Close()
+        Finally
+            reader.Close()
+            dbCmd.Dispose()
+        End Try
 
         ' Phases use the same ';' list format in FaMans and are matched the same way.
         sql = "SELECT FaMans FROM Fasi WHERE LEN(FaMans) > 0"
         dbCmd = New OleDbCommand(sql, dbCon)
         reader = dbCmd.ExecuteReader()
+        Try
         valori = ""
         While reader.Read()
             If reader("FaMans") IsNot DBNull.Value Then
@@ -319,7 +324,10 @@ Public Class Mansione
                 numFas = numFas + 1
             End If
         End While
-        reader.Close()
+        Finally
+            reader.Close()
+            dbCmd.Dispose()
+        End Try
 
         ' The DELETE runs only when no worker and no phase refers to the role and the user answers
         ' Yes; No is the default button. In every other case the method returns False.
