@@ -400,6 +400,7 @@ Public Class MateriaPrima
             End If
         End While
         reader.Close()
+        dbCmd.Dispose()
 
         ' The DELETE runs only when no phase uses the material and the user answers Yes; No is the
         ' default button. In every other case the method returns False.
