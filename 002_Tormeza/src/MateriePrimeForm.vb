@@ -632,6 +632,7 @@ Public Class MateriePrimeForm
 
         'Prelievo sostanza
         Dim codSost As Integer = sceltaSostanze.CodiceSostanzaAttrezzoSelezionato
+        sceltaSostanze.Dispose()
 
         ' Only a positive code is imported.
         If codSost > 0 Then
