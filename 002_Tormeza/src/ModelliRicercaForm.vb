@@ -116,16 +116,17 @@ Public Class ModelliRicercaForm
         ' andiamo a costruire il filtro di ricerca
         If valRicerca.Length > 0 Then
             filtroRicerca = "ModDescr "
+            Dim valLike As String = EscapeLike(valRicerca)
             ' These labels must match the cmbCriteri items exactly, both in the designer and in
             ' cmbCampo_SelectionChangeCommitted. Any other text, "Diverso da" included, falls
             ' through to Case Else and builds a "<>" filter.
             Select Case cmbCriteri.SelectedItem
                 Case "Contiene"
-                    filtroRicerca &= " LIKE '%" & valRicerca & "%'"
+                    filtroRicerca &= " LIKE '%" & valLike & "%'"
                 Case "Inizia con"
-                    filtroRicerca &= " LIKE '" & valRicerca & "%'"
+                    filtroRicerca &= " LIKE '" & valLike & "%'"
                 Case "Finisce con"
-                    filtroRicerca &= " LIKE '%" & valRicerca & "'"
+                    filtroRicerca &= " LIKE '%" & valLike & "'"
                 Case "Uguale a"
                     Select Case Me.tipoCampo
                         Case "testo"
