@@ -196,7 +196,7 @@ Public Class ModulisticaForm
                     ' Each worker gets a separate working copy, built with that worker's code.
                     docName = InizializzaDocumento.Copia(fileMod, lav.Codice)
                     ' Only a copy that was filled successfully is offered for saving; a failed one
-                    ' is skipped without notice.
+                    ' is skipped after its error is shown.
                     If CompilaDoc(docName, lav, codModu) Then
                         SalvaDoc(docName)
                     End If
@@ -269,7 +269,7 @@ Public Class ModulisticaForm
                 ' Content.Find searches only the main text. The header is reached by switching the
                 ' pane to the current page header and searching through the selection. The view is
                 ' switched back before the remaining replacements.
-                oDoc.ActiveWindow.Selection.Find.Execute(FindText:="<vv_NomeAzienda>", ReplaceWith:=.RagioneSociale, Replace:=True)
+                oDoc.ActiveWindow.Selection.Find.Execute(FindText:="<vv_NomeAzienda>", ReplaceWith:=.RagioneSociale, Replace:=Word.WdReplace.wdReplaceAll)
                 oDoc.ActiveWindow.ActivePane.View.SeekView = Word.WdSeekView.wdSeekMainDocument
 
                 ' Sostituisce l'attività economica
@@ -575,9 +575,9 @@ Public Class ModulisticaForm
 
                 Dim tbl As Word.Table = oDoc.Tables(1)
                 Dim resp As String = ""
-                ' The RSPP line is left out when the employer holds that role. datLav is read
-                ' here, so it must be set whenever rspp is.
-                If rspp IsNot Nothing AndAlso rspp.Codice <> datLav.Codice Then
+                ' The RSPP line is left out when the employer holds that role. With no employer
+                ' recorded, the line is kept.
+                If rspp IsNot Nothing AndAlso (datLav Is Nothing OrElse rspp.Codice <> datLav.Codice) Then
                     resp = rspp.Nominativo & ", in qualità di RSPP" & Environment.NewLine
                 End If
                 If aspp.Count > 0 Then
@@ -649,8 +649,9 @@ Public Class ModulisticaForm
 
         Catch ex As Exception
             ' Any failure ends here, including a missing table or a role that is Nothing. The
-            ' caller then skips the save dialog and no message is shown. An exception before Close
+            ' error message is shown and the caller then skips the save dialog. An exception before Close
             ' leaves the document open until Word is quit without saving.
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
             result = False
         End Try
 
@@ -728,9 +729,13 @@ Public Class ModulisticaForm
             ' ahead unchecked.
             Select Case codModu
                 Case 1
-                    ' Compares the codes of datLav and rspp, so both must have been loaded. The
+                    ' Compares the codes of datLav and rspp when both have been loaded. The
                     ' employer acting as RSPP blocks module 1 and is required by module 15.
-                    If datLav.Codice = rspp.Codice Then
+                    If rspp Is Nothing Then
+                        MsgBox("Non è stato individuato il RSPP." & Environment.NewLine & _
+                               "Impossibile generare il documento.", MsgBoxStyle.Information)
+                        procede = False
+                    ElseIf datLav IsNot Nothing AndAlso datLav.Codice = rspp.Codice Then
                         MsgBox("Il datore di lavoro ha assunto in prima persona l'incarico di RSPP." & Environment.NewLine & _
                                "Impossibile generare il documento.", MsgBoxStyle.Information)
                         procede = False
@@ -806,7 +811,7 @@ Public Class ModulisticaForm
                         End If
                     End If
                 Case 15
-                    If datLav.Codice <> rspp.Codice Then
+                    If datLav Is Nothing OrElse rspp Is Nothing OrElse datLav.Codice <> rspp.Codice Then
                         MsgBox("Il datore di lavoro non ha assunto in prima persona l'incarico di RSPP." & Environment.NewLine & _
                                "Impossibile generare il documento.", MsgBoxStyle.Information)
                         procede = False
@@ -816,7 +821,7 @@ Public Class ModulisticaForm
                     ' employer to hold the role.
                     Dim proSocDat As Boolean = False
                     For Each asp As Lavoratore In proSoc
-                        If asp.Codice = datLav.Codice Then
+                        If datLav IsNot Nothing AndAlso asp.Codice = datLav.Codice Then
                             proSocDat = True
                         End If
                     Next asp
@@ -828,7 +833,7 @@ Public Class ModulisticaForm
                 Case 17
                     Dim antincDat As Boolean = False
                     For Each asp As Lavoratore In antinc
-                        If asp.Codice = datLav.Codice Then
+                        If datLav IsNot Nothing AndAlso asp.Codice = datLav.Codice Then
                             antincDat = True
                         End If
                     Next asp
@@ -840,7 +845,7 @@ Public Class ModulisticaForm
                 Case 18
                     Dim rspDat As Boolean = False
                     For Each asp As Lavoratore In aspp
-                        If asp.Codice = datLav.Codice Then
+                        If datLav IsNot Nothing AndAlso asp.Codice = datLav.Codice Then
                             rspDat = True
                         End If
                     Next asp
