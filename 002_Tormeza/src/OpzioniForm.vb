@@ -85,7 +85,7 @@ Public Class OpzioniForm
             '*********DVR*********
             .OpzioniDelDVR.StampaPericoliNonPresenti = Me.chkDVRStPerNoPres.Checked
             '*********************
-            If Me.RadioButtonScannerAsk.Checked Then
+            If Me.RadioButtonScannerAsk.Checked OrElse Me.cmbScanner.SelectedItem Is Nothing Then
                 ' An empty setting means "ask always", which is how LoadOpzioni reads it back.
                 My.Settings.Scanner = ""
             Else
