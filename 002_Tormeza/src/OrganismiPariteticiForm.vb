@@ -267,6 +267,10 @@ Public Class OrganismiPariteticiForm
 
                     loadOrganismi()
                     'riseleziona l'organismo modificato
+                    selectedRow = 0
+                    For i As Integer = 0 To dgvOrganismi.RowCount - 1
+                        If dgvOrganismi.Rows(i).Cells("OrgParCod").Value = g.Codice Then selectedRow = i
+                    Next
                     dgvOrganismi(1, selectedRow).Selected = True
                     Dim value As String = dgvOrganismi.Item(0, selectedRow).Value
                     codOrgPar = CInt(value)
@@ -296,6 +300,7 @@ Public Class OrganismiPariteticiForm
         formRic.ShowDialog()
 
         cod = formRic.CodiceOrganismoPariteticoSelezionato
+        formRic.Dispose()
         ' Only a positive code is treated as a pick from the search form.
         If cod > 0 Then
             codOrgPar = cod
