@@ -888,6 +888,7 @@ Public Class PericoloFaseForm
                 End With
 
                 Dim idRiskFa As Integer = RischioFase.InserisciRischioFase(rifa, dbCon)
+                If idRiskFa > 0 Then
 
                 'Inseriamo in automatico tutti i DPI associati al rischio
                 Dim dpiLis As List(Of DPIRischi) = DPIRischi.ListaDPIRischi(rischio.Codice, dbCon)
@@ -928,6 +929,7 @@ Public Class PericoloFaseForm
 
                 codRisFa = idRiskFa
                 LoadRischioFase(codRisFa)
+                End If
 
                 Me.ButtonRischioAnnulla.Enabled = False
                 Me.ButtonRischioSalva.Enabled = False
@@ -1058,7 +1060,7 @@ Public Class PericoloFaseForm
                 ' If the new id is not in the list, the first row is selected instead.
                 If trovatoDPI Then
                     dgvDPI.Rows(i).Cells("DPIFaDescr").Selected = True
-                Else
+                ElseIf dgvDPI.RowCount > 0 Then
                     dgvDPI.Rows(0).Cells("DPIFaDescr").Selected = True
                 End If
 
