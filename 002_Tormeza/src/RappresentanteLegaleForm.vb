@@ -224,6 +224,7 @@ Public Class RappresentanteLegaleForm
             Dim percorsiFiles As List(Of String) = AcquiredDocument.Extract(percFileCompleto)
             'Salvare i files
             Dim pathFile As String
+            Dim copiaFallita As Boolean = False
             For Each percorsoFile As String In percorsiFiles
                 Try
                     ' Only the file name is kept. An existing file with that name in the target
@@ -233,6 +234,7 @@ Public Class RappresentanteLegaleForm
                 Catch exc As Exception
                     ' A failed copy is reported and the loop goes on with the next file.
                     MsgBox(exc.Message, MsgBoxStyle.Critical)
+                    copiaFallita = True
                 End Try
             Next
             nomeDoc = ""
@@ -242,7 +244,9 @@ Public Class RappresentanteLegaleForm
             Else
                 nomeDoc = "Documenti copiati correttamente!"
             End If
-            MsgBox(nomeDoc, MsgBoxStyle.Information)
+            If Not copiaFallita Then
+                MsgBox(nomeDoc, MsgBoxStyle.Information)
+            End If
         End If
     End Sub
 
