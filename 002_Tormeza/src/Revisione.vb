@@ -80,12 +80,12 @@ Public Class Revisione
 #Region "Metodi"
     ''' <summary>
     ''' Returns Nothing when the module and company pair has no revisions. With several, it keeps
-    ''' whichever row the reader returns last.
+    ''' the row with the highest RevNum.
     ''' </summary>
     Public Shared Function UltimaRevisione(ByVal codMod As Integer, ByVal codAz As Integer, ByRef dbCon As OleDb.OleDbConnection) As Revisione
 
         Dim rev As Revisione = Nothing
-        Dim mySql As String = "SELECT * FROM Revisioni WHERE RevModCod = " & codMod & " AND RevAzCod = " & codAz
+        Dim mySql As String = "SELECT * FROM Revisioni WHERE RevModCod = " & codMod & " AND RevAzCod = " & codAz & " ORDER BY RevNum, RevCod"
         Dim dbCmd As OleDb.OleDbCommand
         dbCmd = New OleDb.OleDbCommand(mySql, dbCon)
 
