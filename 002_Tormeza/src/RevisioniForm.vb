@@ -287,10 +287,15 @@ Public Class RevisioniForm
                     dgvRevisioni.Enabled = True
                     'mi ricordo la riga selezionata
                     alreadySelected = True
+                    Dim codRevLocal As String = codRev
                     'carico i dati
                     Call loadRevisioni()
+                    Dim x As Integer = 0
+                    While x < dgvRevisioni.RowCount - 1 AndAlso Not dgvRevisioni.Item(0, x).Value = codRevLocal
+                        x += 1
+                    End While
+                    selectedRow = x
                     dgvRevisioni.Rows(selectedRow).Cells("RevNum").Selected = True
-                    Dim codRevLocal As String = dgvRevisioni.Item(0, selectedRow).Value
                     codRev = codRevLocal
                     Call loadRevisione(codRev)
                     alreadySelected = False
