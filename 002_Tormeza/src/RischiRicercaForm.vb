@@ -70,6 +70,7 @@ Public Class RischiRicercaForm
         ' With an empty value filtro stays empty, and Select("") returns every row, so clearing
         ' the box shows the whole list again.
         If valore.Length > 0 Then
+            Dim valoreLike As String = EscapeLike(valore)
             ' These Case strings must match the item text set in the designer, or filtro gets no
             ' column name.
             Select Case cmbCampo.SelectedItem
@@ -81,11 +82,11 @@ Public Class RischiRicercaForm
 
             Select Case cmbCriteri.SelectedItem
                 Case "Contiene"
-                    filtro &= " LIKE '%" & valore & "%'"
+                    filtro &= " LIKE '%" & valoreLike & "%'"
                 Case "Inizia con"
-                    filtro &= " LIKE '" & valore & "%'"
+                    filtro &= " LIKE '" & valoreLike & "%'"
                 Case "Finisce con"
-                    filtro &= " LIKE '%" & valore & "'"
+                    filtro &= " LIKE '%" & valoreLike & "'"
                 Case "Uguale a"
                     If tipoCampo.Equals("numero") Then
                         filtro &= " = " & valore
