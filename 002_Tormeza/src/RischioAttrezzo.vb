@@ -421,6 +421,7 @@ Public Class RischioAttrezzo
                 ' the second delete throws, the hazard is already gone and False is returned.
                 Call oleDbC.ExecuteNonQuery()
                 strSql = "DELETE FROM DPI_Rischi_Attrezzi WHERE DPIRiAttrRisAttrId = " & codRisAttr
+                oleDbC.Dispose()
                 oleDbC = New OleDb.OleDbCommand(strSql, dbCon)
                 Call oleDbC.ExecuteNonQuery()
                 risultato = True
