@@ -63,9 +63,10 @@ Public Class ScrollablePictureBox
 
 
     ''' <summary>
-    ''' This does nothing when there is no image. Maximum is the overflow in pixels: a
-    ''' 1000-pixel-wide image in a 200-pixel box gives Maximum 800 and LargeChange 80. When the
-    ''' image fits, Maximum is 0 and the bar is hidden. The bars are visible only in Normal mode.
+    ''' This does nothing when there is no image. The reachable range is the overflow in pixels: a
+    ''' 1000-pixel-wide image in a 200-pixel box gives LargeChange 80 and Maximum 879, so the bar
+    ''' reaches 800. When the image fits, Maximum is 0 and the bar is hidden. The bars are visible
+    ''' only in Normal mode.
     ''' </summary>
     Private Sub updateScrollBars(ByVal reset As Boolean)
         If Not (img Is Nothing) Then
@@ -114,6 +115,9 @@ Public Class ScrollablePictureBox
                 vsBar.Value = vsBar.Minimum
             End If
 
+            hsBar.Maximum = hsBar.Maximum + Math.Max(hsBar.LargeChange - 1, 0)
+            vsBar.Maximum = vsBar.Maximum + Math.Max(vsBar.LargeChange - 1, 0)
+
             ' resetta la posizione di scroll
 
             If reset Then
@@ -151,6 +155,7 @@ Public Class ScrollablePictureBox
             If Not (bg Is Nothing) Then
                 bg.Dispose()
             End If
+            g.Dispose()
         End Try
     End Sub
 
