@@ -384,6 +384,7 @@ Public Class SediOperativeForm
 
         ' No confirmation is asked here. When the delete fails, the form is left as it was.
         If Sede.EliminaSede(codSede, dbCon) Then
+            dgvSedi.Enabled = True
             ' Pulisce i controlli del Tap 1
             ClearSede()
             ' Svuota e ricarica la lista delle sedi operative
@@ -462,13 +463,17 @@ Public Class SediOperativeForm
                     ' Alza la flag per evitare che il caricamento
                     ' del dettaglio sede venga richiamato in lock ricorsivo
                     alreadySelected = True
-                    ' LoadSedi has just reset codSede to the first row, so the code of the edited
-                    ' site is read back from selectedRow and restored here.
+                    ' LoadSedi has just reset codSede to the first row, so the edited site is found
+                    ' again by its code.
                     dgvSedi.Enabled = True
                     ' Ricarica e ripristina le impostazioni della datagridview
                     LoadSedi()
                     ' Seleziono nuovamente la riga per ricaricare 
                     ' i dati nella form
+                    selectedRow = 0
+                    For r As Integer = 0 To dgvSedi.RowCount - 1
+                        If dgvSedi.Rows(r).Cells("SeopId").Value = datiSede.Codice Then selectedRow = r
+                    Next
                     dgvSedi.Rows(selectedRow).Cells("SeopInd").Selected = True
                     ' Recupero il codice della sede appena modificata
                     Dim idSede As String = dgvSedi.Rows(selectedRow).Cells("SeopId").Value
@@ -697,6 +702,7 @@ Public Class SediOperativeForm
             Dim row As DataGridViewRow = dgvDocumenti.SelectedRows(0)
             Dim documentPath As String = row.Cells("DocFile").Value
             Dim files As List(Of String) = AcquiredDocument.Extract(documentPath)
+            Dim copiati As Integer = 0
             For Each fileName As String In files
                 Try
                     ' Only the file name is kept, so a file named C:\tmp\a\scan.pdf lands as
@@ -705,20 +711,23 @@ Public Class SediOperativeForm
                     ' Overwrite is on, so an existing file with the same name in the destination
                     ' is replaced.
                     File.Copy(fileName, toFile, True)
+                    copiati += 1
                 Catch ex As Exception
                     ' A failed copy is reported and the loop goes on with the next file.
                     MsgBox(ex.Message, MsgBoxStyle.Critical)
                 End Try
             Next
             Dim msg As String = ""
-            ' The singular message is used only for exactly one file; zero or several files give
+            ' The singular message is used only for exactly one file; several files give
             ' the plural.
             If files.Count = 1 Then
                 msg = "Documento copiato correttamente!"
             Else
                 msg = "Documenti copiati correttamente!"
             End If
-            MsgBox(msg, MsgBoxStyle.Information)
+            If copiati > 0 And copiati = files.Count Then
+                MsgBox(msg, MsgBoxStyle.Information)
+            End If
         End If
 
     End Sub
