@@ -360,7 +360,10 @@ Public Class SottoGruppiDocumentiForm
                     ' cleared at the end.
                     alreadySelected = True
                     Me.loadSottoGruppi(codGru)
-                    ' The row is reselected by the stored index selectedRow, not by code.
+                    ' The row is reselected by code, since row indices may have changed since it was stored.
+                    For r As Integer = 0 To dgvSottoGruppi.RowCount - 1
+                        If dgvSottoGruppi(0, r).Value = sg.Codice Then selectedRow = r
+                    Next
                     dgvSottoGruppi(0, selectedRow).Selected = True
                     Dim codiceSottoGruppo As String = dgvSottoGruppi(0, selectedRow).Value
                     codSottoGru = codiceSottoGruppo
@@ -386,6 +389,7 @@ Public Class SottoGruppiDocumentiForm
         frm.ShowDialog()
         Dim codSottoGruRic As String = frm.CodiceSottoGruppoSelezionato
         Dim codGruRic As String = frm.CodiceGruppoSelezionato
+        frm.Dispose()
         ' An empty code means the search was closed without choosing a subgroup.
         If codSottoGruRic.Length > 0 Then
             codSottoGru = codSottoGruRic
