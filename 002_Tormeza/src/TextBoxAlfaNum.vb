@@ -31,6 +31,9 @@ Public Class TextBoxAlfaNum
                 Me.BringToFront()
                 Me.BackColor = Color.FromKnownColor(KnownColor.Control)
             Else
+                For i As Integer = Me.Controls.Count - 1 To 0 Step -1
+                    Me.Controls(i).Dispose()
+                Next
                 Me.Controls.Clear()
                 Me.BackColor = Color.FromKnownColor(KnownColor.Window)
             End If
@@ -38,18 +41,20 @@ Public Class TextBoxAlfaNum
     End Property
 
     ''' <summary>
-    ''' The base handler is not called, so the Enter event is not raised.
+    ''' The base handler is called, so the Enter event is raised.
     ''' </summary>
     Protected Overrides Sub OnEnter(ByVal e As System.EventArgs)
         If enable Then
             Me.BackColor = Color.LightBlue
         End If
+        MyBase.OnEnter(e)
     End Sub
 
     Protected Overrides Sub OnLeave(ByVal e As System.EventArgs)
         If enable Then
             Me.BackColor = Color.White
         End If
+        MyBase.OnLeave(e)
     End Sub
 
     <Category("Appearance"), Description("Flag che indica se gestire o meno l'apostrofo in fase di acquisizione del testo"), DesignerSerializationVisibility(DesignerSerializationVisibility.Visible)> _
