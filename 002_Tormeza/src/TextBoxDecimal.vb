@@ -28,6 +28,9 @@ Public Class TextBoxDecimal : Inherits TextBox
                 Me.BringToFront()
                 Me.BackColor = SystemColors.Control
             Else
+                Do While Me.Controls.Count > 0
+                    Me.Controls(0).Dispose()
+                Loop
                 Me.Controls.Clear()
                 Me.BackColor = SystemColors.Window
             End If
@@ -52,22 +55,23 @@ Public Class TextBoxDecimal : Inherits TextBox
                     Else
                         Dim lista As String() = Me.Text.Split(New Char() {","c})
                         ' Text here has no dots or symbol, so lista(1) is the decimal part. Once
-                        ' it reaches DecimalNumber digits, more digits are refused wherever the
-                        ' caret is.
-                        If lista(1).Length = decimalNum Then e.Handled = True
+                        ' it reaches DecimalNumber digits, more digits are refused when the
+                        ' caret is after the comma.
+                        If lista(1).Length = decimalNum AndAlso Me.SelectionStart > Me.Text.IndexOf(",") Then e.Handled = True
 
                     End If
                 End If
                 ' With a selection, such as after a click selects everything, the whole text is
                 ' replaced, not only the selected part.
                 If Me.SelectedText.Length > 0 Then
-                    MyBase.Text = "" : If decimalNum > 0 Then MyBase.Text = e.KeyChar.ToString
+                    MyBase.Text = "" : If decimalNum > 0 AndAlso Asc(e.KeyChar) <> 8 Then MyBase.Text = e.KeyChar.ToString : e.Handled = True
                     Me.SelectionStart = MyBase.Text.Length
                 End If
             End If
         End If
         ' Typing re-arms select-all for the next click.
         blnSelectAll = False
+        MyBase.OnKeyPress(e)
     End Sub
 
     ''' <summary>
@@ -97,6 +101,7 @@ Public Class TextBoxDecimal : Inherits TextBox
         Me.Text = lTesto
         If enable Then Me.BackColor = Color.White
         blnSelectAll = False
+        MyBase.OnLeave(e)
     End Sub
 
     Protected Overrides Sub OnEnter(ByVal e As System.EventArgs)
@@ -105,6 +110,7 @@ Public Class TextBoxDecimal : Inherits TextBox
         ' 1.234,50" becomes "1234,50".
         Me.Text = "" : whenEnter = True : Me.Text = lTesto : whenEnter = False
         If enable Then Me.BackColor = Color.LightBlue
+        MyBase.OnEnter(e)
     End Sub
 
     Protected Overrides Sub OnClick(ByVal e As EventArgs)
@@ -270,15 +276,15 @@ Public Class TextBoxDecimal : Inherits TextBox
     End Sub
 
     Protected Overrides Sub OnValidating(ByVal e As System.ComponentModel.CancelEventArgs)
-        ' Checks the value without symbol and dots. Any character other than a digit or comma
-        ' clears the box and cancels, keeping focus here.
+        ' Checks the value without symbol and dots. Any character other than a digit, a comma or,
+        ' with AllowNegative, a leading minus clears the box and cancels, keeping focus here.
         Dim containsChar As Boolean = False
         With Me.Text
             For lTempIndex As Integer = 0 To .Length - 1
                 Dim lcarattere As String = .Chars(lTempIndex)
                 Dim li_codice As Integer = .Chars(lTempIndex).GetHashCode
                 If Not IsNumeric(lcarattere) Then
-                    If Not lcarattere.Equals(",") Then containsChar = True
+                    If Not lcarattere.Equals(",") And Not (allowSign And lTempIndex = 0 And lcarattere.Equals("-")) Then containsChar = True
                 End If
             Next
         End With
