@@ -25,6 +25,9 @@ Public Class TextBoxOnlyNumeric : Inherits System.Windows.Forms.TextBox
                 Me.BringToFront()
                 Me.BackColor = SystemColors.Control
             Else
+                For i As Integer = Me.Controls.Count - 1 To 0 Step -1
+                    Me.Controls(i).Dispose()
+                Next
                 Me.Controls.Clear()
                 Me.BackColor = SystemColors.Window
             End If
@@ -35,6 +38,7 @@ Public Class TextBoxOnlyNumeric : Inherits System.Windows.Forms.TextBox
         ' The decision is made in OnKeyDown, where key codes tell keypad digits from other keys;
         ' KeyPress only sees the resulting character.
         If NotAllowed Then e.Handled = True
+        MyBase.OnKeyPress(e)
     End Sub
 
     Protected Overrides Sub OnKeyDown(ByVal e As System.Windows.Forms.KeyEventArgs)
@@ -47,14 +51,17 @@ Public Class TextBoxOnlyNumeric : Inherits System.Windows.Forms.TextBox
                 If e.KeyCode <> Keys.Back Then NotAllowed = True
             End If
         End If
+        MyBase.OnKeyDown(e)
     End Sub
 
     Protected Overrides Sub OnLeave(ByVal e As System.EventArgs)
         If enable Then Me.BackColor = Color.White
+        MyBase.OnLeave(e)
     End Sub
 
     Protected Overrides Sub OnEnter(ByVal e As System.EventArgs)
         If enable Then Me.BackColor = Color.LightBlue
+        MyBase.OnEnter(e)
     End Sub
 
     Protected Overrides Sub OnKeyUp(ByVal e As System.Windows.Forms.KeyEventArgs)
