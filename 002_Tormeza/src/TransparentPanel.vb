@@ -36,8 +36,9 @@ Public Class TransparentPanel : Inherits Panel
                 End Using
             Next
         End If
-        Dim fillBrush As SolidBrush = New SolidBrush(Color.Transparent)
-        e.Graphics.FillRectangle(fillBrush, New Rectangle(0, 0, Me.Width, Me.Height))
+        Using fillBrush As SolidBrush = New SolidBrush(Color.Transparent)
+            e.Graphics.FillRectangle(fillBrush, New Rectangle(0, 0, Me.Width, Me.Height))
+        End Using
     End Sub
 
     ''' <summary>
