@@ -347,7 +347,7 @@ Partial Public Class ValutazioneRischiForm
         End If
 
         'recupera codice attivita selezionata
-        Dim codAtt As Integer = Me.dgvAttività.SelectedRows(0).Cells("AttId").Value
+        Dim codAtt As Integer = Me.dgvAttivitàFasi.CurrentRow.Cells("AttId").Value
 
         Dim nuovaFase As New Tormeza.Fase
         With nuovaFase
@@ -487,9 +487,8 @@ Partial Public Class ValutazioneRischiForm
 
         If codInseritoFa > 0 Then
 
-            ' Reloads the fasi of the activity held in the form field codAtt, which the copy is
-            ' expected to belong to.
-            Me.LoadFasi(codAtt)
+            ' Reloads the fasi of the activity the copy belongs to, the one of the copied fase.
+            Me.LoadFasi(Fase.DettaglioFase(codInseritoFa, Me.dbCon).CodiceAttività)
 
             Dim trovato As Boolean = False
             Dim j = 0
@@ -835,7 +834,7 @@ Partial Public Class ValutazioneRischiForm
                 ' Notes typed on a hazard marked absent are not saved.
                 If isPresente Then
                     Dim id As Integer = Me.dgvPericoli.Rows(e.RowIndex).Cells("PerFaId").Value
-                    Dim nota As String = Me.dgvPericoli.Rows(e.RowIndex).Cells("PerFaNote").Value
+                    Dim nota As String = Convert.ToString(Me.dgvPericoli.Rows(e.RowIndex).Cells("PerFaNote").Value)
 
                     PericoloFase.ModificaPericoloFaseNote(id, nota, Me.dbCon)
                 End If
@@ -852,7 +851,7 @@ Partial Public Class ValutazioneRischiForm
                 ' As with notes, a legal reference is only saved for a hazard marked present.
                 If isPresente Then
                     Dim id As Integer = Me.dgvPericoli.Rows(e.RowIndex).Cells("PerFaId").Value
-                    Dim nota As String = Me.dgvPericoli.Rows(e.RowIndex).Cells("ColumnRifLeg").Value
+                    Dim nota As String = Convert.ToString(Me.dgvPericoli.Rows(e.RowIndex).Cells("ColumnRifLeg").Value)
 
                     PericoloFase.ModificaPericoloFaseRifLeg(id, nota, Me.dbCon)
                 End If
