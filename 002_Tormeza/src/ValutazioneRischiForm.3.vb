@@ -37,6 +37,8 @@ Partial Public Class ValutazioneRischiForm
                 End If
             Catch ex As Exception
                 txtCodice.Text = ""
+                ' A code that is not a number is only emptied; any other error is shown.
+                If Not (TypeOf ex Is FormatException OrElse TypeOf ex Is OverflowException) Then MsgBox(ex.Message, MsgBoxStyle.Exclamation)
             End Try
 
         End If
@@ -256,7 +258,7 @@ Partial Public Class ValutazioneRischiForm
             nazCodDescr.Add(naz.Codice, naz.Descrizione)
             nazDescrCod.Add(naz.Descrizione, naz.Codice)
         Next
-        cmbLavoratoreCittadinanza.SelectedItem = 0
+        cmbLavoratoreCittadinanza.SelectedIndex = 0
 
     End Sub
     Private Sub LoadContratti()
@@ -272,7 +274,7 @@ Partial Public Class ValutazioneRischiForm
             contrCodDescr.Add(tipo.Codice, tipo.Descrizione)
             contrDescrCod.Add(tipo.Descrizione, tipo.Codice)
         Next
-        cmbLavoratoreContratto.SelectedItem = 0
+        cmbLavoratoreContratto.SelectedIndex = 0
 
     End Sub
     Private Sub EnableButtonAzienda(ByVal enable As Boolean)
