@@ -115,8 +115,8 @@ Partial Public Class ValutazioneRischiForm
 
                 chkLavoratoreProntoSoccorso.Checked = .ProntoSoccorso
                 If .ProntoSoccorso Then
-                    txtLavoratoreProntoSoccDataDesignazione.Value = .DataInizioPreposto
-                    txtLavoratoreProntoSoccDataFineIncarico.Value = .DataFinePreposto
+                    txtLavoratoreProntoSoccDataDesignazione.Value = .DataInizioProntoSoccorso
+                    txtLavoratoreProntoSoccDataFineIncarico.Value = .DataFineProntoSoccorso
                     Dim att As AttestatoLavoratore = AttestatoLavoratore.DettaglioAttestatoLavoratore(codLavo, "PS", dbCon)
                     If att IsNot Nothing Then
                         txtLavoratoreProntoSoccDataEmissione.Value = att.DataEmissione
@@ -127,8 +127,8 @@ Partial Public Class ValutazioneRischiForm
 
                 chkLavoratoreAntincendio.Checked = .Antincendio
                 If .Antincendio Then
-                    txtLavoratoreAntincDataDesignazione.Value = .DataInizioPreposto
-                    txtLavoratoreAntincDataFineIncarico.Value = .DataFinePreposto
+                    txtLavoratoreAntincDataDesignazione.Value = .DataInizioAntincendio
+                    txtLavoratoreAntincDataFineIncarico.Value = .DataFineAntincendio
                     Dim att As AttestatoLavoratore = AttestatoLavoratore.DettaglioAttestatoLavoratore(codLavo, "AI", dbCon)
                     If att IsNot Nothing Then
                         txtLavoratoreAntincDataEmissione.Value = att.DataEmissione
