@@ -77,7 +77,7 @@ Partial Public Class ValutazioneRischiForm
                 dgvPericoli.Rows(riga).Cells("PerFaNote").Value = rigaPer("PerFaNote")
                 ' Notes and legal reference become editable only for hazards marked present. The
                 ' presence flag itself is editable on every hazard row.
-                If rigaPer("PerFaPres") Then
+                If rigaPer("PerFaPres") IsNot DBNull.Value AndAlso CBool(rigaPer("PerFaPres")) Then
                     dgvPericoli.Rows(riga).Cells("PerFaNote").ReadOnly = False
                     dgvPericoli.Rows(riga).Cells("ColumnRifLeg").ReadOnly = False
                     dgvPericoli.Rows(riga).Cells("ColumnPericoli").ReadOnly = True
@@ -492,6 +492,7 @@ Partial Public Class ValutazioneRischiForm
             MsgBox("Inserisci il codice dell'azienda!", MsgBoxStyle.Exclamation)
             txtCodice.Text = Azienda.GetCode(dbCon)
             txtCodice.Focus()
+            Exit Sub
         End If
         If txtAzRagSoc.Text.Length = 0 Then
             MsgBox("Inserisci la ragione sociale dell'azienda!", MsgBoxStyle.Exclamation)
