@@ -22,7 +22,7 @@ Partial Public Class ValutazioneRischiForm
                     ' Reloading alone would keep those writes, so cancel writes the values
                     ' captured at edit start back to each record first.
                     If txtRapprLegaleCod.Text.Length > 0 AndAlso Not txtRapprLegale.Text.Equals(rapp) Then
-                        Dim rp As RappresentanteLegale = RappresentanteLegale.DettaglioRappresentanteLegale(codAz, dbCon)
+                        Dim rp As RappresentanteLegale = RappresentanteLegale.DettaglioRappresentanteLegale(CInt(txtRapprLegaleCod.Text), dbCon)
                         rp.Nominativo = rapp
                         RappresentanteLegale.ModificaRappresentanteLegale(rp, dbCon)
                     End If
@@ -87,7 +87,7 @@ Partial Public Class ValutazioneRischiForm
                         lav.Nominativo = dir
                         Lavoratore.ModificaLavoratore(lav, dbCon)
                     End If
-                    If txtPrepostiCod.Text.Length > 0 AndAlso Integer.Parse(txtPrepostiCod.Text) > 0 AndAlso Not txtPreposti.Text.Equals(dir) Then
+                    If txtPrepostiCod.Text.Length > 0 AndAlso Integer.Parse(txtPrepostiCod.Text) > 0 AndAlso Not txtPreposti.Text.Equals(prep) Then
                         Dim lav As Lavoratore = Lavoratore.DettaglioLavoratore(prepCod, dbCon)
                         lav.Nominativo = prep
                         Lavoratore.ModificaLavoratore(lav, dbCon)
