@@ -256,6 +256,7 @@ Partial Public Class ValutazioneRischiForm
                     'Disattivo il pulsante 
                     ButtonPlanimetriaDel.Enabled = False
                 Catch ex As Exception
+                    MsgBox(ex.Message, MsgBoxStyle.Exclamation)
                 End Try
             End If
         Else
