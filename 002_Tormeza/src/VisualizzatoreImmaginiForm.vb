@@ -57,9 +57,11 @@ Public Class VisualizzatoreImmaginiForm
 
         gr = System.Drawing.Graphics.FromImage(backBmp)
         gr.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.HighQualityBicubic
+        gr.Dispose()
         ' Switched off so the next zoom measures from this bitmap's size.
         ScrollablePictureBox.ShowFullImage = False
         ScrollablePictureBox.Image = backBmp
+        If actImg IsNot Nothing AndAlso actImg IsNot img Then actImg.Dispose()
     End Sub
 
     Private Sub ButtonZoomOut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonZoomOut.Click
@@ -88,8 +90,10 @@ Public Class VisualizzatoreImmaginiForm
 
         gr = System.Drawing.Graphics.FromImage(backBmp)
         gr.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.HighQualityBicubic
+        gr.Dispose()
         ScrollablePictureBox.ShowFullImage = False
         ScrollablePictureBox.Image = backBmp
+        If actImg IsNot Nothing AndAlso actImg IsNot img Then actImg.Dispose()
 
     End Sub
 
