@@ -456,8 +456,9 @@ Public Class RischioSostanza
             dbCmd = New OleDbCommand(dbStr, dbCon)
             Try
                 dbCmd.ExecuteNonQuery()
-                ' The command variable is replaced here. The Dispose below then applies to this
-                ' second command.
+                dbCmd.Dispose()
+                ' The first command is released and the variable is replaced here. The Dispose
+                ' below then applies to this second command.
                 dbStr = "DELETE FROM DPI_Rischi_Sostanze WHERE DPIRiSostRisSostId = " & codRisSost
                 dbCmd = New OleDbCommand(dbStr, dbCon)
                 dbCmd.ExecuteNonQuery()
