@@ -72,11 +72,11 @@ Public Class AtecoRicercaForm
             End Select
             Select Case cmbCriteri.SelectedItem
                 Case "Contiene"
-                    f &= " LIKE '%" & dv & "%'"
+                    f &= " LIKE '%" & EscapeLike(dv) & "%'"
                 Case "Inizia con" ' Inizia Con
-                    f &= " LIKE '" & dv & "%'"
+                    f &= " LIKE '" & EscapeLike(dv) & "%'"
                 Case "Finisce con" ' Finisce Con
-                    f &= " LIKE '%" & dv & "'"
+                    f &= " LIKE '%" & EscapeLike(dv) & "'"
                 Case "Uguale a" ' Uguale a 
                     If tipoCampo.Equals("numero") Then
                         f &= " = " & dv

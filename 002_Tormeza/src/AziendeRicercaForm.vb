@@ -119,11 +119,11 @@ Public Class AziendeRicercaForm
             Select Case Me.cmbCriteri.SelectedItem
 
                 Case "Contiene"
-                    condizione &= " LIKE '%" & valoreCercato & "%'"
+                    condizione &= " LIKE '%" & EscapeLike(valoreCercato) & "%'"
                 Case "Inizia con"
-                    condizione &= " LIKE '" & valoreCercato & "%'"
+                    condizione &= " LIKE '" & EscapeLike(valoreCercato) & "%'"
                 Case "Finisce con"
-                    condizione &= " LIKE '%" & valoreCercato & "'"
+                    condizione &= " LIKE '%" & EscapeLike(valoreCercato) & "'"
                 Case "Uguale a"
                     ' Numeric fields are compared without quotes and text fields with quotes.
                     ' Example: Codice, "Maggiore di", 100 gives "AzieCod  > 100", and Ragione

@@ -141,13 +141,13 @@ Public Class ComuniRicercaForm
             'Criterio
             Select Case cmbCriteri.SelectedItem
                 Case "Contiene"
-                    criteriRicerca = criteriRicerca & " LIKE '%" & valoreDaCercare & "%'"
+                    criteriRicerca = criteriRicerca & " LIKE '%" & EscapeLike(valoreDaCercare) & "%'"
 
                 Case "Inizia con"
-                    criteriRicerca = criteriRicerca & " LIKE '" & valoreDaCercare & "%'"
+                    criteriRicerca = criteriRicerca & " LIKE '" & EscapeLike(valoreDaCercare) & "%'"
 
                 Case "Finisce con"
-                    criteriRicerca = criteriRicerca & " LIKE '%" & valoreDaCercare & "'"
+                    criteriRicerca = criteriRicerca & " LIKE '%" & EscapeLike(valoreDaCercare) & "'"
 
                 Case "Uguale a"
                     If tipoCampo.Equals("numero") Then

@@ -88,11 +88,11 @@ Public Class DocumentiRicercaForm
 
             Select Case cmbCriteri.SelectedItem
                 Case "Contiene"
-                    filtro &= " LIKE '%" & valoreDaRicercare & "%'"
+                    filtro &= " LIKE '%" & EscapeLike(valoreDaRicercare) & "%'"
                 Case "Inizia con"
-                    filtro &= " LIKE '" & valoreDaRicercare & "%'"
+                    filtro &= " LIKE '" & EscapeLike(valoreDaRicercare) & "%'"
                 Case "Finisce con"
-                    filtro &= " LIKE '%" & valoreDaRicercare & "'"
+                    filtro &= " LIKE '%" & EscapeLike(valoreDaRicercare) & "'"
                 Case "Uguale a"
                     filtro &= " = '" & valoreDaRicercare & "'"
                 Case "Maggiore di"

@@ -120,15 +120,15 @@ Public Class GruppiDocumentiRicercaForm
             Select Case cmbCriteri.SelectedItem
                 Case "Contiene"
 
-                    filterField = filterField & " LIKE '%" & testoCerca & "%'"
+                    filterField = filterField & " LIKE '%" & EscapeLike(testoCerca) & "%'"
 
                 Case "Inizia con"
 
-                    filterField = filterField & " LIKE '" & testoCerca & "%'"
+                    filterField = filterField & " LIKE '" & EscapeLike(testoCerca) & "%'"
 
                 Case "Finisce con"
 
-                    filterField = filterField & " LIKE '%" & testoCerca & "'"
+                    filterField = filterField & " LIKE '%" & EscapeLike(testoCerca) & "'"
 
                 Case "Uguale a"
 

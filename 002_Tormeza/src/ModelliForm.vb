@@ -107,11 +107,11 @@ Public Class ModelliForm
             filtro = "ModDescr "
             Select Case cmbCriteri.SelectedItem
                 Case "Contiene"
-                    filtro = filtro & " LIKE '%" & criterio & "%'"
+                    filtro = filtro & " LIKE '%" & EscapeLike(criterio) & "%'"
                 Case "Inizia con"
-                    filtro = filtro & " LIKE '" & criterio & "%'"
+                    filtro = filtro & " LIKE '" & EscapeLike(criterio) & "%'"
                 Case "Finisce con"
-                    filtro = filtro & " LIKE '%" & criterio & "'"
+                    filtro = filtro & " LIKE '%" & EscapeLike(criterio) & "'"
                 Case "Uguale a"
                     Select Case tipoCampo
                         Case "testo"

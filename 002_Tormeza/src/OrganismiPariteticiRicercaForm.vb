@@ -94,11 +94,11 @@ Public Class OrganismiPariteticiRicercaForm
 
             Select Case cmbCriteri.SelectedItem
                 Case "Contiene"
-                    rowFilter &= " LIKE '%" & ricerca & "%'"
+                    rowFilter &= " LIKE '%" & EscapeLike(ricerca) & "%'"
                 Case "Inizia con"
-                    rowFilter &= " LIKE '" & ricerca & "%'"
+                    rowFilter &= " LIKE '" & EscapeLike(ricerca) & "%'"
                 Case "Finisce con"
-                    rowFilter &= " LIKE '%" & ricerca & "'"
+                    rowFilter &= " LIKE '%" & EscapeLike(ricerca) & "'"
                 Case "Uguale a"
                     rowFilter &= " = '" & ricerca & "'"
                 Case "Maggiore di"

@@ -112,11 +112,11 @@ Public Class SottoGruppiDocumentiRicercaForm
 
             Select Case cmbCriteri.SelectedItem
                 Case "Contiene"
-                    filter = filter & " LIKE '%" & campoTextBox & "%'"
+                    filter = filter & " LIKE '%" & EscapeLike(campoTextBox) & "%'"
                 Case "Inizia con"
-                    filter = filter & " LIKE '" & campoTextBox & "%'"
+                    filter = filter & " LIKE '" & EscapeLike(campoTextBox) & "%'"
                 Case "Finisce con"
-                    filter = filter & " LIKE '%" & campoTextBox & "'"
+                    filter = filter & " LIKE '%" & EscapeLike(campoTextBox) & "'"
                 Case "Uguale a"
                     filter = filter & " = '" & campoTextBox & "'"
                 Case "Maggiore di"
