@@ -833,6 +833,7 @@ Public Class LavoratoriForm
         adf = New AcquisizioneDocumentiForm(My.Settings.DataPath, "L", codLavo, opz, dbCon)
         adf.Icon = Me.Icon
         adf.ShowDialog()
+        adf.Dispose()
 
         loadDocumenti(codLavo)
     End Sub
@@ -879,6 +880,7 @@ Public Class LavoratoriForm
         If ddaf.OperazioneConfermata Then
             loadDocumenti(codLavo)
         End If
+        ddaf.Dispose()
     End Sub
 
     Private Sub dgvDocumenti_CellMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvDocumenti.CellMouseDoubleClick
@@ -898,6 +900,7 @@ Public Class LavoratoriForm
                 cpf.Icon = Me.Icon
                 cpf.ShowDialog()
                 Dim pass As String = cpf.Password
+                cpf.Dispose()
                 If Not pass.Equals(opz.OpzioniDiAcquisizione.PasswordDocumenti) Then
                     MsgBox("Password errata!", MsgBoxStyle.Exclamation)
                     Exit Sub
@@ -924,6 +927,7 @@ Public Class LavoratoriForm
             Dim realFile As String = row.Cells("DocFile").Value
             Dim fileNames As List(Of String) = AcquiredDocument.Extract(realFile)
 
+            Dim errori As Boolean = False
             For Each fileName As String In fileNames
                 Try
                     ' GetFileName drops the source directories, so every file lands directly in
@@ -932,6 +936,7 @@ Public Class LavoratoriForm
                     IO.File.Copy(fileName, destFile, True)
                 Catch ex As Exception
                     MsgBox(ex.Message, MsgBoxStyle.Critical)
+                    errori = True
                 End Try
 
             Next
@@ -944,7 +949,7 @@ Public Class LavoratoriForm
                 msg = "Documenti copiati correttamente!"
             End If
 
-            MsgBox(msg, MsgBoxStyle.Information)
+            If Not errori Then MsgBox(msg, MsgBoxStyle.Information)
         End If
     End Sub
 

@@ -144,6 +144,7 @@ Public Class MedicoForm
 		Dim acqForm As New AcquisizioneDocumentiForm(My.Settings.DataPath, "M", codMed, opz, dbCon)
 		acqForm.Icon = Icon
 		acqForm.ShowDialog()
+		acqForm.Dispose()
 
 		' The list is reloaded whatever the outcome of the acquisition dialog.
 		loadDocumenti()
@@ -180,6 +181,7 @@ Public Class MedicoForm
 		If (datiDoc.OperazioneConfermata = True) Then
 			loadDocumenti()
 		End If
+		datiDoc.Dispose()
 		
     End Sub
 
@@ -197,6 +199,7 @@ Public Class MedicoForm
 				passForm.Icon = Icon
 				passForm.ShowDialog()
 				Dim pass As String = passForm.Password
+				passForm.Dispose()
 
 				' String.Equals compares ordinally, so the password is case-sensitive.
 				If (Not pass.Equals(opz.OpzioniDiAcquisizione.PasswordDocumenti)) Then
@@ -238,6 +241,7 @@ Public Class MedicoForm
 				passForm.Icon = Icon
 				passForm.ShowDialog()
 				Dim pass As String = passForm.Password
+				passForm.Dispose()
 
 				If (Not pass.Equals(opz.OpzioniDiAcquisizione.PasswordDocumenti)) Then
 					MsgBox("Password errata!", MsgBoxStyle.Exclamation)
@@ -252,6 +256,7 @@ Public Class MedicoForm
 			Dim fileNames As List(Of String) = AcquiredDocument.Extract(nomeFileDoc)
 
 			' Copio i documenti copiati nella tmp nella cartella scelta
+			Dim errori As Boolean = False
 			For Each fn As String In fileNames
 				Try
 					' Only the file name is kept, so files are written flat into the chosen
@@ -261,6 +266,7 @@ Public Class MedicoForm
 					IO.File.Copy(fn, dest, True)
 				Catch ex As Exception
 					MsgBox(ex.Message, MsgBoxStyle.Critical)
+					errori = True
 				End Try
 			Next
 
@@ -273,7 +279,7 @@ Public Class MedicoForm
 				msg = "Documenti copiati correttamente!"
 			End If
 
-			MsgBox(msg, MsgBoxStyle.Information)
+			If Not errori Then MsgBox(msg, MsgBoxStyle.Information)
 		End If
 
 	End Sub

@@ -155,6 +155,7 @@ Public Class RappresentanteLegaleForm
         Dim AcquisizioneForm As New AcquisizioneDocumentiForm(My.Settings.DataPath, "R", codRappLeg, opz, dbCon)
         AcquisizioneForm.Icon = Me.Icon
         AcquisizioneForm.ShowDialog()
+        AcquisizioneForm.Dispose()
         ' Reloaded whatever the outcome of the acquisition dialog.
         loadDocumenti()
     End Sub
@@ -187,6 +188,7 @@ Public Class RappresentanteLegaleForm
         If docForm.OperazioneConfermata Then
             loadDocumenti()
         End If
+        docForm.Dispose()
     End Sub
 
     Private Sub dgvDocumenti_CellMouseDoubleClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles dgvDocumenti.CellMouseDoubleClick
@@ -199,6 +201,7 @@ Public Class RappresentanteLegaleForm
                 passForm.Icon = Me.Icon
                 passForm.ShowDialog()
                 Dim pass As String = passForm.Password
+                passForm.Dispose()
                 ' Only a password equal to the configured one lets a protected document open.
                 ' Otherwise nothing is opened.
                 If pass.Equals(opz.OpzioniDiAcquisizione.PasswordDocumenti) = False Then

@@ -598,6 +598,7 @@ Public Class SediOperativeForm
         dlgAD.Icon = Me.Icon
         ' The list is reloaded after the dialog closes, whatever it returned.
         dlgAD.ShowDialog()
+        dlgAD.Dispose()
 
         ' Ricarico la lista dei documenti allegati
         loadDocumenti(codSede)
@@ -651,6 +652,7 @@ Public Class SediOperativeForm
         If dlgDoc.OperazioneConfermata Then
             loadDocumenti(codSede)
         End If
+        dlgDoc.Dispose()
 
     End Sub
     ''' <summary>
@@ -673,6 +675,7 @@ Public Class SediOperativeForm
                 pwd.Icon = Me.Icon
                 pwd.ShowDialog()
                 Dim password As String = pwd.Password
+                pwd.Dispose()
                 ' Every protected document is checked against the single password in the
                 ' acquisition options. The comparison is exact and case-sensitive, and a mismatch
                 ' exits without opening the file.

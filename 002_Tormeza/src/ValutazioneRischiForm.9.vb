@@ -408,6 +408,7 @@ Partial Public Class ValutazioneRischiForm
         Dim finestraAcq As New AcquisizioneDocumentiForm(My.Settings.DataPath, "L", codLavo, opz, dbCon)
         finestraAcq.Icon = MyBase.Icon
         finestraAcq.ShowDialog()
+        finestraAcq.Dispose()
 
         'carico i dati
         loadDocumentiLavoratore(codLavo)
@@ -455,6 +456,7 @@ Partial Public Class ValutazioneRischiForm
         If finestraModDoc.OperazioneConfermata Then
             loadDocumentiLavoratore(codLavo)
         End If
+        finestraModDoc.Dispose()
 
     End Sub
 
@@ -474,6 +476,7 @@ Partial Public Class ValutazioneRischiForm
                 f.Icon = MyBase.Icon
                 f.ShowDialog()
                 Dim pass As String = f.Password
+                f.Dispose()
 
                 If pass.Equals(opz.OpzioniDiAcquisizione.PasswordDocumenti) Then
                     filePath = dgvDocumentiLavoratori.Rows(e.RowIndex).Cells("DocFile").Value
@@ -505,6 +508,7 @@ Partial Public Class ValutazioneRischiForm
             ' into the chosen folder.
             Dim filePaths As List(Of String) = AcquiredDocument.Extract(sourceFilePath)
             Dim destinationFilePath As String
+            Dim errori As Boolean = False
             For Each filePath In filePaths
                 Try
                     destinationFilePath = System.IO.Path.Combine(destinationPath, System.IO.Path.GetFileName(filePath))
@@ -513,6 +517,7 @@ Partial Public Class ValutazioneRischiForm
                     File.Copy(filePath, destinationFilePath, True)
                 Catch ex As Exception
                     MsgBox(ex.Message, MsgBoxStyle.Critical)
+                    errori = True
                 End Try
             Next
             Dim message As String = ""
@@ -522,7 +527,7 @@ Partial Public Class ValutazioneRischiForm
             Else
                 message = "Documenti copiati correttamente!"
             End If
-            MsgBox(message, MsgBoxStyle.Information)
+            If Not errori Then MsgBox(message, MsgBoxStyle.Information)
         End If
 
     End Sub
