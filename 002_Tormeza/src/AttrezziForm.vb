@@ -1042,13 +1042,16 @@ Public Class AttrezziForm
                 attrezzoRiDaInserireOModificare.Codice = codRisAttr
                 If RischioAttrezzo.ModificaRischioAttrezzo(attrezzoRiDaInserireOModificare, dbCon) Then
 
-                    ' The flag protects selectedRow during the reload, so the row that was being
-                    ' edited, not row 0, is selected again. It must be reset afterwards, or later
-                    ' clicks would stop updating the current risk.
+                    ' The edited risk is found again by its code after the reload. The flag must be
+                    ' reset afterwards, or later clicks would stop updating the current risk.
                     alreadySelected = True
                     dgvRischi.Enabled = True
                     LoadRischi()
 
+                    selectedRow = 0
+                    For k As Integer = 0 To dgvRischi.RowCount - 1
+                        If dgvRischi.Rows(k).Cells("RisAttrId").Value = attrezzoRiDaInserireOModificare.Codice Then selectedRow = k
+                    Next
                     dgvRischi.Rows(selectedRow).Cells("RisAttrDescr").Selected = True
                     codRischio = CStr(dgvRischi.Rows(selectedRow).Cells("RisAttrId").Value)
                     codRisAttr = CInt(codRischio)

@@ -711,13 +711,18 @@ Public Class LavoratoriForm
 
                     End If
 
-                    ' Setting alreadySelected keeps selectedRow at the row the user was editing
-                    ' while LoadLavoratori rebinds the grid. That row is then reselected by index
-                    ' and its id is read back into codLavo.
+                    ' LoadLavoratori rebinds the grid in name order and sets codLavo to the first
+                    ' row, so the edited worker is found again by its id, reselected, and its id
+                    ' is read back into codLavo.
                     alreadySelected = True
                     dgvLavoratori.Enabled = True
+                    Dim codModificato As Integer = codLavo
                     LoadLavoratori()
 
+                    selectedRow = 0
+                    For k As Integer = 0 To dgvLavoratori.RowCount - 1
+                        If dgvLavoratori.Rows(k).Cells("LavoId").Value = codModificato Then selectedRow = k
+                    Next
                     dgvLavoratori.Rows(selectedRow).Cells("LavoNome").Selected = True
 
                     Dim cl As Integer

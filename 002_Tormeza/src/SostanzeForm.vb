@@ -961,8 +961,8 @@ Public Class SostanzeForm
                 r.Codice = codRisSost
                 If RischioSostanza.ModificaRischioSostanza(r, dbCon) Then
 
-                    ' Keeps selectedRow fixed at the edited row while LoadRischi rebinds the grid
-                    ' and raises RowEnter.
+                    ' Keeps RowEnter from changing the current risk while LoadRischi rebinds the
+                    ' grid; the edited risk is then found again by its code.
                     alreadySelected = True
 
                     dgvRischi.Enabled = True
@@ -971,6 +971,10 @@ Public Class SostanzeForm
                     LoadRischi()
 
                     'Seleziono la riga corrispondente
+                    selectedRow = 0
+                    For k As Integer = 0 To dgvRischi.RowCount - 1
+                        If dgvRischi.Rows(k).Cells("RisSostId").Value = r.Codice Then selectedRow = k
+                    Next
                     dgvRischi.Rows(selectedRow).Cells("RisSostDescr").Selected = True
                     ' The grid value is converted to text here and then to an integer on the next
                     ' line.
