@@ -484,6 +484,7 @@ Public Class AttrezziForm
         attrezzoSostSoggSelezionato = ricerca.CodiceSostanzaAttrezzoSelezionato
         gruppoAttrSostSoggSelezionato = ricerca.CodiceGruppoSelezionato
         sottogruppoAttrSostSoggSelezionato = ricerca.CodiceSottogruppoSelezionato
+        ricerca.Dispose()
 
         ' A negative code means the search was closed without choosing anything.
         If attrezzoSostSoggSelezionato >= 0 Then
@@ -1243,6 +1244,7 @@ Public Class AttrezziForm
         ricerca.ShowDialog()
         codiceDPI = ricerca.CodiceDPISelezionato
         nomeDPI = ricerca.NomeDPISelezionato
+        ricerca.Dispose()
 
 
         If codiceDPI > 0 Then

@@ -362,6 +362,7 @@ Public Class BancaDatiLegislativaForm
         ricercaForm.Icon = Me.Icon
         ricercaForm.ShowDialog()
         Dim codSelezionato As Integer = ricercaForm.CodiceLegislazioneSelezionata
+        ricercaForm.Dispose()
         ' A code of 0 or less means the search was closed without a choice. A code not found in
         ' the grid changes nothing.
         If codSelezionato > 0 Then

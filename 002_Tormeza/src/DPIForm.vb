@@ -128,6 +128,7 @@ Public Class DPIForm
         ricercaForm.Icon = Me.Icon
         ricercaForm.ShowDialog()
         result = ricercaForm.CodiceDPISelezionato
+        ricercaForm.Dispose()
         If result >= 0 Then
             codDPI = result
             LoadDPI(result)

@@ -406,6 +406,7 @@ Public Class DocumentiForm
         docRic.ShowDialog()
 
         result = docRic.IdentificativoDocumentoSelezionato
+        docRic.Dispose()
         ' A value of -1 means the dialog closed without a selection.
         If result <> -1 Then
             idDoc = result

@@ -284,6 +284,7 @@ Public Class GruppiDocumentiForm
         gruDoc.Icon = Me.Icon
         gruDoc.ShowDialog()
         codiceSel = gruDoc.CodiceGruppoSelezionato
+        gruDoc.Dispose()
         ' An empty code means the search dialog closed without a choice, and the current group
         ' stays as it was.
         If codiceSel.Length > 0 Then

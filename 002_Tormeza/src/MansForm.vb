@@ -134,6 +134,7 @@ Public Class MansForm
         Dim sostanzaSelezionata As Integer = finestraRicerca.CodiceSostanzaAttrezzoSelezionato
         Dim gruppoSelezionato As Integer = finestraRicerca.CodiceGruppoSelezionato
         Dim sottogruppoSelezionato As Integer = finestraRicerca.CodiceSottogruppoSelezionato
+        finestraRicerca.Dispose()
         ' A negative code from the search window means nothing was chosen.
         If sostanzaSelezionata >= 0 Then
             codMans = sostanzaSelezionata

@@ -501,6 +501,7 @@ Public Class MansioniForm
         Dim myForm As New SostanzeAttrezziMansioniRicercaForm("M", opz, dbCon)
         myForm.ShowDialog()
         Dim CodSostMans As Integer = myForm.CodiceSostanzaAttrezzoSelezionato
+        myForm.Dispose()
         If (CodSostMans > 0) Then
             Dim mansImportata As Mans = Mans.DettaglioMans(CodSostMans, dbCon)
             Dim dm As New Mansione

@@ -360,6 +360,7 @@ Public Class PericoliForm
         If CInt(ricerca.CodicePericoloSelezionato) > 0 Then
             Me.SelezionaPericolo(ricerca.CodiceFamigliaPericoloSelezionato, CInt(ricerca.CodicePericoloSelezionato))
         End If
+        ricerca.Dispose()
     End Sub
 
 #Region "Gestione Pericoli"

@@ -508,6 +508,7 @@ Public Class SediOperativeForm
         dlg.Icon = Me.Icon
         dlg.ShowDialog()
         Dim codCom As String = dlg.CodiceComuneSelezionato
+        dlg.Dispose()
         ' An empty code means the search was closed without a choice, and the fields are left
         ' unchanged.
         If codCom.Length > 0 Then

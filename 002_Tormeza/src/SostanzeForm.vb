@@ -478,6 +478,7 @@ Public Class SostanzeForm
         obj.ShowDialog()
         Dim codice As Integer = obj.CodiceSostanzaAttrezzoSelezionato
         Dim codGruppo As Integer = obj.CodiceGruppoSelezionato
+        obj.Dispose()
         ' LoadSostanza ignores codes that are not above 0, so a cancelled search leaves the form
         ' empty.
         If codice >= 0 Then
@@ -1205,6 +1206,7 @@ Public Class SostanzeForm
         obj.ShowDialog()
         Dim codice As Integer = obj.CodiceDPISelezionato
         Dim nuovoNome As String = obj.NomeDPISelezionato
+        obj.Dispose()
 
         If codice > 0 Then
 

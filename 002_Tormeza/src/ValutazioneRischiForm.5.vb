@@ -204,6 +204,7 @@ Partial Public Class ValutazioneRischiForm
         form.Icon = Me.Icon
         form.ShowDialog()
         Dim codice = form.CodiceAziendaSelezionata
+        form.Dispose()
         ' Any value below 0 leaves the current company unchanged. Code 0 is accepted.
         If codice > -1 Then
             codAz = codice

@@ -465,6 +465,7 @@ Partial Public Class ValutazioneRischiForm
         comFrm.Icon = Me.Icon
         comFrm.ShowDialog()
         comSelez = comFrm.CodiceComuneSelezionato
+        comFrm.Dispose()
         ' An empty selection leaves all fields untouched.
         If comSelez.Length > 0 Then
             Dim com As Comune = Comune.DettaglioComune(comSelez, dbCon)
@@ -504,6 +505,7 @@ Partial Public Class ValutazioneRischiForm
         atecoFrm.Icon = Me.Icon
         atecoFrm.ShowDialog()
         codSelez = atecoFrm.CodiceAtecoSelezionato
+        atecoFrm.Dispose()
         If codSelez.Length > 0 Then
             txtAtecoCod.Text = codSelez
             txtAteco.Text = Ateco.DettaglioAteco(codSelez, dbCon).Descrizione
@@ -541,6 +543,7 @@ Partial Public Class ValutazioneRischiForm
         comFrm.Icon = Me.Icon
         comFrm.ShowDialog()
         comSelez = comFrm.CodiceComuneSelezionato
+        comFrm.Dispose()
         If comSelez.Length > 0 Then
             Dim com As Comune = Comune.DettaglioComune(comSelez, dbCon)
             txtSedeCom.Text = comSelez
