@@ -1137,6 +1137,7 @@ Public Class AttrezziForm
                 ' The new risk must exist before its DPIs are copied, because each DPI row is
                 ' linked through the code returned here.
                 codice = RischioAttrezzo.InserisciRischioAttrezzo(attrezzoRiDaInserireOModificare, dbCon)
+                If codice <= 0 Then Exit Sub
 
                 ' Ottiene la lista dei dpi associati al rischio
                 Dim listaDPIRischio As List(Of DPIRischi)
@@ -1289,7 +1290,7 @@ Public Class AttrezziForm
                 If trovato Then
                     ' Inserimento
                     dgvDPI.Rows(i).Cells("DPIRiAttrDescr").Selected = True
-                Else
+                ElseIf dgvDPI.RowCount > 0 Then
                     ' Modifica o cancellazione non deve rappresentarsi nulla
                     dgvDPI.Rows(0).Cells("DPIRiAttrDescr").Selected = True
                 End If

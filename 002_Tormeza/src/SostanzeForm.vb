@@ -1062,6 +1062,7 @@ Public Class SostanzeForm
                 ' The copied risk is attached to the current substance, and the catalogue
                 ' protective equipment is then linked to the new id.
                 Dim codiceRischioSostanza As Integer = RischioSostanza.InserisciRischioSostanza(rs, dbCon)
+                If codiceRischioSostanza <= 0 Then Exit Sub
 
                 'Copio DPI
                 Dim listaDpi As List(Of DPIRischi) = DPIRischi.ListaDPIRischi(r.Codice, dbCon)
@@ -1242,7 +1243,7 @@ Public Class SostanzeForm
                 End While
                 If ok Then
                     dgvDPI.Rows(i).Cells("DPIRiSostDescr").Selected = True
-                Else
+                ElseIf dgvDPI.RowCount > 0 Then
                     ' Falls back to the first row when the new link is not in the reloaded list.
                     dgvDPI.Rows(0).Cells("DPIRiSostDescr").Selected = True
                 End If
