@@ -80,10 +80,10 @@ Partial Public Class ValutazioneRischiForm
                         End If
                     End If
                 Else
-                    Dim PerFaPres As String = dgvPericoli.Rows(e.RowIndex).Cells("PerFaPres").Value
+                    Dim PerFaPres As String = Convert.ToString(dgvPericoli.Rows(e.RowIndex).Cells("PerFaPres").Value)
                     ' The checkbox value is compared as text. Unticked hazards are not opened for
                     ' editing.
-                    If Not PerFaPres.Equals("False") Then
+                    If PerFaPres.Equals("True") Then
                         'Modifica del rischio
                         Dim codPerFa As Integer = dgvPericoli.Rows(e.RowIndex).Cells("PerFaId").Value
                         ' Details are reloaded from the database, not taken from the grid cells.
