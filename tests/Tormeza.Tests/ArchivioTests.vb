@@ -318,6 +318,17 @@ Public Class ArchivioTests
                 o.Show()
                 Assert.True(Ambiente.Campo(o, "RadioButtonScannerSetPref").Checked)
             End Using
+            ' Senza scanner il preferito scelto resta vuoto, e le opzioni si riaprono
+            Environment.SetEnvironmentVariable("TORMEZA_SCANNER_DIR", Nothing)
+            Using o As New OpzioniForm("G", opz, dbCon)
+                o.Show()
+                Ambiente.Campo(o, "RadioButtonScannerSetPref").Checked = True
+                Ambiente.Campo(o, "ButtonConferma").PerformClick()
+            End Using
+            Using o As New OpzioniForm("G", opz, dbCon)
+                o.Show()
+                Assert.True(Ambiente.Campo(o, "RadioButtonScannerAsk").Checked)
+            End Using
         Finally
             Impostazioni().Scanner = ""
             f.Close()

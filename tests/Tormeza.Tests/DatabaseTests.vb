@@ -27,6 +27,10 @@ Public Class DatabaseTests
             f.Close()
         End Try
         Assert.Empty(Ambiente.Messaggi)
+        ' Senza un database da aprire la finestra si chiude
+        Dim g As MainForm = Ambiente.AvviaMainForm(Path.Combine(Ambiente.Cartella, "manca.mdb"))
+        Assert.Null(Ambiente.Campo(g, "dbCon"))
+        Assert.True(g.IsDisposed)
     End Sub
 
     <Fact>

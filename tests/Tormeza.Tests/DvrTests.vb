@@ -656,4 +656,59 @@ Public Class DvrTests
         Assert.Equal(2, Dato("SELECT COUNT(*) AS v FROM Lavoratori WHERE LavoSwDatore OR LavoSwRSPP"))
     End Sub
 
+    ' Le date di designazione al primo soccorso e all'antincendio si rileggono come salvate
+    <Fact>
+    Public Sub DateProntoSoccorsoEAntincendioSiRileggono()
+        Dim cod As Integer = NuovaAzienda("Date incarichi")
+        Premi("ButtonLavoratoreNuovo")
+        Testo("txtLavoratoreAnag").Text = "Rossi Mario"
+        CType(Ambiente.Campo(v, "chkLavoratoreProntoSoccorso"), CheckBox).Checked = True
+        Ambiente.Campo(v, "txtLavoratoreProntoSoccDataDesignazione").Value = New Date(2023, 1, 15)
+        CType(Ambiente.Campo(v, "chkLavoratoreAntincendio"), CheckBox).Checked = True
+        Ambiente.Campo(v, "txtLavoratoreAntincDataDesignazione").Value = New Date(2022, 2, 20)
+        Premi("ButtonLavoratoreSalva")
+        Riapri(cod)
+        Ambiente.Chiama(Griglia("dgvLavoratori"), "OnRowEnter", New DataGridViewCellEventArgs(1, 0))
+        Assert.Equal(New Date(2023, 1, 15), Ambiente.Campo(v, "txtLavoratoreProntoSoccDataDesignazione").Value)
+        Assert.Equal(New Date(2022, 2, 20), Ambiente.Campo(v, "txtLavoratoreAntincDataDesignazione").Value)
+    End Sub
+
+    ' Annulla riporta il nome del rappresentante legale dell'azienda, non di un altro codice
+    <Fact>
+    Public Sub AnnullaRipristinaIlRappresentanteLegale()
+        NuovaAzienda("Senza rappresentante")
+        Premi("ButtonNuovo")
+        Testo("txtAzRagSoc").Text = "Delta"
+        Dialogo(Of RappresentanteLegaleForm)(Sub(r)
+                                                 Testo("txtAnag", r).Text = "Mario Bianchi"
+                                                 Premi("ButtonConferma", r)
+                                             End Sub)
+        Premi("ButtonRappLegAnag")
+        Premi("ButtonSalva")
+        Dim cod As Integer = CInt(Ambiente.Campo(v, "codAz"))
+        Riapri(cod)
+        Premi("ButtonModifica")
+        Scrivi("txtRapprLegale", "Luigi Verdi")
+        Premi("ButtonAnnulla")
+        Assert.Equal("Mario Bianchi", Dato("SELECT RaleNome AS v FROM Anagrafica_Rapp_Legali WHERE RaleAzieCod = " & cod))
+        Assert.Equal("Mario Bianchi", Testo("txtRapprLegale").Text)
+    End Sub
+
+    ' Una fase copiata dopo una seconda attività nuova si ritrova nell'elenco della sua attività
+    <Fact>
+    Public Sub FaseCopiataDopoUnaNuovaAttività()
+        NuovaAzienda("Due attività")
+        For Each a As String In {"Logistica", "Ufficio"}
+            Premi("ButtonAttivitàNuovo")
+            Testo("txtAttivitàNome").Text = a
+            Testo("txtAttivitàDescrizione").Text = a
+            Premi("ButtonAttivitàSalva")
+            Premi("ButtonFaseNuovo")
+            Testo("txtFase").Text = "Fase di " & a
+            Premi("ButtonFaseSalva")
+        Next
+        Premi("ButtonFaseCopia")
+        Assert.Equal(3, Griglia("dgvFasi").RowCount)
+    End Sub
+
 End Class

@@ -68,7 +68,7 @@ Public Class RibbonTests
         Premi(d, "buttonCerca")
         Dim g As DataGridView = CType(Ambiente.Campo(d, griglia), DataGridView)
         Assert.Equal(attese, g.RowCount)
-        Ambiente.Chiama(d, doppioClic, g, New DataGridViewCellMouseEventArgs(1, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)))
+        If attese > 0 Then Ambiente.Chiama(d, doppioClic, g, New DataGridViewCellMouseEventArgs(1, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)))
     End Sub
 
     Private Function Conta(ByVal f As MainForm, ByVal sql As String) As Integer
@@ -483,7 +483,11 @@ Public Class RibbonTests
             Assert.Equal(1, Conta(f, "Legislazione WHERE LegOggetto = 'Zone a rischio di esplosione' AND LegNumero = '12'"))
             Assert.Equal(New Date(2019, 5, 20), Valore(f, "SELECT LegData AS v FROM Legislazione WHERE LegNumero = '12'"))
 
-            AlDialogo(Of BancaDatiLegislativaRicercaForm)(Sub(d) CercaInGriglia(d, "Zone", "dgvLegislazione", "dgvPreventivi_CellDoubleClick"))
+            AlDialogo(Of BancaDatiLegislativaRicercaForm)(Sub(d)
+                                                              ' "*" nel testo cercato è una lettera, non un carattere jolly
+                                                              CercaInGriglia(d, "Zone*esplosione", "dgvLegislazione", Nothing, 0)
+                                                              CercaInGriglia(d, "Zone", "dgvLegislazione", "dgvPreventivi_CellDoubleClick")
+                                                          End Sub)
             Premi(frm, "ButtonCerca")
             Assert.Equal("Zone a rischio di esplosione", CType(Ambiente.Campo(frm, "txtOggetto"), Control).Text)
 

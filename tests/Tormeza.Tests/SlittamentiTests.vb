@@ -117,6 +117,16 @@ Public Class SlittamentiTests
             Application.DoEvents()
             Assert.Equal(1, Ambiente.Messaggi.Count)
             Assert.True(CType(Ambiente.Campo(c, "dgvComuni"), DataGridView).Enabled)
+            ' Un comune nuovo, poi modificato, resta quello corrente
+            CType(Ambiente.Campo(c, "buttonNuovo"), Button).PerformClick()
+            Ambiente.Campo(c, "txtCodice").Text = "Z404"
+            Ambiente.Campo(c, "txtDescrizione").Text = "Zelo"
+            Ambiente.Campo(c, "txtProvincia").Text = "LO"
+            CType(Ambiente.Campo(c, "buttonSalva"), Button).PerformClick()
+            CType(Ambiente.Campo(c, "buttonModifica"), Button).PerformClick()
+            Ambiente.Risposte.Enqueue(DialogResult.Yes)
+            CType(Ambiente.Campo(c, "buttonSalva"), Button).PerformClick()
+            Assert.Equal("Z404", Ambiente.Campo(c, "codComune"))
         Finally
             For Each c As Form In f.MdiChildren : c.Dispose() : Next
             f.Close()
