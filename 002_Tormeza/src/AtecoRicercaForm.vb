@@ -135,7 +135,7 @@ Public Class AtecoRicercaForm
         End If
     End Sub
 
-    Private Sub dgvAliquote_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvAteco.RowHeaderMouseDoubleClick, dgvAteco.CellMouseDoubleClick
+    Private Sub dgvAteco_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvAteco.RowHeaderMouseDoubleClick, dgvAteco.CellMouseDoubleClick
         ' A double-click on the column header gives RowIndex -1 and is ignored.
         If e.RowIndex >= 0 Then
             Dim row As DataGridViewRow
@@ -166,7 +166,7 @@ Public Class AtecoRicercaForm
         Cerca()
     End Sub
 
-    Private Sub dgvComuni_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvAteco.Resize
+    Private Sub dgvAteco_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvAteco.Resize
         GridViewResizer.Resize(dgvAteco, dgvAtecoWidth)
     End Sub
 

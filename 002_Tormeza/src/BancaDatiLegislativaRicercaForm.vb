@@ -255,7 +255,7 @@ Public Class BancaDatiLegislativaRicercaForm
         End If
     End Sub
 
-    Private Sub dgvPreventivi_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvLegislazione.CellMouseDoubleClick, dgvLegislazione.RowHeaderMouseDoubleClick
+    Private Sub dgvLegislazione_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvLegislazione.CellMouseDoubleClick, dgvLegislazione.RowHeaderMouseDoubleClick
         ' A column header double-click gives RowIndex -1.
         If e.RowIndex >= 0 Then
             Dim row As DataGridViewRow = dgvLegislazione.Rows(e.RowIndex)

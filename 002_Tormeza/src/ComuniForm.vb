@@ -140,7 +140,7 @@ Public Class ComuniForm
         PanelloPrincipale.Refresh()
     End Sub
 
-    Private Sub dgvModPag_CellMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvComuni.CellMouseClick
+    Private Sub dgvComuni_CellMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvComuni.CellMouseClick
 
         If e.RowIndex >= 0 Then
             Dim c As String = dgvComuni.Item(0, e.RowIndex).Value
@@ -155,7 +155,7 @@ Public Class ComuniForm
         End If
     End Sub
 
-    Private Sub dgvModPag_CellMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvComuni.CellMouseDoubleClick
+    Private Sub dgvComuni_CellMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvComuni.CellMouseDoubleClick
         If e.RowIndex >= 0 Then
             buttonModifica_Click(buttonModifica, New EventArgs)
         End If
@@ -165,7 +165,7 @@ Public Class ComuniForm
     ''' Sorting moves rows, so the selection is put back on the row of codComune, the entry shown in
     ''' the fields.
     ''' </summary>
-    Private Sub dgvModPag_Sorted(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvComuni.Sorted
+    Private Sub dgvComuni_Sorted(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvComuni.Sorted
         Dim finito As Boolean = False
         Dim i As Integer = 0
         While Not finito And i < dgvComuni.RowCount

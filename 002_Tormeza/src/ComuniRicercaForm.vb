@@ -225,7 +225,7 @@ Public Class ComuniRicercaForm
     ''' Handles both row header and cell double-clicks. A RowIndex of -1 is the column header and is
     ''' ignored.
     ''' </summary>
-    Private Sub dgvAliquote_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvComuni.RowHeaderMouseDoubleClick, dgvComuni.CellMouseDoubleClick
+    Private Sub dgvComuni_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvComuni.RowHeaderMouseDoubleClick, dgvComuni.CellMouseDoubleClick
         'cliccato su una riga
         If e.RowIndex >= 0 Then
             Dim dgvRow As DataGridViewRow = dgvComuni.Rows(e.RowIndex)

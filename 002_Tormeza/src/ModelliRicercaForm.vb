@@ -226,7 +226,7 @@ Public Class ModelliRicercaForm
     ''' <param name="sender">oggetto che invoca il metodo</param>
     ''' <param name="e">evento scatenante</param>
     ''' <remarks></remarks>
-    Private Sub dgvPreventivi_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvLegislazione.CellMouseDoubleClick, dgvLegislazione.RowHeaderMouseDoubleClick
+    Private Sub dgvLegislazione_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvLegislazione.CellMouseDoubleClick, dgvLegislazione.RowHeaderMouseDoubleClick
 
         ' A RowIndex of -1 means the click was on the column header, which has no template.
         If e.RowIndex >= 0 Then

@@ -140,7 +140,7 @@ Public Class RischiRicercaForm
         If ricercaAutomatica Then Cerca()
     End Sub
 
-    Private Sub dgvAliquote_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvRischi.CellMouseDoubleClick, dgvRischi.RowHeaderMouseDoubleClick
+    Private Sub dgvRischi_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvRischi.CellMouseDoubleClick, dgvRischi.RowHeaderMouseDoubleClick
         ' RowIndex is -1 on the column header, so double-clicking a header selects nothing.
         If e.RowIndex >= 0 Then
             Dim row As DataGridViewRow = dgvRischi.Rows(e.RowIndex)
@@ -172,7 +172,7 @@ Public Class RischiRicercaForm
         Cerca()
     End Sub
 
-    Private Sub dgvComuni_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgvRischi.Resize
+    Private Sub dgvRischi_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgvRischi.Resize
         GridViewResizer.Resize(dgvRischi, dgvRischiWidth)
     End Sub
 

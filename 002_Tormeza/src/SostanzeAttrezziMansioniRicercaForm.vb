@@ -361,7 +361,7 @@ Public Class SostanzeAttrezziMansioniRicercaForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub dgvAliquote_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvSostanze.CellMouseDoubleClick, dgvSostanze.RowHeaderMouseDoubleClick
+    Private Sub dgvSostanze_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvSostanze.CellMouseDoubleClick, dgvSostanze.RowHeaderMouseDoubleClick
         Dim riga As DataGridViewRow
         Dim indice As Integer
         ' RowIndex is -1 when the column header is double-clicked, so nothing is chosen then.

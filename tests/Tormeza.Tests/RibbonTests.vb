@@ -147,7 +147,7 @@ Public Class RibbonTests
             Assert.Equal("Saldatore", Selezionato(frm, "TreeViewMansioni").Text)
 
             CType(Ambiente.Campo(frm, "TreeViewMansioni"), TreeView).SelectedNode = CType(Ambiente.Campo(frm, "TreeViewMansioni"), TreeView).Nodes(0)
-            AlDialogo(Of SostanzeAttrezziMansioniRicercaForm)(Sub(d) CercaInGriglia(d, "Sald", "dgvSostanze", "dgvAliquote_CellDoubleClick"))
+            AlDialogo(Of SostanzeAttrezziMansioniRicercaForm)(Sub(d) CercaInGriglia(d, "Sald", "dgvSostanze", "dgvSostanze_CellDoubleClick"))
             Premi(frm, "ButtonCerca")
             Assert.Equal("Saldatore", Selezionato(frm, "TreeViewMansioni").Text)
 
@@ -178,7 +178,7 @@ Public Class RibbonTests
             Premi(frm, "buttonSalva")
             Assert.Equal(1, Conta(f, "Comuni WHERE ComuCod = 'A001' AND ComuDes = 'Abano Terme' AND ComuCap = '35031'"))
 
-            AlDialogo(Of ComuniRicercaForm)(Sub(d) CercaInGriglia(d, "Abano", "dgvComuni", "dgvAliquote_CellDoubleClick"))
+            AlDialogo(Of ComuniRicercaForm)(Sub(d) CercaInGriglia(d, "Abano", "dgvComuni", "dgvComuni_CellDoubleClick"))
             Premi(frm, "buttonCerca")
             Assert.Equal("Abano Terme", CType(Ambiente.Campo(frm, "txtDescrizione"), Control).Text)
 
@@ -275,7 +275,7 @@ Public Class RibbonTests
     ' rischi e dei loro DPI, campoRischi e campoDPI i prefissi dei loro campi.
     Private Sub CercaERischioConDPI(ByVal f As MainForm, ByVal frm As Form, ByVal cerca As String, ByVal nome As String, ByVal rischio As String, ByVal nomeDPI As String, ByVal misure As String, ByVal tabRischi As String, ByVal campoRischi As String, ByVal tabDPI As String, ByVal campoDPI As String)
         CType(Ambiente.Campo(frm, "TreeViewFamiglie"), TreeView).SelectedNode = CType(Ambiente.Campo(frm, "TreeViewFamiglie"), TreeView).Nodes(0)
-        AlDialogo(Of SostanzeAttrezziMansioniRicercaForm)(Sub(d) CercaInGriglia(d, cerca, "dgvSostanze", "dgvAliquote_CellDoubleClick"))
+        AlDialogo(Of SostanzeAttrezziMansioniRicercaForm)(Sub(d) CercaInGriglia(d, cerca, "dgvSostanze", "dgvSostanze_CellDoubleClick"))
         Premi(frm, "ButtonCerca")
         Assert.Equal(nome, Selezionato(frm, "TreeViewFamiglie").Text)
 
@@ -486,7 +486,7 @@ Public Class RibbonTests
             AlDialogo(Of BancaDatiLegislativaRicercaForm)(Sub(d)
                                                               ' "*" nel testo cercato è una lettera, non un carattere jolly
                                                               CercaInGriglia(d, "Zone*esplosione", "dgvLegislazione", Nothing, 0)
-                                                              CercaInGriglia(d, "Zone", "dgvLegislazione", "dgvPreventivi_CellDoubleClick")
+                                                              CercaInGriglia(d, "Zone", "dgvLegislazione", "dgvLegislazione_CellDoubleClick")
                                                           End Sub)
             Premi(frm, "ButtonCerca")
             Assert.Equal("Zone a rischio di esplosione", CType(Ambiente.Campo(frm, "txtOggetto"), Control).Text)

@@ -27,7 +27,7 @@ Public Class SlittamentiAnagraficheTests
             Assert.Equal("Carrello", CType(Ambiente.Campo(a, "txtNome"), Control).Text)
             ' e si ritrova con la ricerca
             premi("ButtonNuovo") : premi("ButtonAnnulla")
-            AlDialogo(Of SostanzeAttrezziMansioniRicercaForm)(Sub(r) Ambiente.Chiama(r, "dgvAliquote_CellDoubleClick", Nothing, New DataGridViewCellMouseEventArgs(0, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))))
+            AlDialogo(Of SostanzeAttrezziMansioniRicercaForm)(Sub(r) Ambiente.Chiama(r, "dgvSostanze_CellDoubleClick", Nothing, New DataGridViewCellMouseEventArgs(0, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))))
             premi("ButtonCerca")
             Assert.Equal("Carrello", CType(Ambiente.Campo(a, "txtNome"), Control).Text)
         Finally
