@@ -274,7 +274,7 @@ Public Class AreeForm
     ''' <param name="sender">Rimanda al controllo che ha generato l'evento</param>
     ''' <param name="e">Argomento dell'evento</param>
     ''' <remarks></remarks>
-    Private Sub MansioniForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub AreeForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) _
     Handles MyBase.Resize
         cmbAreaGruppo.Refresh()
     End Sub

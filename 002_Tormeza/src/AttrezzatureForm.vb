@@ -308,7 +308,7 @@ Public Class AttrezzatureForm
     ''' <summary>
     ''' Forces the custom combos to repaint after the form is resized.
     ''' </summary>
-    Private Sub MansioniForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub AttrezzatureForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         Me.cmbAttrGruppo.Refresh()
         Me.cmbAttrSottogruppo.Refresh()
     End Sub

@@ -464,7 +464,7 @@ Public Class AttrezziForm
 #Region "Eventi"
 
     ' Chiude il form
-    Private Sub SostanzeForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub AttrezziForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' No other child is listed (Mono drops the closing form before FormClosed, .NET after), so
         ' this was the last open child and the main menu is restored.
         If Array.TrueForAll(MdiParent.MdiChildren, Function(c) c Is Me) Then
@@ -620,7 +620,7 @@ Public Class AttrezziForm
         TabPageRischi.Enabled = False
     End Sub
 
-    Private Sub buttonButtonAnnulla_Click(sender As System.Object, e As System.EventArgs) Handles ButtonAnnulla.Click
+    Private Sub ButtonAnnulla_Click(sender As System.Object, e As System.EventArgs) Handles ButtonAnnulla.Click
         TreeViewFamiglie.Enabled = True
         LoadAttrezzo(codAttr)
 

@@ -103,7 +103,7 @@ Public Class AziendaDocumentiForm
         End If
     End Sub
 
-    Private Sub ButtonModDocCli_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonModDoc.Click
+    Private Sub ButtonModDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonModDoc.Click
         ' Richiama la finestra di modifica del documento allegato selezionato
         Dim indice As Integer = dgvDocumenti.SelectedCells(0).RowIndex
         Dim idDocAll As Integer = dgvDocumenti.Rows(indice).Cells("DocId").Value

@@ -111,7 +111,7 @@ Public Class DPIForm
 
 #Region "Form events"
 
-    Private Sub SostanzeForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub DPIForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         ' The menu is restored only when the parent has no other MDI child left.
         If Array.TrueForAll(MdiParent.MdiChildren, Function(c) c Is Me) Then
             CType(MdiParent, MainForm).MinimizeMenù(False)
@@ -237,7 +237,7 @@ Public Class DPIForm
         isNew = False
     End Sub
 
-    Private Sub buttonButtonAnnulla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAnnulla.Click
+    Private Sub ButtonAnnulla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAnnulla.Click
         TreeViewDPI.Enabled = True
         ' This reloads the stored values and discards the edits. When codDPI is -1 it only clears
         ' the fields.

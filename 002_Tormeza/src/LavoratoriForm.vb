@@ -868,7 +868,7 @@ Public Class LavoratoriForm
         End If
     End Sub
 
-    Private Sub ButtonModDocCli_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonModDoc.Click
+    Private Sub ButtonModDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonModDoc.Click
         Dim index As Integer
         Dim codice As Integer
         Dim daf As DocumentoAllegato

@@ -535,7 +535,7 @@ Public Class MainForm
     ''' Cancelling suppresses the toolbar list dropdown, so the user cannot hide or show toolbars
     ''' from it.
     ''' </summary>
-    Private Sub UltraToolbarsManager1_BeforeToolbarListDropdown(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.BeforeToolbarListDropdownEventArgs) Handles MainMenù.BeforeToolbarListDropdown
+    Private Sub MainMenù_BeforeToolbarListDropdown(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.BeforeToolbarListDropdownEventArgs) Handles MainMenù.BeforeToolbarListDropdown
 
         e.Cancel = True
 

@@ -152,7 +152,7 @@ Public Class MansForm
 #Region "TreeView"
 
     'Gestisco l'afterselect della TreeView
-    Private Sub TreeViewDPI_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeViewMansioni.AfterSelect
+    Private Sub TreeViewMansioni_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeViewMansioni.AfterSelect
         'Coloro di bianco tutti i nodi
         For Each nodoGruppi As TreeNode In Me.TreeViewMansioni.Nodes.Item(0).Nodes
             nodoGruppi.BackColor = TreeViewMansioni.BackColor
@@ -192,7 +192,7 @@ Public Class MansForm
         End If
     End Sub
 
-    Private Sub TreeViewDPI_NodeMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles TreeViewMansioni.NodeMouseDoubleClick
+    Private Sub TreeViewMansioni_NodeMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles TreeViewMansioni.NodeMouseDoubleClick
         ' A double click enters edit mode only when a role is loaded.
         If Me.codMans >= 0 Then
             ButtonModifica_Click(Me.ButtonModifica, New System.EventArgs())
@@ -200,7 +200,7 @@ Public Class MansForm
     End Sub
 
     'Gestisco il validate della TreeView
-    Private Sub TreeViewDPI_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TreeViewMansioni.Validating
+    Private Sub TreeViewMansioni_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TreeViewMansioni.Validating
         'Coloro lo sfondo della Label
         TreeViewMansioni.SelectedNode.BackColor = Color.LightBlue
         ' The tree drops its own highlight when it loses focus, so the selected node is coloured
@@ -258,7 +258,7 @@ Public Class MansForm
     End Sub
 
 
-    Private Sub buttonButtonAnnulla_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonAnnulla.Click
+    Private Sub ButtonAnnulla_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonAnnulla.Click
         TreeViewMansioni.Enabled = True
         ' Reloading the stored role drops unsaved edits. With codMans at -1 this only clears the
         ' fields.

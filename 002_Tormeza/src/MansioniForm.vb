@@ -343,7 +343,7 @@ Public Class MansioniForm
     End Sub
 
 
-    Private Sub buttonAreaAnnulla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMansioneAnnulla.Click
+    Private Sub ButtonMansioneAnnulla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMansioneAnnulla.Click
         dgvMansioni.Enabled = True
         Me.TreeViewGruppi.Enabled = True
         ' Restores the fields from the last current role. With -1, they are simply cleared.
@@ -378,7 +378,7 @@ Public Class MansioniForm
         End If
     End Sub
 
-    Private Sub buttonAreaSalva_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMansioneSalva.Click
+    Private Sub ButtonMansioneSalva_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMansioneSalva.Click
 
         Dim codGruppoSelectedIndex As Integer
 

@@ -280,7 +280,7 @@ Public Class MateriePrimeForm
 
 #Region "Gestione"
     'Ridimensiono la Combo
-    Private Sub MansioniForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub MateriePrimeForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         cmbMaterieGruppo.Refresh()
         cmbMaterieSottogruppo.Refresh()
     End Sub

@@ -168,7 +168,7 @@ Public Class MedicoForm
 		End If
 	End Sub
 
-	Private Sub ButtonModDocCli_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonModDoc.Click
+	Private Sub ButtonModDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonModDoc.Click
 		Dim row As Integer = dgvDocumenti.SelectedCells(0).RowIndex
 
 		Dim idDocAll As Integer = dgvDocumenti.Rows(row).Cells("DocId").Value

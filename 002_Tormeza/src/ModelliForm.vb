@@ -184,7 +184,7 @@ Public Class ModelliForm
         LoadModulistica(dt)
     End Sub
 
-    Private Sub BancaDatiLegislativaForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub ModelliForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' The closing form may still be counted among the children (not under Mono), so no other
         ' child means this is the last one open.
         If Array.TrueForAll(Me.MdiParent.MdiChildren, Function(c) c Is Me) Then

@@ -176,7 +176,7 @@ Public Class RappresentanteLegaleForm
             End If
         End If
     End Sub
-    Private Sub ButtonModDocCli_Click(sender As Object, e As EventArgs) Handles ButtonModDoc.Click
+    Private Sub ButtonModDoc_Click(sender As Object, e As EventArgs) Handles ButtonModDoc.Click
         Dim rowIndex As Integer = dgvDocumenti.SelectedCells(0).RowIndex
         Dim idDocAll As Integer = dgvDocumenti.Rows(rowIndex).Cells("DocId").Value
 

@@ -637,7 +637,7 @@ Public Class SediOperativeForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub ButtonModDocCli_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonModDoc.Click
+    Private Sub ButtonModDoc_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonModDoc.Click
 
         ' Recupero l'id del documento allegato selezionato
         Dim i As Integer = dgvDocumenti.SelectedCells(0).RowIndex

@@ -388,7 +388,7 @@ Public Class SelezionaElementiForm
         Me.Close()
     End Sub
 
-    Private Sub FaseAggiungiElementoForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub SelezionaElementiForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         GridViewResizer.Resize(Me.dgvElementi, dgvElementiWidth)
     End Sub
 

@@ -112,7 +112,7 @@ Public Class SelezionaLavoratoriForm
 
     End Sub
 
-    Private Sub LavoratoriForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub SelezionaLavoratoriForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         ' On cancel the saved ticks are reloaded, so InsiemeLavoratori holds the saved selection.
         If Not confermato Then dgvLavoratori.Rows.Clear() : LoadLavoratori()
@@ -124,7 +124,7 @@ Public Class SelezionaLavoratoriForm
 
     End Sub
 
-    Private Sub FaseAggiungiElementoForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub SelezionaLavoratoriForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
 
         GridViewResizer.Resize(dgvLavoratori, dgvLavoratoriWidth)
 

@@ -543,7 +543,7 @@ Public Class SostanzeForm
     Private Sub TreeViewFamiglie_NodeMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles TreeViewFamiglie.NodeMouseDoubleClick
     End Sub
 
-    Private Sub TreeViewGruppi_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TreeViewFamiglie.Validating
+    Private Sub TreeViewFamiglie_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TreeViewFamiglie.Validating
         ' mantieni colore azzurro quando TreeView perde il Focus		
         TreeViewFamiglie.SelectedNode.BackColor = Color.LightBlue
         ' save selected node as previous node
@@ -606,7 +606,7 @@ Public Class SostanzeForm
 
 #Region " Button annulla "
 
-    Private Sub buttonButtonAnnulla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAnnulla.Click
+    Private Sub ButtonAnnulla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAnnulla.Click
         TreeViewFamiglie.Enabled = True
         ' Discards the edits by reading the record again. A codSost of -1 only clears the form.
         LoadSostanza(codSost)

@@ -439,7 +439,7 @@ Partial Public Class ValutazioneRischiForm
         End If
     End Sub
 
-    Private Sub ButtonModDocCli_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonModDoc.Click
+    Private Sub ButtonModDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonModDoc.Click
         Dim rowIndex As Integer = 0
         Dim codDoc As Integer = 0
         Dim docAll As DocumentoAllegato
