@@ -45,7 +45,7 @@ Partial Public Class CompilaDocumentoForm
             oOrga.Close()
 
             ScriviStato("Dati dell'azienda e organizzazione della sicurezza...")
-            Dim rev As Revisione = Revisione.UltimaRevisione(1, codAz, dbCon)
+            Dim rev As Revisione = Revisione.UltimaRevisione(Moduli.DVR_Standard, codAz, dbCon)
             With az
                 Sostituisci(oDoc, "<vv_ragione_sociale>", .RagioneSociale)
                 Sostituisci(oDoc, "<vv_indirizzo>", .Indirizzo)

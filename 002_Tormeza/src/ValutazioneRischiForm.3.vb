@@ -283,9 +283,9 @@ Partial Public Class ValutazioneRischiForm
         ButtonDocumenti.Enabled = enable
     End Sub
     Private Sub LoadRevisione()
-        ' Module 1 is the one shown here. A company with no revision gets revision 0, "Emissione",
-        ' dated today and stored, so afterwards it always has at least one.
-        Dim rev As Revisione = Revisione.UltimaRevisione(1, codAz, dbCon)
+        ' The DVR's revision is the one shown here. A company with no revision gets revision 0,
+        ' "Emissione", dated today and stored, so afterwards it always has at least one.
+        Dim rev As Revisione = Revisione.UltimaRevisione(Moduli.DVR_Standard, codAz, dbCon)
         If rev Is Nothing Then
             rev = New Revisione
             With rev

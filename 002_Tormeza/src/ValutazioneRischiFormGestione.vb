@@ -179,7 +179,7 @@ Partial Public Class ValutazioneRischiForm
     End Sub
 
     Private Sub ButtonAddRev_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonAddRev.Click
-        Dim form As New RevisioniForm(codAz, 1, opz, dbCon) ' Inserisco la revisione nel doc 1 = DVR
+        Dim form As New RevisioniForm(codAz, Moduli.DVR_Standard, opz, dbCon) ' Inserisco la revisione nel DVR
         form.Icon = Me.Icon
         form.ShowDialog()
         ' Reloaded whatever the dialog result.
