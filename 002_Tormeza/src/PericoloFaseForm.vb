@@ -557,6 +557,7 @@ Public Class PericoloFaseForm
             ' Only the description text is taken from the search.
             Me.txtDescrizione.Text = form.PericoloSelezionato
         End If
+        form.Dispose()
 
     End Sub
 
@@ -1007,6 +1008,7 @@ Public Class PericoloFaseForm
         form.ShowDialog()
         Dim codDPI As Integer = form.CodiceDPISelezionato
         Dim descrDPI As String = form.NomeDPISelezionato
+        form.Dispose()
 
         If codDPI > 0 Then
 
