@@ -1049,10 +1049,7 @@ Public Class AttrezziForm
                     dgvRischi.Enabled = True
                     LoadRischi()
 
-                    selectedRow = 0
-                    For k As Integer = 0 To dgvRischi.RowCount - 1
-                        If dgvRischi.Rows(k).Cells("RisAttrId").Value = attrezzoRiDaInserireOModificare.Codice Then selectedRow = k
-                    Next
+                    selectedRow = RigaConValore(dgvRischi, "RisAttrId", attrezzoRiDaInserireOModificare.Codice)
                     dgvRischi.Rows(selectedRow).Cells("RisAttrDescr").Selected = True
                     codRischio = CStr(dgvRischi.Rows(selectedRow).Cells("RisAttrId").Value)
                     codRisAttr = CInt(codRischio)

@@ -12,6 +12,18 @@ Public Module Utility
     End Function
 
     ''' <summary>
+    ''' Indice della riga della griglia in cui la cella della colonna indicata vale valore, così
+    ''' che dopo un ricaricamento si ritrovi il record per codice; 0 se nessuna riga lo contiene.
+    ''' </summary>
+    Public Function RigaConValore(ByVal dgv As DataGridView, ByVal colonna As String, ByVal valore As Object) As Integer
+        Dim riga As Integer = 0
+        For k As Integer = 0 To dgv.RowCount - 1
+            If dgv.Rows(k).Cells(colonna).Value = valore Then riga = k
+        Next
+        Return riga
+    End Function
+
+    ''' <summary>
     ''' Adatta la larghezza delle colonne di una griglia alla sua larghezza attuale, partendo dalle
     ''' larghezze impostate per la larghezza di riferimento (quella del designer).
     ''' </summary>

@@ -719,10 +719,7 @@ Public Class LavoratoriForm
                     Dim codModificato As Integer = codLavo
                     LoadLavoratori()
 
-                    selectedRow = 0
-                    For k As Integer = 0 To dgvLavoratori.RowCount - 1
-                        If dgvLavoratori.Rows(k).Cells("LavoId").Value = codModificato Then selectedRow = k
-                    Next
+                    selectedRow = RigaConValore(dgvLavoratori, "LavoId", codModificato)
                     dgvLavoratori.Rows(selectedRow).Cells("LavoNome").Selected = True
 
                     Dim cl As Integer

@@ -267,10 +267,7 @@ Public Class OrganismiPariteticiForm
 
                     loadOrganismi()
                     'riseleziona l'organismo modificato
-                    selectedRow = 0
-                    For i As Integer = 0 To dgvOrganismi.RowCount - 1
-                        If dgvOrganismi.Rows(i).Cells("OrgParCod").Value = g.Codice Then selectedRow = i
-                    Next
+                    selectedRow = RigaConValore(dgvOrganismi, "OrgParCod", g.Codice)
                     dgvOrganismi(1, selectedRow).Selected = True
                     Dim value As String = dgvOrganismi.Item(0, selectedRow).Value
                     codOrgPar = CInt(value)

@@ -470,10 +470,7 @@ Public Class SediOperativeForm
                     LoadSedi()
                     ' Seleziono nuovamente la riga per ricaricare 
                     ' i dati nella form
-                    selectedRow = 0
-                    For r As Integer = 0 To dgvSedi.RowCount - 1
-                        If dgvSedi.Rows(r).Cells("SeopId").Value = datiSede.Codice Then selectedRow = r
-                    Next
+                    selectedRow = RigaConValore(dgvSedi, "SeopId", datiSede.Codice)
                     dgvSedi.Rows(selectedRow).Cells("SeopInd").Selected = True
                     ' Recupero il codice della sede appena modificata
                     Dim idSede As String = dgvSedi.Rows(selectedRow).Cells("SeopId").Value

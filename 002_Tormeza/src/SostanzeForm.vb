@@ -972,10 +972,7 @@ Public Class SostanzeForm
                     LoadRischi()
 
                     'Seleziono la riga corrispondente
-                    selectedRow = 0
-                    For k As Integer = 0 To dgvRischi.RowCount - 1
-                        If dgvRischi.Rows(k).Cells("RisSostId").Value = r.Codice Then selectedRow = k
-                    Next
+                    selectedRow = RigaConValore(dgvRischi, "RisSostId", r.Codice)
                     dgvRischi.Rows(selectedRow).Cells("RisSostDescr").Selected = True
                     ' The grid value is converted to text here and then to an integer on the next
                     ' line.
