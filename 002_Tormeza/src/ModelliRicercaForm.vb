@@ -116,17 +116,16 @@ Public Class ModelliRicercaForm
         ' andiamo a costruire il filtro di ricerca
         If valRicerca.Length > 0 Then
             filtroRicerca = "ModDescr "
-            Dim valLike As String = EscapeLike(valRicerca)
             ' These labels must match the cmbCriteri items exactly, both in the designer and in
             ' cmbCampo_SelectionChangeCommitted. Any other text, "Diverso da" included, falls
             ' through to Case Else and builds a "<>" filter.
             Select Case cmbCriteri.SelectedItem
                 Case "Contiene"
-                    filtroRicerca &= " LIKE '%" & valLike & "%'"
+                    filtroRicerca &= " LIKE '%" & EscapeLike(valRicerca) & "%'"
                 Case "Inizia con"
-                    filtroRicerca &= " LIKE '" & valLike & "%'"
+                    filtroRicerca &= " LIKE '" & EscapeLike(valRicerca) & "%'"
                 Case "Finisce con"
-                    filtroRicerca &= " LIKE '%" & valLike & "'"
+                    filtroRicerca &= " LIKE '%" & EscapeLike(valRicerca) & "'"
                 Case "Uguale a"
                     Select Case Me.tipoCampo
                         Case "testo"

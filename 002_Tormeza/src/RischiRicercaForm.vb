@@ -70,7 +70,6 @@ Public Class RischiRicercaForm
         ' With an empty value filtro stays empty, and Select("") returns every row, so clearing
         ' the box shows the whole list again.
         If valore.Length > 0 Then
-            Dim valoreLike As String = EscapeLike(valore)
             ' These Case strings must match the item text set in the designer, or filtro gets no
             ' column name.
             Select Case cmbCampo.SelectedItem
@@ -82,11 +81,11 @@ Public Class RischiRicercaForm
 
             Select Case cmbCriteri.SelectedItem
                 Case "Contiene"
-                    filtro &= " LIKE '%" & valoreLike & "%'"
+                    filtro &= " LIKE '%" & EscapeLike(valore) & "%'"
                 Case "Inizia con"
-                    filtro &= " LIKE '" & valoreLike & "%'"
+                    filtro &= " LIKE '" & EscapeLike(valore) & "%'"
                 Case "Finisce con"
-                    filtro &= " LIKE '%" & valoreLike & "'"
+                    filtro &= " LIKE '%" & EscapeLike(valore) & "'"
                 Case "Uguale a"
                     If tipoCampo.Equals("numero") Then
                         filtro &= " = " & valore

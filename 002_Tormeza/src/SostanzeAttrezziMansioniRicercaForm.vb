@@ -237,11 +237,10 @@ Public Class SostanzeAttrezziMansioniRicercaForm
                     End Select
             End Select
 
-            Dim valoreLike As String = EscapeLike(valore)
             Select Case cmbCriteri.SelectedItem
-                Case "Contiene" : criteria = criteria & " LIKE '%" & valoreLike & "%'"
-                Case "Inizia con" : criteria = criteria & " LIKE '" & valoreLike & "%'"
-                Case "Finisce con" : criteria = criteria & " LIKE '%" & valoreLike & "'"
+                Case "Contiene" : criteria = criteria & " LIKE '%" & EscapeLike(valore) & "%'"
+                Case "Inizia con" : criteria = criteria & " LIKE '" & EscapeLike(valore) & "%'"
+                Case "Finisce con" : criteria = criteria & " LIKE '%" & EscapeLike(valore) & "'"
                 Case "Uguale a" : criteria = criteria & If(tipoCampo.Equals("numero"), " = " & valore, " = '" & valore & "'")
                 Case "Maggiore di" : criteria = criteria & If(tipoCampo.Equals("numero"), " > " & valore, " > '" & valore & "'")
                 Case "Maggiore uguale di" : criteria = criteria & If(tipoCampo.Equals("numero"), " >= " & valore, " >= '" & valore & "'")
