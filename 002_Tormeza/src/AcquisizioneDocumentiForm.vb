@@ -370,6 +370,8 @@ Public Class AcquisizioneDocumentiForm
         ' It becomes True only when the user keeps the existing attachment and adds pages to it.
         ' In that case the stored record is updated instead of a new one being inserted.
         Dim delete As Boolean = False
+        ' The attachment the user chooses to replace; it is deleted once every prompt is answered.
+        Dim docSostituito As Integer = -1
 
         Dim tipoAcquisizione As String = ""
         If cmbTipoAcquisizione.SelectedItem = "Scanner" Then
@@ -388,7 +390,7 @@ Public Class AcquisizioneDocumentiForm
                 ' se aggiunge le pagine acquisite a quello esistente
                 Dim returnCode As Integer = MsgBox("Il documento risulta già associato. Sostituirlo?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Richiesta Conferma")
                 If returnCode = MsgBoxResult.Yes Then
-                    DocumentoAllegato.EliminaDocumentoAllegato(docID, dbCon)
+                    docSostituito = docID
                 Else
                     ' Chiede all'utente se aggiunge le pagine acquisite a quello esistente
                     returnCode = MsgBox("Acquisire una nuova pagina per il documento?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Richiesta Conferma")
@@ -454,6 +456,8 @@ Public Class AcquisizioneDocumentiForm
             ubic.ShowDialog()
             ubicazione = ubic.Ubicazione
         End If
+
+        If docSostituito <> -1 Then DocumentoAllegato.EliminaDocumentoAllegato(docSostituito, dbCon)
 
         ' When this returns -1, no file or attachment is written, but the temporary images are
         ' still deleted and the form is closed.

@@ -160,6 +160,16 @@ Public Class ScrollablePictureBox
     End Sub
 
     ''' <summary>
+    ''' The picture box paints its image at the origin, so a repaint draws it again at the scroll
+    ''' offset that the bars hold.
+    ''' </summary>
+    Private Sub PictureBox_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles PictureBox.Paint
+        If Not (img Is Nothing) And PictureBox.SizeMode = PictureBoxSizeMode.Normal Then
+            e.Graphics.DrawImageUnscaledAndClipped(img, New Rectangle(-hsBar.Value, -vsBar.Value, img.Width, img.Height))
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Reading gives the inner picture box size, not the control's size, while setting resizes the
     ''' whole control.
     ''' </summary>

@@ -58,7 +58,7 @@ Public Class ArchivioTests
         Directory.CreateDirectory(scanner)
         For i As Integer = 1 To 3
             Using bmp As New Bitmap(200, 280)
-                Using gr As Graphics = Graphics.FromImage(bmp) : gr.Clear(Color.FromArgb(i * 60, 0, 0)) : End Using
+                Using gr As Graphics = Graphics.FromImage(bmp) : gr.Clear(Color.FromArgb(i * 60, 0, 0)) : gr.FillRectangle(Brushes.White, 0, 0, 10, 280) : End Using
                 bmp.Save(Path.Combine(scanner, "pagina" & i & ".png"), Imaging.ImageFormat.Png)
             End Using
         Next
@@ -83,6 +83,16 @@ Public Class ArchivioTests
                 Dim larghezza As Integer = Ambiente.Campo(vis, "ScrollablePictureBox").Image.Width
                 Ambiente.Campo(vis, "ButtonZoomIn").PerformClick()
                 Assert.Equal(CInt(larghezza * 1.1), Ambiente.Campo(vis, "ScrollablePictureBox").Image.Width)
+                ' Scorsa a destra, la pagina si ridisegna dal punto raggiunto, oltre il bordo bianco
+                Dim spb As ScrollablePictureBox = Ambiente.Campo(vis, "ScrollablePictureBox")
+                Dim barra As HScrollBar = Ambiente.Campo(spb, "hsBar")
+                barra.Value = barra.Maximum - barra.LargeChange + 1
+                Ambiente.Chiama(spb, "hsBar_Scroll", barra, New ScrollEventArgs(ScrollEventType.ThumbPosition, barra.Value))
+                Dim box As PictureBox = Ambiente.Campo(spb, "PictureBox")
+                Using schermo As New Bitmap(box.Width, box.Height)
+                    box.DrawToBitmap(schermo, New Rectangle(0, 0, box.Width, box.Height))
+                    Assert.True(schermo.GetPixel(0, 0).G < 100)
+                End Using
             End Using
             Dim paginaTemporanea As String = terza.ImagePath
             terza.Button.PerformClick()
@@ -173,6 +183,18 @@ Public Class ArchivioTests
             Assert.Equal(archivio & ";", Cella(elenco, "DocFile"))
             Assert.Equal(1L, Ambiente.Scalare(dbCon, "SELECT COUNT(*) AS v FROM Movimenti_Acquisizione WHERE MoacAnagCod = 2 AND MoacTipoAcq = 'F'"))
             Assert.Empty(Ambiente.Messaggi)
+
+            ' Sostituirlo? Sì, ma la data di scadenza si annulla: il documento resta
+            Ambiente.Risposte.Enqueue(DialogResult.Yes)
+            AlDialogo(Of SelezionaDataForm)(Sub(d) d.Close())
+            Using acq As AcquisizioneDocumentiForm = Acquisizione(opz, dbCon, 2)
+                Ambiente.Campo(acq, "cmbTipoAcquisizione").SelectedItem = "File"
+                Ambiente.Campo(acq, "txtFile").Text = origine
+                Ambiente.Campo(acq, "buttonFine").PerformClick()
+            End Using
+            Ambiente.Chiama(elenco, "loadDocumenti")
+            Assert.Equal("armadio 3", Cella(elenco, "DocUbicaz"))
+            Assert.True(File.Exists(archivio))
         Finally
             If elenco IsNot Nothing Then elenco.Close()
             f.Close()
