@@ -342,6 +342,7 @@ Public Class BancaDatiLegislativaForm
                     ButtonSalva.Enabled = False
                     ButtonModifica.Enabled = True
                     ButtonNuovo.Enabled = True
+                    ButtonCerca.Enabled = True
                     EnableControl(False, False)
                 End If
             End If

@@ -39,10 +39,12 @@ Public Class TextDate : Inherits UserControl
         ' digits-only box would wipe a date shown with its slashes.
         txtData.CausesValidation = True
         If enable Then Me.txtData.BackColor = Color.LightBlue
+        MyBase.OnEnter(e)
     End Sub
 
     Protected Overrides Sub OnLeave(ByVal e As System.EventArgs)
         If enable Then Me.txtData.BackColor = Color.White
+        MyBase.OnLeave(e)
     End Sub
 
     Private Sub dtpData_ValueChanged(sender As Object, e As System.EventArgs) Handles dtpData.ValueChanged
@@ -70,9 +72,9 @@ Public Class TextDate : Inherits UserControl
                     If liAnno.ToString.Length = 2 Then liAnno = Integer.Parse(DateAndTime.Today.Year.ToString.Substring(0, 2) & liAnno)
                     If liAnno.ToString.Length = 3 Then liAnno = Integer.Parse("2" & liAnno)
                     Dim liMaxGiorni As Integer = Date.DaysInMonth(liAnno, liMese)
-                    If liGiorno > liMaxGiorni Then txtData.Text = "" : e.Cancel = True
-                    ' Output is always dd/MM/yyyy, 10 characters.
-                    txtData.Text = Format(liGiorno, "00") & "/" & Format(liMese, "00") & "/" & Format(liAnno, "0000")
+                    If liGiorno < 1 Or liGiorno > liMaxGiorni Then txtData.Text = "" : e.Cancel = True
+                    ' A valid date is written as dd/MM/yyyy, 10 characters.
+                    If Not e.Cancel Then txtData.Text = Format(liGiorno, "00") & "/" & Format(liMese, "00") & "/" & Format(liAnno, "0000")
                 Catch ex As Exception
                     txtData.Text = "" : e.Cancel = True
                 End Try

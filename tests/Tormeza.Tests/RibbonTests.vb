@@ -470,6 +470,12 @@ Public Class RibbonTests
             Assert.Equal("Inserisci la data di riferimento!", Ambiente.Messaggi.Last())
             ' La data come la scrive l'utente, poi l'uscita dal campo la completa
             Dim data As TextDate = CType(Ambiente.Campo(frm, "txtData"), TextDate)
+            ' Un giorno che il mese non ha, o il giorno zero, si cancella
+            For Each impossibile As String In {"31042019", "00052019"}
+                data.Text = impossibile
+                CType(Ambiente.Campo(frm, "txtTipo"), Control).Focus()
+                Assert.Equal("", data.Text)
+            Next
             data.Text = "20052019"
             CType(Ambiente.Campo(frm, "txtTipo"), Control).Focus()
             Assert.Equal("20/05/2019", data.Text)
@@ -495,6 +501,7 @@ Public Class RibbonTests
             Scrivi(frm, "txtTipo", "Circolare ministeriale")
             Premi(frm, "ButtonSalva", DialogResult.Yes)
             Assert.Equal("Circolare ministeriale", Valore(f, "SELECT LegTipo AS v FROM Legislazione WHERE LegNumero = '12'"))
+            Assert.True(CType(Ambiente.Campo(frm, "ButtonCerca"), Button).Enabled)
             Premi(frm, "ButtonElimina", DialogResult.Yes)
             Assert.Equal(4, Conta(f, "Legislazione"))
         Finally
